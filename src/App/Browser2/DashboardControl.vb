@@ -1,0 +1,97 @@
+Namespace App.Browser2
+    <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+    Partial Friend Class DashboardControl
+        Inherits System.Windows.Forms.UserControl
+
+        'UserControl 重写 Dispose，以清理组件列表。
+        <System.Diagnostics.DebuggerNonUserCode()> _
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            ' The Finally makes sure the base class still releases its window handle and child
+            ' controls even if disposing the resource throws.
+            Try
+                ' Managed objects are touched only when disposing is True, because on the
+                ' finalizer path they may already be finalized; a field that was never assigned is
+                ' skipped.
+                If disposing AndAlso _resource IsNot Nothing Then
+                    _resource.Dispose()
+                End If
+            Finally
+                MyBase.Dispose(disposing)
+            End Try
+        End Sub
+
+        'Windows 窗体设计器所必需的
+        Private _resource As Object
+
+        ''' <summary>
+        ''' With WithEvents, Handles clauses attach handlers to these fields, and assigning a new
+        ''' object to a field moves those handlers to it.
+        ''' </summary>
+        Private WithEvents TopPanel As System.Windows.Forms.Panel
+        ''' <summary>
+        ''' MiddlePanel and FooterPanel are Friend, unlike the other controls, so other code in the
+        ''' assembly can reach them, and making them Private could break those callers.
+        ''' </summary>
+        Friend WithEvents MiddlePanel As System.Windows.Forms.Panel
+        Private WithEvents BottomPanel As System.Windows.Forms.Panel
+        Private WithEvents ResultsGrid As System.Windows.Forms.DataGridView
+        Private WithEvents TitleLabel As System.Windows.Forms.Label
+        Private WithEvents StartButton As System.Windows.Forms.Button
+        Private WithEvents IconList As System.Windows.Forms.ImageList
+        Private WithEvents ProgressPanel As System.Windows.Forms.Panel
+        Private WithEvents StatusLabel As System.Windows.Forms.Label
+        Private WithEvents CancelButton As System.Windows.Forms.Button
+        Private WithEvents DetailLabel As System.Windows.Forms.Label
+        Private WithEvents ReloadButton As System.Windows.Forms.Button
+        Private WithEvents CountLabel As System.Windows.Forms.Label
+        Private WithEvents SaveButton As System.Windows.Forms.Button
+        Private WithEvents PathLabel As System.Windows.Forms.Label
+        Private WithEvents BrowseButton As System.Windows.Forms.Button
+        Private WithEvents NameLabel As System.Windows.Forms.Label
+        Private WithEvents StopButton As System.Windows.Forms.Button
+        Private WithEvents FooterLabel As System.Windows.Forms.Label
+        Private WithEvents ScanWorker As System.ComponentModel.BackgroundWorker
+        Private WithEvents HintTip As System.Windows.Forms.ToolTip
+        Private WithEvents RefreshTimer2 As System.Windows.Forms.Timer
+        Private WithEvents Indicator As ProgressControls.ProgressIndicator
+        Friend WithEvents FooterPanel As System.Windows.Forms.Panel
+        Private WithEvents LoadWorker As System.ComponentModel.BackgroundWorker
+
+        Private _connection As Object
+        Private BorderColor As System.Drawing.Color
+        Private _borderColor As System.Drawing.Color
+        Private _idleColor As System.Drawing.Color
+        Private _activeColor As System.Drawing.Color
+        Private _bottomGradientLeftColor As System.Drawing.Color
+        Private _bottomGradientRightColor As System.Drawing.Color
+        Private _isScanning As Boolean
+        Private _isCancelled As Boolean
+        Private _retryCount As Integer
+        Private _bottomGradientHeight As Integer
+        Private _cachedItems As Object
+        Private _displayFont As Object
+        Private _highlightColor As System.Drawing.Color
+        Private _elapsedTicks As Long
+        Private _isPaused As Boolean
+        Private _pendingItem As Object
+        Private _itemCount As Integer
+        Private _currentPage As Integer
+        Private _baseline As Integer
+        Private _errorCount As Integer
+        Private _autoSumCount As Boolean
+        Private _cookie As Object
+        Private SourcePath As Object
+        Private TargetPath As Object
+        Private _filter As Object
+        Private _displayOptions As ControlState
+        Private _autoNumber As Boolean
+
+        ''' <summary>
+        ''' These events use plain EventHandler, so they carry no scan data beyond EventArgs.
+        ''' </summary>
+        Public Event ScanCompleted As System.EventHandler
+        Public Event ScanProgressed As System.EventHandler
+        Public Event ScanCancelled As System.EventHandler
+        Public Event SelectionChanged As System.EventHandler
+    End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace App.Forms4
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,71 @@
+Namespace ControlPanel
+Partial Class OptionsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MyPanel1 As FormControls.HoverTrackingPanel
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
+    Friend WithEvents MyPanel3 As FormControls.HoverTrackingPanel
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents MyTextBox1 As InputControls.CustomTextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox2 As InputControls.CustomTextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox3 As InputControls.CustomTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox5 As InputControls.CustomTextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox4 As InputControls.CustomTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents MyTextBox8 As InputControls.CustomTextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ImagedComboBox2 As ThumbnailControls.ThumbnailComboBox
+    Friend WithEvents ImagedComboBox1 As ThumbnailControls.ThumbnailComboBox
+
+    Friend Overridable Function GetWorker() As System.ComponentModel.BackgroundWorker
+        Return _backgroundWorker1
+    End Function
+
+    ''' <summary>
+    ''' Synchronized locks this form instance for the whole call, so two threads swapping workers
+    ''' cannot interleave the detach, assign and attach steps and leave handlers on the wrong
+    ''' worker.
+    ''' </summary>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)>
+    Friend Overridable Sub SetWorker(ByVal worker As System.ComponentModel.BackgroundWorker)
+        ' RemoveHandler matches by target and method, so these newly built delegates detach the
+        ' ones attached by an earlier call.
+        Dim doWorkHandler As System.ComponentModel.DoWorkEventHandler = AddressOf BackgroundWorker1_DoWork
+        Dim completedHandler As System.ComponentModel.RunWorkerCompletedEventHandler = AddressOf BackgroundWorker1_RunWorkerCompleted
+        ' Detaching first stops a replaced worker from still raising DoWork and RunWorkerCompleted
+        ' into this form, and passing the same worker again cannot attach the handlers twice.
+        If _backgroundWorker1 IsNot Nothing Then
+            RemoveHandler _backgroundWorker1.DoWork, doWorkHandler
+            RemoveHandler _backgroundWorker1.RunWorkerCompleted, completedHandler
+        End If
+        ' Passing Nothing leaves no worker and no handlers attached; GetWorker then returns
+        ' Nothing, as it does before the first call.
+        _backgroundWorker1 = worker
+        If _backgroundWorker1 IsNot Nothing Then
+            AddHandler _backgroundWorker1.DoWork, doWorkHandler
+            AddHandler _backgroundWorker1.RunWorkerCompleted, completedHandler
+        End If
+    End Sub
+
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+End Class
+End Namespace

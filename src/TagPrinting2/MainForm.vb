@@ -1,0 +1,147 @@
+Imports System.ComponentModel
+Imports System.Security.Cryptography.X509Certificates
+Imports WC_PrintTemplate
+Imports MySql.Data.MySqlClient
+Imports NPOI
+Imports NPOI.HSSF.UserModel
+Imports NPOI.SS.UserModel
+Imports UPDataStructure
+
+
+Namespace TagPrinting2
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Friend Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' This container belongs to the form and is released only in Dispose.
+    ''' </summary>
+    Private _components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' Because these fields are WithEvents, handlers declared with Handles attach when a control is
+    ''' assigned to the field and move to any control assigned later. Setting a field to Nothing
+    ''' detaches them.
+    ''' </summary>
+    Friend WithEvents CrystalButton3 As Handlers.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
+    Friend WithEvents CrystalButton2 As Handlers.StyledButton
+    Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
+    Friend WithEvents MyTextBox3 As InputControls.CustomTextBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents PngButton7 As App.Ui4.ImageButton
+    Friend WithEvents PngButton6 As App.Ui4.ImageButton
+    Friend WithEvents PngButton5 As App.Ui4.ImageButton
+    Friend WithEvents PngButton4 As App.Ui4.ImageButton
+    Friend WithEvents PngButton3 As App.Ui4.ImageButton
+    Friend WithEvents PngButton2 As App.Ui4.ImageButton
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ComboBox6 As SelectionControls.SearchComboBox
+    Friend WithEvents ComboBox5 As SelectionControls.SearchComboBox
+    Friend WithEvents ComboBox4 As SelectionControls.SearchComboBox
+    Friend WithEvents ComboBox3 As SelectionControls.SearchComboBox
+    Friend WithEvents ComboBox2 As SelectionControls.SearchComboBox
+    Friend WithEvents ComboBox9 As SelectionControls.SearchComboBox
+    Friend WithEvents TreeViewComboBox As TreeEditor.TreeEditorPanel
+    Friend WithEvents TextBox16 As InputControls.CustomTextBox
+    Friend WithEvents TextBox15 As InputControls.CustomTextBox
+    Friend WithEvents TextBox14 As InputControls.CustomTextBox
+    Friend WithEvents TextBox13 As InputControls.CustomTextBox
+    Friend WithEvents TextBox4 As InputControls.CustomTextBox
+    Friend WithEvents TextBox2 As InputControls.CustomTextBox
+    Friend WithEvents TextBox1 As InputControls.CustomTextBox
+    Friend WithEvents Panel1 As FormControls.HoverTrackingPanel
+    Friend WithEvents ComboBox1 As SelectionControls.SearchComboBox
+    Friend WithEvents FourthLineTextBox As TextControls.UnderlinedTextBox
+    Friend WithEvents DatePickerControl As System.Windows.Forms.DateTimePicker
+    Friend WithEvents FifthLabel As System.Windows.Forms.Label
+    Friend WithEvents FourthLabel As System.Windows.Forms.Label
+    Friend WithEvents LineTextBox3 As TextControls.UnderlinedTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LineTextBox2 As TextControls.UnderlinedTextBox
+    Friend WithEvents FourthToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ThirdToolSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ThirdToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SecondToolSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SecondToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FirstToolSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FirstToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FourthToolSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents FifthToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FifthToolSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SixthToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SecondSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents FirstSplitter As System.Windows.Forms.Splitter
+    Friend WithEvents Panel3 As FormControls.HoverTrackingPanel
+    Friend WithEvents DataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents ContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintTagMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+
+    Dim _rowIndex As Integer
+    Dim _savedColumnIndex As Integer
+    Dim _isPrinting As Boolean
+    Dim _lineItems As Object
+    Dim _isPageCached As Boolean
+    Dim _selectedTag As Object
+    Dim _hasSelectedTag As Boolean
+    Dim _pageItems As Object
+    Dim _isLocked As Boolean
+    Dim _filterValue As Object
+    Dim _hasFilterValue As Boolean
+    Dim _columnItems As Object
+    Dim _hasSortKey As Boolean
+    Dim _gridState As Object
+    Dim _hasChanges As Boolean
+    Dim _itemValues As Object
+    Dim _hasSettingsSnapshot As Boolean
+    Dim _dataSource As Object
+    Dim _checkOnLoad As Boolean
+    Dim _isDragging As Boolean
+    Dim _currentTag As Object
+
+
+    ''' <summary>
+    ''' These assignments come before InitializeComponent, so the fields already hold their values
+    ''' while the controls are built and wired. Moving them after that call would let any handler
+    ''' that fires during setup see the defaults.
+    ''' </summary>
+    Public Sub New()
+        _isPrinting = False
+        _isDragging = False
+        ' _currentTag starts as a fresh StartupState for each form instance rather than Nothing.
+        Me._currentTag = New Startup.StartupState
+        InitializeComponent()
+    End Sub
+
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' The Finally makes MyBase.Dispose run even if disposing the component container throws,
+        ' so the form's window handle and child controls are still released.
+        Try
+            ' When disposing is False the call comes from the finalizer, and other managed objects
+            ' must not be touched then. _components can also be Nothing if no component was ever
+            ' added to a container.
+            If disposing AndAlso _components IsNot Nothing Then
+                _components.Dispose()
+            End If
+        Finally
+            ' The base class disposes the child controls, so controls in the Controls collection
+            ' need no separate disposal here.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+
+End Class
+End Namespace
