@@ -343,15 +343,15 @@ Class AccountDataAccess
             ' Each SuffixParts(i) must equal one of the five resource type markers. If it matches
             ' none, slot i-1 stays Nothing even though the loop below still sets its Value.
             If Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15278) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.DateTime)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.DateTime)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(14048) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15286) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.Int32)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.Int32)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15296) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.Decimal)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15306) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
             End If
         Next
 
@@ -405,15 +405,15 @@ Class AccountDataAccess
             ' The same suffix-to-type mapping is used as in ApplyParameters, and the two must be
             ' kept in step.
             If Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15278) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.DateTime)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.DateTime)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(14048) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.VarChar)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.VarChar)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15286) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.Int32)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.Int32)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15296) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.Decimal)
             ElseIf Accounts.AccountRecord.SuffixParts(i) = Localization.ResourceStrings.agff(15306) Then
-                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & Accounts.AccountRecord.PrefixParts(i), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
+                myParams(i - 1) = New MySql.Data.MySqlClient.MySqlParameter("?" & CStr(Accounts.AccountRecord.PrefixParts(i)), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
             End If
         Next
 

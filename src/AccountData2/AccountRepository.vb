@@ -128,12 +128,11 @@ Namespace AccountData2
                 ' the later assignments still reach it.
                 cmd.Parameters.AddRange(Parameters)
             End If
-            Parameters(0).Value = CType(信息, AccountInfo).SerialNumber
-            Parameters(1).Value = CType(信息, AccountInfo).RegistrationDate
-            Parameters(2).Value = CType(信息, AccountInfo).ExpiryDate
-            Parameters(3).Value = CType(信息, AccountInfo).ZhangHao
-            Parameters(4).Value = CType(信息, AccountInfo).Password
-            Parameters(5).Value = CType(信息, AccountInfo).YouXiang
+            Parameters(0).Value = CType(信息, AccountInfo).RegistrationDate
+            Parameters(1).Value = CType(信息, AccountInfo).ExpiryDate
+            Parameters(2).Value = CType(信息, AccountInfo).ZhangHao
+            Parameters(3).Value = CType(信息, AccountInfo).Password
+            Parameters(4).Value = CType(信息, AccountInfo).YouXiang
 
             ' Returns True only when at least one row was written.
             If cmd.ExecuteNonQuery() > 0 Then
@@ -155,12 +154,11 @@ Namespace AccountData2
             If Parameters IsNot Nothing Then
                 cmd.Parameters.AddRange(Parameters)
             End If
-            Parameters(0).Value = CType(信息, AccountInfo).SerialNumber
-            Parameters(1).Value = CType(信息, AccountInfo).RegistrationDate
-            Parameters(2).Value = CType(信息, AccountInfo).ExpiryDate
-            Parameters(3).Value = CType(信息, AccountInfo).ZhangHao
-            Parameters(4).Value = CType(信息, AccountInfo).Password
-            Parameters(5).Value = CType(信息, AccountInfo).YouXiang
+            Parameters(0).Value = CType(信息, AccountInfo).RegistrationDate
+            Parameters(1).Value = CType(信息, AccountInfo).ExpiryDate
+            Parameters(2).Value = CType(信息, AccountInfo).ZhangHao
+            Parameters(3).Value = CType(信息, AccountInfo).Password
+            Parameters(4).Value = CType(信息, AccountInfo).YouXiang
 
             ' Returns True only when at least one row changed. A key that matches nothing yields
             ' False, not an error.
@@ -303,15 +301,15 @@ Namespace AccountData2
                 ' TertiaryLabels(i) picks the MySQL type. It must equal one of the five type
                 ' strings, or slot i - 1 stays Nothing.
                 If AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15278) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.DateTime)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.DateTime)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(14048) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.VarChar)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.VarChar)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15286) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.Int32)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.Int32)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15296) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.Decimal)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.Decimal)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15306) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.MediumBlob)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.MediumBlob)
                 End If
             Next
 
@@ -359,15 +357,15 @@ Namespace AccountData2
 
             For i As Integer = 1 To 最大
                 If AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15278) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.DateTime)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.DateTime)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(14048) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.VarChar)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.VarChar)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15286) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.Int32)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.Int32)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15296) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.Decimal)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.Decimal)
                 ElseIf AccountInfo.TertiaryLabels(i) = ResourceStrings.agff(15306) Then
-                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & AccountInfo.PrimaryLabels(i), MySqlDbType.MediumBlob)
+                    Parameters(i - 1) = New MySqlParameter(ResourceStrings.agff(15206) & CStr(AccountInfo.PrimaryLabels(i)), MySqlDbType.MediumBlob)
                 End If
             Next
 

@@ -37,6 +37,10 @@ Namespace AppCore
         ''' LoadSettings runs.
         ''' </summary>
         Public Values As SettingValues
+        ''' <summary>
+        ''' The date format the records' constructors round Now through.
+        ''' </summary>
+        Public RQGS As String = ResourceStrings.agff(4084)
 
         ''' <summary>
         ''' Controls is Nothing until it is sized with ReDim, so code that walks it must check for
@@ -71,13 +75,13 @@ Namespace AppCore
         Structure SettingValues
 
 
-            Public FirstSetting As String
-            Public SecondSetting As String
-            Public ThirdSetting As String
-            Public FourthSetting As String
-            Public FifthSetting As String
-            Public SixthSetting As String
-            Public SeventhSetting As String
+            Public PrintText1 As String
+            Public PrintText2 As String
+            Public PrintText3 As String
+            Public PrintText4 As String
+            Public PrintText5 As String
+            Public PrinterName As String
+            Public AutoNumber As String
         End Structure
 
         ''' <summary>
@@ -102,9 +106,9 @@ Namespace AppCore
             LastLoadTime = Now
             ' Slot10 and Slot11 are separate connector instances with the same mode. Slot12 gets
             ' mode 3 and is the one SyncConfigFiles loads settings into.
-            Slot10 = New Global.DataAccess9.DatabaseConnector(CType(2, Global.fu.qn.ConnectionMode))
-            Slot11 = New Global.DataAccess9.DatabaseConnector(CType(2, Global.fu.qn.ConnectionMode))
-            Slot12 = New Global.DataAccess9.DatabaseConnector(CType(3, Global.fu.qn.ConnectionMode))
+            Slot10 = New Global.DataAccess9.DatabaseConnector(CType(2, Global.DataAccess9.DatabaseConnector.ConnectionMode))
+            Slot11 = New Global.DataAccess9.DatabaseConnector(CType(2, Global.DataAccess9.DatabaseConnector.ConnectionMode))
+            Slot12 = New Global.DataAccess9.DatabaseConnector(CType(3, Global.DataAccess9.DatabaseConnector.ConnectionMode))
             Slot13 = New Global.Configuration.SettingsLoader()
             Slot14 = New Global.Configuration.SettingsLoader()
             Slot15 = ""
@@ -167,15 +171,47 @@ Namespace AppCore
         ''' values.
         ''' </summary>
         Public Sub LoadSettings()
-            Values.FirstSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7692), "")
-            Values.SecondSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7704), "")
-            Values.ThirdSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7726), "")
-            Values.FourthSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7756), "")
-            Values.FifthSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7770), "")
-            Values.SixthSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7786), "")
-            Values.SeventhSetting = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7804), "")
+            Values.PrintText1 = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7692), "")
+            Values.PrintText2 = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7704), "")
+            Values.PrintText3 = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7726), "")
+            Values.PrintText4 = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7756), "")
+            Values.PrintText5 = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7770), "")
+            Values.PrinterName = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7786), "")
+            Values.AutoNumber = IniFileApi.dpy(Application.StartupPath & ResourceStrings.agff(3934), ResourceStrings.agff(7678), ResourceStrings.agff(7804), "")
 
         End Sub
+        ''' <summary>
+        ''' DES with the key, as hex: the form account, phone and machine ids are stored and
+        ''' looked up in. The same text and key always give the same result.
+        ''' </summary>
+        Public Function dtn(ByVal text As Object, ByVal key As Object) As String
+            Return GetNamedValueWithArg(New Global.Crypto.StringCipher(CStr(key)), text, key)
+        End Function
+        ''' <summary>
+        ''' Reverses dtn. Text that is not dtn's output for this key gives "".
+        ''' </summary>
+        Public Function dto(ByVal text As Object, ByVal key As Object) As String
+            Try
+                Return SetNamedValue(New Global.Crypto.StringCipher(CStr(key)), text, key)
+            Catch ex As Exception
+                Return ""
+            End Try
+        End Function
+        ''' <summary>
+        ''' Triple DES with the key, as Base64: the form the server account and password are kept
+        ''' in the registry.
+        ''' </summary>
+        Public Function EncryptValue(ByVal text As Object, ByVal key As Object) As String
+            Return GetNamedValue(New Global.Crypto.StringCipher(CStr(key)), text)
+        End Function
+        ''' <summary>
+        ''' Reverses EncryptValue. An empty value, which is what a missing registry value reads as,
+        ''' gives "".
+        ''' </summary>
+        Public Function DecryptValue(ByVal text As Object, ByVal key As Object) As String
+            If CStr(text) = "" Then Return ""
+            Return GetNamedItem(New Global.Crypto.StringCipher(CStr(key)), text)
+        End Function
         ''' <summary>
         ''' Returns the whole text of the file, decoded with Encoding.Default, the system ANSI code
         ''' page. An empty or Nothing path, a missing file and any read error all return the same

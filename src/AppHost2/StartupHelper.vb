@@ -48,5 +48,11 @@ Namespace AppHost2
         End Sub
         Sub ofb(ByVal instance As Object)
         End Sub
+        Sub icn(ByVal instance As Object)
+        End Sub
+        Sub acyw(ByVal instance As Object)
+        End Sub
+        Sub InitializeGateway(ByVal instance As Object)
+        End Sub
     End Module
 End Namespace

@@ -6,7 +6,7 @@ Partial Class RecordBrowserForm
     ''' The record last loaded from a grid click or saved. Cancel restores it, and an edit saves
     ''' against its Label, so it changes only after a successful save, a delete or a row click.
     ''' </summary>
-    Private m_Current As bv.SessionState = New bv.SessionState()
+    Private m_Current As App.Session.SessionState = New App.Session.SessionState()
     ''' <summary>
     ''' True while the text box holds a new entry and False while it holds an edit of m_Current; the
     ''' save handler branches on it.
@@ -47,21 +47,21 @@ Partial Class RecordBrowserForm
     ''' Only Label is taken from the form; every other field of the returned object keeps its
     ''' default.
     ''' </summary>
-    Private Function ReadForm() As bv.SessionState
-        Dim k As New bv.SessionState
+    Private Function ReadForm() As App.Session.SessionState
+        Dim k As New App.Session.SessionState
         k.Label = MyTextBox1.Text
         Return k
     End Function
-    Private Sub ShowRecord(ByVal k As bv.SessionState)
+    Private Sub ShowRecord(ByVal k As App.Session.SessionState)
         MyTextBox1.Text = k.Label
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-        Dim selectObj As bv.SessionState
+        Dim selectObj As App.Session.SessionState
         ' Every handler repeats this permission check with the same arguments. When it fails, the
         ' handler changes nothing and only shows a message.
         If al.AccessChecker.edk(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
-            selectObj = New bv.SessionState
+            selectObj = New App.Session.SessionState
             selectObj = ReadForm()
             ' The delete acts on the label in the text box, not on the grid selection; an empty
             ' box does nothing.
@@ -76,8 +76,8 @@ Partial Class RecordBrowserForm
                         End If
                         ' m_Current is cleared so a later cancel cannot bring back the deleted
                         ' label.
-                        m_Current = New bv.SessionState
-                        ShowRecord(New bv.SessionState)
+                        m_Current = New App.Session.SessionState
+                        ShowRecord(New App.Session.SessionState)
                         Dim msg As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(25170), Localization.ResourceStrings.agff(4188))
                         msg.ShowDialog()
                     Else
@@ -93,9 +93,9 @@ Partial Class RecordBrowserForm
     End Sub
 
     Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
-        Dim editObj As bv.SessionState
+        Dim editObj As App.Session.SessionState
         If al.AccessChecker.edk(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
-            editObj = New bv.SessionState
+            editObj = New App.Session.SessionState
             editObj = ReadForm()
             ' Edit mode starts only when a record is shown; with m_IsNew False, the save goes
             ' against m_Current.Label.
@@ -140,7 +140,7 @@ Partial Class RecordBrowserForm
             ToolStripButton2.Enabled = False
             ToolStripButton1.Enabled = True
             ToolStripButton3.Enabled = True
-            ShowRecord(New bv.SessionState)
+            ShowRecord(New App.Session.SessionState)
         Else
             Dim msg As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
             msg.ShowDialog()
@@ -150,8 +150,8 @@ Partial Class RecordBrowserForm
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         If al.AccessChecker.edk(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             If m_IsNew Then
-                Dim newObj As bv.SessionState
-                newObj = New bv.SessionState
+                Dim newObj As App.Session.SessionState
+                newObj = New App.Session.SessionState
                 newObj = ReadForm()
                 ' A label that is empty after trimming, or that already exists, is refused before
                 ' any write.
@@ -175,14 +175,14 @@ Partial Class RecordBrowserForm
                     ToolStripButton2.Enabled = True
                     ToolStripButton1.Enabled = False
                     ToolStripButton3.Enabled = False
-                    ShowRecord(New bv.SessionState)
+                    ShowRecord(New App.Session.SessionState)
                 Else
                     Dim msg As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(25278), Localization.ResourceStrings.agff(4188))
                     msg.ShowDialog()
                 End If
             Else
-                Dim editObj As bv.SessionState
-                editObj = New bv.SessionState
+                Dim editObj As App.Session.SessionState
+                editObj = New App.Session.SessionState
                 editObj = ReadForm()
                 ' The edited record is passed with m_Current.Label, the label it was loaded under,
                 ' so the stored entry can be found under its old label.
@@ -302,13 +302,13 @@ Partial Class RecordBrowserForm
     End Sub
 
     Private Sub DataGridView1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseClick
-        Dim rowObj As bv.SessionState
+        Dim rowObj As App.Session.SessionState
         Dim key As String
         Try
             Dim rowIndex As Long = -1
             ' When there is no current cell this throws, and the click is ignored.
             rowIndex = DataGridView1.CurrentCell.RowIndex
-            rowObj = New bv.SessionState
+            rowObj = New App.Session.SessionState
             key = ""
             key = CStr(DataGridView1.Rows(CInt(rowIndex)).Cells(0).Value)
             rowObj = App.Data5.DatabaseHelper.LoadEntity(key)

@@ -53,7 +53,7 @@ Partial Friend Class SettingsLoader
 		Return String.Concat(DirectCast(expression1, String), DirectCast(expression2, String))
 	End Function
 	Friend Shared Function EncodeValue(ByVal expression As Object) As Object
-		Return aj.Encoder.ecl(expression)
+		Return aj.Encoder.EncodeText(expression)
 	End Function
 	Friend Shared Function ReplaceText(ByVal expression1 As Object, ByVal expression2 As Object, ByVal expression3 As Object) As Object
 		Return DirectCast(expression1, String).Replace(DirectCast(expression2, String), DirectCast(expression3, String))

@@ -308,15 +308,15 @@ Namespace Data
             item = New StartupState()
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21388)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, App.Reporting.ReportHeader).Region &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, App.Reporting.ReportHeader).acye &
                 ResourceStrings.GetString(21122) & DirectCast(record, App.Reporting.ReportHeader).Status &
-                ResourceStrings.GetString(21148) & DirectCast(record, App.Reporting.ReportHeader).Owner &
-                ResourceStrings.GetString(21176) & DirectCast(record, App.Reporting.ReportHeader).Reference &
-                ResourceStrings.GetString(21200) & DirectCast(record, App.Reporting.ReportHeader).Remarks &
+                ResourceStrings.GetString(21148) & DirectCast(record, App.Reporting.ReportHeader).acyd &
+                ResourceStrings.GetString(21176) & DirectCast(record, App.Reporting.ReportHeader).acyg &
+                ResourceStrings.GetString(21200) & DirectCast(record, App.Reporting.ReportHeader).acyh &
                 ResourceStrings.GetString(21224) & DirectCast(record, App.Reporting.ReportHeader).Source &
-                ResourceStrings.GetString(21248) & DirectCast(record, App.Reporting.ReportHeader).Summary &
+                ResourceStrings.GetString(21248) & DirectCast(record, App.Reporting.ReportHeader).acyp &
                 ResourceStrings.GetString(21272) & DirectCast(record, App.Reporting.ReportHeader).Tag &
-                ResourceStrings.GetString(21296) & DirectCast(record, App.Reporting.ReportHeader).Details &
+                ResourceStrings.GetString(21296) & DirectCast(record, App.Reporting.ReportHeader).acyk &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader

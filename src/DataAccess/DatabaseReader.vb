@@ -10,10 +10,10 @@ Class DatabaseReader
     ''' </summary>
     Public Shared Function TryReadRows(ByRef rows As String()) As Boolean
         Dim result As Boolean
-        Dim connection As OleDb.OleDbConnection, sql As String, command As OleDb.OleDbCommand, reader As OleDb.OleDbDataReader, index As Long, hasRows As Boolean
+        Dim connection As System.Data.OleDb.OleDbConnection, sql As String, command As System.Data.OleDb.OleDbCommand, reader As System.Data.OleDb.OleDbDataReader, index As Long, hasRows As Boolean
         connection = Settings2.Slot12.GetOleDbConnection()
         sql = ResourceStrings.agff(22770)
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
         ' Starting at -1 lets the first increment give index 0. For 3 rows the final upper bound
         ' is 2 and the length is 3.
@@ -40,10 +40,10 @@ Class DatabaseReader
     ''' </summary>
     Public Shared Function TryFillRows(ByRef rows As String()) As Boolean
         Dim result As Boolean
-        Dim connection As OleDb.OleDbConnection, sql As String, command As OleDb.OleDbCommand, reader As OleDb.OleDbDataReader, index As Long, hasRows As Boolean
+        Dim connection As System.Data.OleDb.OleDbConnection, sql As String, command As System.Data.OleDb.OleDbCommand, reader As System.Data.OleDb.OleDbDataReader, index As Long, hasRows As Boolean
         connection = Settings2.Slot12.GetOleDbConnection()
         sql = ResourceStrings.agff(29386)
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
         index = -1
         hasRows = reader.HasRows
@@ -67,7 +67,7 @@ Class DatabaseReader
     ''' FillDataTable, so it is never Nothing.
     ''' </summary>
     Public Shared Function QueryTable() As DataTable
-        Dim table As DataTable, tableName As String, sql As String, connection As OleDb.OleDbConnection
+        Dim table As DataTable, tableName As String, sql As String, connection As System.Data.OleDb.OleDbConnection
         connection = Settings2.Slot12.GetOleDbConnection()
         sql = ResourceStrings.agff(29430)
         tableName = ResourceStrings.agff(14320)
@@ -81,14 +81,14 @@ Class DatabaseReader
     ''' <param name="sql">SQL</param>
     ''' <param name="connection">Connection</param>
     Public Shared Function FillDataTable(ByVal sql As Object, ByVal tableName As Object, ByVal connection As Object) As DataTable
-        Dim adapter As OleDb.OleDbDataAdapter, dataSet As DataSet, table As DataTable, commandText As String, command As OleDb.OleDbCommand
+        Dim adapter As System.Data.OleDb.OleDbDataAdapter, dataSet As DataSet, table As DataTable, commandText As String, command As System.Data.OleDb.OleDbCommand
         Dim result As DataTable
-        adapter = New OleDb.OleDbDataAdapter()
+        adapter = New System.Data.OleDb.OleDbDataAdapter()
         dataSet = New DataSet()
         ' Created up front so the Catch path returns an empty table rather than Nothing.
         table = New DataTable()
         commandText = DirectCast(sql, String)
-        command = New OleDb.OleDbCommand(commandText, CType(connection, OleDb.OleDbConnection))
+        command = New System.Data.OleDb.OleDbCommand(commandText, CType(connection, System.Data.OleDb.OleDbConnection))
         Try
             adapter.SelectCommand = command
             adapter.Fill(dataSet, DirectCast(tableName, String))
@@ -103,11 +103,11 @@ Class DatabaseReader
 
     Public Shared Function CheckRecordExists(ByVal name As Object) As Boolean
         Dim result As Boolean
-        Dim connection As OleDb.OleDbConnection, sql As String, command As OleDb.OleDbCommand, reader As OleDb.OleDbDataReader, found As Boolean
+        Dim connection As System.Data.OleDb.OleDbConnection, sql As String, command As System.Data.OleDb.OleDbCommand, reader As System.Data.OleDb.OleDbDataReader, found As Boolean
         connection = Settings2.Slot12.GetOleDbConnection()
         ' Only the first row is read, so any match at all returns True.
         sql = ResourceStrings.agff(29484) & EscapeSql(name) & ResourceStrings.agff(7972)
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
         found = reader.Read()
         If found Then
@@ -125,11 +125,11 @@ Class DatabaseReader
     ''' </summary>
     Public Shared Function ReadRecord(ByVal name As Object) As ConnectionSettings
         Dim result As ConnectionSettings, settings As ConnectionSettings
-        Dim connection As OleDb.OleDbConnection, sql As String, command As OleDb.OleDbCommand, reader As OleDb.OleDbDataReader, found As Boolean
+        Dim connection As System.Data.OleDb.OleDbConnection, sql As String, command As System.Data.OleDb.OleDbCommand, reader As System.Data.OleDb.OleDbDataReader, found As Boolean
         settings = New ConnectionSettings()
         connection = Settings2.Slot12.GetOleDbConnection()
         sql = ResourceStrings.agff(29552) & EscapeSql(name) & ResourceStrings.agff(7972)
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader()
         found = reader.Read()
         If found Then
@@ -148,13 +148,13 @@ Class DatabaseReader
     End Function
 
     Public Shared Function UpdateRecord(ByVal record As Object) As Boolean
-        Dim sql As String, parameters As OleDb.OleDbParameter(), connection As OleDb.OleDbConnection, command As OleDb.OleDbCommand, hasParameters As Boolean
+        Dim sql As String, parameters As System.Data.OleDb.OleDbParameter(), connection As System.Data.OleDb.OleDbConnection, command As System.Data.OleDb.OleDbCommand, hasParameters As Boolean
         sql = ResourceStrings.agff(29640)
         ' OLE DB binds parameters by position, not by name, so this order must match the
         ' placeholders in the SQL.
-        parameters = New OleDb.OleDbParameter() {New OleDb.OleDbParameter(ResourceStrings.agff(29736), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.agff(29752), OleDb.OleDbType.VarChar)}
+        parameters = New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(29736), System.Data.OleDb.OleDbType.VarChar), New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(29752), System.Data.OleDb.OleDbType.VarChar)}
         connection = Settings2.Slot12.GetOleDbConnection()
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         hasParameters = parameters IsNot Nothing
         If hasParameters Then
             command.Parameters.AddRange(parameters)
@@ -170,11 +170,11 @@ Class DatabaseReader
     End Function
 
     Public Shared Function InsertRecord(ByVal record As Object) As Boolean
-        Dim sql As String, parameters As OleDb.OleDbParameter(), connection As OleDb.OleDbConnection, command As OleDb.OleDbCommand, hasParameters As Boolean
+        Dim sql As String, parameters As System.Data.OleDb.OleDbParameter(), connection As System.Data.OleDb.OleDbConnection, command As System.Data.OleDb.OleDbCommand, hasParameters As Boolean
         sql = ResourceStrings.agff(29764) & EscapeSql(CType(record, ConnectionSettings).ServerAddress) & ResourceStrings.agff(7972)
-        parameters = New OleDb.OleDbParameter() {New OleDb.OleDbParameter(ResourceStrings.agff(29736), OleDb.OleDbType.VarChar), New OleDb.OleDbParameter(ResourceStrings.agff(29752), OleDb.OleDbType.VarChar)}
+        parameters = New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(29736), System.Data.OleDb.OleDbType.VarChar), New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(29752), System.Data.OleDb.OleDbType.VarChar)}
         connection = Settings2.Slot12.GetOleDbConnection()
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         hasParameters = parameters IsNot Nothing
         If hasParameters Then
             command.Parameters.AddRange(parameters)
@@ -188,11 +188,11 @@ Class DatabaseReader
     End Function
 
     Public Shared Function RemoveRecord(ByVal name As Object) As Boolean
-        Dim sql As String, connection As OleDb.OleDbConnection, command As OleDb.OleDbCommand
+        Dim sql As String, connection As System.Data.OleDb.OleDbConnection, command As System.Data.OleDb.OleDbCommand
         ' Returns False when no row matched the name.
         sql = ResourceStrings.agff(29874) & EscapeSql(name) & ResourceStrings.agff(7972)
         connection = Settings2.Slot12.GetOleDbConnection()
-        command = New OleDb.OleDbCommand(sql, connection)
+        command = New System.Data.OleDb.OleDbCommand(sql, connection)
         If command.ExecuteNonQuery() > 0 Then
             Return True
         End If

@@ -81,8 +81,8 @@ Namespace DataAccess5
         ''' no matching row, a default TimeStamps is returned, which a caller cannot tell apart from
         ''' a real record.
         ''' </summary>
-        Public Shared Function ReadRecord(ByVal keyValue As Object) As TimeStamps
-            Dim record As New TimeStamps
+        Public Shared Function ReadRecord(ByVal keyValue As Object) As Global.App.Timestamps.TimeStamps
+            Dim record As New Global.App.Timestamps.TimeStamps
             Dim connection As OleDbConnection = CType(Settings2.Slot12, DatabaseConnector).GetOleDbConnection()
             Dim sql As String = ResourceStrings.agff(47038) & Replace(CStr(keyValue), "'", "''") & ResourceStrings.agff(7972)
             Dim command As New OleDbCommand(sql, connection)
@@ -152,7 +152,7 @@ Namespace DataAccess5
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            Dim record As TimeStamps = CType(item, TimeStamps)
+            Dim record As Global.App.Timestamps.TimeStamps = CType(item, Global.App.Timestamps.TimeStamps)
             ' The parameters are already in the command's collection, so setting values on the
             ' same objects after AddRange still binds them.
             parameters(0).Value = record.CurrentTime
@@ -215,7 +215,7 @@ Namespace DataAccess5
             If parameters IsNot Nothing Then
                 command.Parameters.AddRange(parameters)
             End If
-            Dim record As TimeStamps = CType(item, TimeStamps)
+            Dim record As Global.App.Timestamps.TimeStamps = CType(item, Global.App.Timestamps.TimeStamps)
             parameters(0).Value = record.CurrentTime
             parameters(1).Value = record.Prefix
             parameters(2).Value = record.Suffix

@@ -17,6 +17,15 @@ Namespace DataAccess9
         Public _oleDbSession As Object
 
         ''' <summary>
+        ''' Which of the three managers a connector uses.
+        ''' </summary>
+        Public Enum ConnectionMode
+            Sqlserver = 1
+            Mysql = 2
+            Access = 3
+        End Enum
+
+        ''' <summary>
         ''' All three managers are created here whatever the mode. From then on, _mode alone selects
         ''' which one the other methods use.
         ''' </summary>

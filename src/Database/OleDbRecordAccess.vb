@@ -223,15 +223,15 @@ Friend Class OleDbRecordAccess
 
     End Function
 
-    Shared Function ReadRecord(ByVal key As Object) As bi.RecordData
+    Shared Function ReadRecord(ByVal key As Object) As bi.AppSettings
         ReadRecord = Nothing
-        Dim record As bi.RecordData
+        Dim record As bi.AppSettings
         Dim str As String
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim dr As System.Data.OleDb.OleDbDataReader
 
-        record = New bi.RecordData()
+        record = New bi.AppSettings()
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
@@ -286,14 +286,14 @@ Friend Class OleDbRecordAccess
             cmd.Parameters.AddRange(params)
         End If
 
-        params(0).Value = CType(data, bi.RecordData).gwe
-        params(1).Value = CType(data, bi.RecordData).gwf
-        params(2).Value = CType(data, bi.RecordData).gwg
-        params(3).Value = CType(data, bi.RecordData).gwh
-        params(4).Value = CType(data, bi.RecordData).gwi
-        params(5).Value = CType(data, bi.RecordData).gwj
-        params(6).Value = CType(data, bi.RecordData).gwk
-        params(7).Value = CType(data, bi.RecordData).gwl
+        params(0).Value = CType(data, bi.AppSettings).gwe
+        params(1).Value = CType(data, bi.AppSettings).gwf
+        params(2).Value = CType(data, bi.AppSettings).gwg
+        params(3).Value = CType(data, bi.AppSettings).gwh
+        params(4).Value = CType(data, bi.AppSettings).gwi
+        params(5).Value = CType(data, bi.AppSettings).gwj
+        params(6).Value = CType(data, bi.AppSettings).gwk
+        params(7).Value = CType(data, bi.AppSettings).gwl
 
         If cmd.ExecuteNonQuery() > 0 Then
             Return True
@@ -309,7 +309,7 @@ Friend Class OleDbRecordAccess
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
 
-        str = ResourceStrings.agff(26584) & CStr(CType(data, bi.RecordData).gwf) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(26584) & CStr(CType(data, bi.AppSettings).gwf) & ResourceStrings.agff(7972)
 
         params = New System.Data.OleDb.OleDbParameter() { _
             New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(26490), System.Data.OleDb.OleDbType.VarChar), _
@@ -329,14 +329,14 @@ Friend Class OleDbRecordAccess
             cmd.Parameters.AddRange(params)
         End If
 
-        params(0).Value = CType(data, bi.RecordData).gwe
-        params(1).Value = CType(data, bi.RecordData).gwf
-        params(2).Value = CType(data, bi.RecordData).gwg
-        params(3).Value = CType(data, bi.RecordData).gwh
-        params(4).Value = CType(data, bi.RecordData).gwi
-        params(5).Value = CType(data, bi.RecordData).gwj
-        params(6).Value = CType(data, bi.RecordData).gwk
-        params(7).Value = CType(data, bi.RecordData).gwl
+        params(0).Value = CType(data, bi.AppSettings).gwe
+        params(1).Value = CType(data, bi.AppSettings).gwf
+        params(2).Value = CType(data, bi.AppSettings).gwg
+        params(3).Value = CType(data, bi.AppSettings).gwh
+        params(4).Value = CType(data, bi.AppSettings).gwi
+        params(5).Value = CType(data, bi.AppSettings).gwj
+        params(6).Value = CType(data, bi.AppSettings).gwk
+        params(7).Value = CType(data, bi.AppSettings).gwl
 
         If cmd.ExecuteNonQuery() > 0 Then
             Return True

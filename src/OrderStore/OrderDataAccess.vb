@@ -314,15 +314,15 @@ Friend Class OrderDataAccess
             ' TertiaryKeys(count) must equal one of the five type names. Otherwise the slot stays
             ' Nothing and the value assignment below fails.
             If Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15278) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.DateTime)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.DateTime)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(14048) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.VarString)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.VarString)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15286) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.Int32)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.Int32)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15296) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.Decimal)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15306) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
             End If
         Next
 
@@ -378,15 +378,15 @@ Friend Class OrderDataAccess
         pra = New MySql.Data.MySqlClient.MySqlParameter(lastIndex - 1) {}
         For count As Integer = 1 To lastIndex
             If Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15278) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.DateTime)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.DateTime)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(14048) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.VarString)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.VarString)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15286) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.Int32)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.Int32)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15296) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.Decimal)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.Decimal)
             ElseIf Orders.OrderRecord.TertiaryKeys(count) = Localization.ResourceStrings.GetString(15306) Then
-                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & Orders.OrderRecord.PrimaryKeys(count), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
+                pra(count - 1) = New MySql.Data.MySqlClient.MySqlParameter(Localization.ResourceStrings.GetString(15206) & CStr(Orders.OrderRecord.PrimaryKeys(count)), MySql.Data.MySqlClient.MySqlDbType.MediumBlob)
             End If
         Next
 

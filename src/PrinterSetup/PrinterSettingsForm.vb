@@ -46,12 +46,12 @@ Friend Class PrinterSettingsForm
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub CrystalButton1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton1.MouseClick
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7692), MyTextBox1.Text)
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7704), MyTextBox2.Text)
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7726), MyTextBox3.Text)
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7756), MyTextBox4.Text)
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7770), MyTextBox5.Text)
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(7678), GetString(7786), MyComboBox1.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7692), MyTextBox1.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7704), MyTextBox2.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7726), MyTextBox3.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7756), MyTextBox4.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7770), MyTextBox5.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(7678), GetString(7786), MyComboBox1.Text)
 
         ' Reloads so the in-memory values match what was just written.
         AppCore.Settings2.LoadSettings()
@@ -63,7 +63,7 @@ Friend Class PrinterSettingsForm
     Private Sub MyTextBox6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyTextBox6.TextChanged
         ' Runs on every keystroke, so each edit is saved at once. The file gets the untrimmed
         ' text, while the in-memory path is trimmed.
-        Interop.IniFileApi.WritePrivateProfileString(Application.StartupPath & GetString(3934), GetString(3960), GetString(7658), MyTextBox6.Text)
+        Interop.IniFileApi.WriteValue(Application.StartupPath & GetString(3934), GetString(3960), GetString(7658), MyTextBox6.Text)
         AppCore.Settings2.ConfigPath = MyTextBox6.Text.Trim
         ' An empty or blank path leaves the status bar showing its previous text.
         If MyTextBox6.Text.Trim <> "" Then

@@ -123,11 +123,10 @@ Namespace Registration
             If params IsNot Nothing Then
                 cmd.Parameters.AddRange(params)
             End If
-            params(0).Value = DirectCast(record, au.RegistrationRecord).XuHao
-            params(1).Value = DirectCast(record, au.RegistrationRecord).TianJiaRiQi
-            params(2).Value = DirectCast(record, au.RegistrationRecord).ShouJiHao
-            params(3).Value = DirectCast(record, au.RegistrationRecord).YanZhengMa
-            params(4).Value = DirectCast(record, au.RegistrationRecord).ShiBieMa
+            params(0).Value = DirectCast(record, au.RegistrationRecord).TianJiaRiQi
+            params(1).Value = DirectCast(record, au.RegistrationRecord).ShouJiHao
+            params(2).Value = DirectCast(record, au.RegistrationRecord).YanZhengMa
+            params(3).Value = DirectCast(record, au.RegistrationRecord).ShiBieMa
             ' True when at least one row was affected.
             If cmd.ExecuteNonQuery > 0 Then
                 Return True
@@ -148,11 +147,10 @@ Namespace Registration
             If params IsNot Nothing Then
                 cmd.Parameters.AddRange(params)
             End If
-            params(0).Value = DirectCast(record, au.RegistrationRecord).XuHao
-            params(1).Value = DirectCast(record, au.RegistrationRecord).TianJiaRiQi
-            params(2).Value = DirectCast(record, au.RegistrationRecord).ShouJiHao
-            params(3).Value = DirectCast(record, au.RegistrationRecord).YanZhengMa
-            params(4).Value = DirectCast(record, au.RegistrationRecord).ShiBieMa
+            params(0).Value = DirectCast(record, au.RegistrationRecord).TianJiaRiQi
+            params(1).Value = DirectCast(record, au.RegistrationRecord).ShouJiHao
+            params(2).Value = DirectCast(record, au.RegistrationRecord).YanZhengMa
+            params(3).Value = DirectCast(record, au.RegistrationRecord).ShiBieMa
             If cmd.ExecuteNonQuery > 0 Then
                 Return True
             Else

@@ -152,11 +152,11 @@ Namespace ReportData
         ' Values are read by column ordinal from select *, so this mapping depends on the physical
         ' column order of charge.
         p11printable.Ticks = Rapplies.GetValue(0)
-        p11printable.RecordDate = Rapplies.GetValue(1)
+        p11printable.CreatedAt = Rapplies.GetValue(1)
         p11printable.Title = Rapplies.GetValue(2)
         p11printable.Description = Rapplies.GetValue(3)
         p11printable.Prefix = Rapplies.GetValue(4)
-        p11printable.Subtitle = Rapplies.GetValue(5)
+        p11printable.Reference = Rapplies.GetValue(5)
         p11printable.Category = Rapplies.GetValue(6)
         p11printable.Owner = Rapplies.GetValue(7)
         p11printable.Label = Rapplies.GetValue(8)
@@ -174,7 +174,7 @@ Namespace ReportData
         p11printable.Zeta = Rapplies.GetValue(20)
         p11printable.Eta = Rapplies.GetValue(21)
         p11printable.Source = Rapplies.GetValue(22)
-        p11printable.Extra = Rapplies.GetValue(23)
+        p11printable.Status = Rapplies.GetValue(23)
         Rapplies.Close()
         Return p11printable
       End If
@@ -198,26 +198,26 @@ Namespace ReportData
       ' objects.
       paras(0).Value = CType(record, App.Reporting.ReportHeader).Timestamp
       paras(1).Value = CType(record, App.Reporting.ReportHeader).Label
-      paras(2).Value = CType(record, App.Reporting.ReportHeader).Description
-      paras(3).Value = CType(record, App.Reporting.ReportHeader).Prefix
-      paras(4).Value = CType(record, App.Reporting.ReportHeader).Subtitle
-      paras(5).Value = CType(record, App.Reporting.ReportHeader).Category
-      paras(6).Value = CType(record, App.Reporting.ReportHeader).Owner
+      paras(2).Value = CType(record, App.Reporting.ReportHeader).acya
+      paras(3).Value = CType(record, App.Reporting.ReportHeader).acyb
+      paras(4).Value = CType(record, App.Reporting.ReportHeader).acyc
+      paras(5).Value = CType(record, App.Reporting.ReportHeader).acyd
+      paras(6).Value = CType(record, App.Reporting.ReportHeader).acye
       paras(7).Value = CType(record, App.Reporting.ReportHeader).Status
-      paras(8).Value = CType(record, App.Reporting.ReportHeader).Note
-      paras(9).Value = CType(record, App.Reporting.ReportHeader).Comment
+      paras(8).Value = CType(record, App.Reporting.ReportHeader).acyg
+      paras(9).Value = CType(record, App.Reporting.ReportHeader).acyh
       paras(10).Value = CType(record, App.Reporting.ReportHeader).Source
       paras(11).Value = CType(record, App.Reporting.ReportHeader).Tag
-      paras(12).Value = CType(record, App.Reporting.ReportHeader).Remark
-      paras(13).Value = CType(record, App.Reporting.ReportHeader).Alpha
-      paras(14).Value = CType(record, App.Reporting.ReportHeader).Beta
-      paras(15).Value = CType(record, App.Reporting.ReportHeader).Gamma
-      paras(16).Value = CType(record, App.Reporting.ReportHeader).Delta
-      paras(17).Value = CType(record, App.Reporting.ReportHeader).Marker
+      paras(12).Value = CType(record, App.Reporting.ReportHeader).acyk
+      paras(13).Value = CType(record, App.Reporting.ReportHeader).acyl
+      paras(14).Value = CType(record, App.Reporting.ReportHeader).acym
+      paras(15).Value = CType(record, App.Reporting.ReportHeader).acyn
+      paras(16).Value = CType(record, App.Reporting.ReportHeader).acyo
+      paras(17).Value = CType(record, App.Reporting.ReportHeader).acyp
       paras(18).Value = CType(record, App.Reporting.ReportHeader).Ratio
-      paras(19).Value = CType(record, App.Reporting.ReportHeader).Epsilon
-      paras(20).Value = CType(record, App.Reporting.ReportHeader).Zeta
-      paras(21).Value = CType(record, App.Reporting.ReportHeader).Extra
+      paras(19).Value = CType(record, App.Reporting.ReportHeader).acyr
+      paras(20).Value = CType(record, App.Reporting.ReportHeader).acys
+      paras(21).Value = CType(record, App.Reporting.ReportHeader).acyt
       paras(22).Value = CType(record, App.Reporting.ReportHeader).Banner
       ' Reports whether at least one row was inserted. A failing insert throws rather than
       ' returning False.
@@ -238,11 +238,11 @@ Namespace ReportData
       If Not paras Is Nothing Then
         Cupdate.Parameters.AddRange(paras)
       End If
-      paras(0).Value = CType(record, Timestamps.TimestampRecord).RecordDate
+      paras(0).Value = CType(record, Timestamps.TimestampRecord).CreatedAt
       paras(1).Value = CType(record, Timestamps.TimestampRecord).Title
       paras(2).Value = CType(record, Timestamps.TimestampRecord).Description
       paras(3).Value = CType(record, Timestamps.TimestampRecord).Prefix
-      paras(4).Value = CType(record, Timestamps.TimestampRecord).Subtitle
+      paras(4).Value = CType(record, Timestamps.TimestampRecord).Reference
       paras(5).Value = CType(record, Timestamps.TimestampRecord).Category
       paras(6).Value = CType(record, Timestamps.TimestampRecord).Owner
       paras(7).Value = CType(record, Timestamps.TimestampRecord).Label
@@ -260,7 +260,7 @@ Namespace ReportData
       paras(19).Value = CType(record, Timestamps.TimestampRecord).Zeta
       paras(20).Value = CType(record, Timestamps.TimestampRecord).Eta
       paras(21).Value = CType(record, Timestamps.TimestampRecord).Source
-      paras(22).Value = CType(record, Timestamps.TimestampRecord).Extra
+      paras(22).Value = CType(record, Timestamps.TimestampRecord).Status
       ' Zero matched rows returns False. If several rows share the bill number, all of them are
       ' overwritten.
       If Cupdate.ExecuteNonQuery > 0 Then

@@ -75,13 +75,13 @@ Namespace ReportData2
                 ' assignments. A DBNull in any of them makes the conversion throw.
                 record.ElapsedTicks = CLng(reader.GetValue(0))
                 record.Label = CStr(reader.GetValue(1))
-                record.EntryDate = CDate(reader.GetValue(2))
+                record.Timestamp = CDate(reader.GetValue(2))
                 record.Note = CStr(reader.GetValue(3))
                 record.Amount = CDbl(reader.GetValue(4))
                 record.Offset = CDbl(reader.GetValue(5))
                 record.Scale = CDbl(reader.GetValue(6))
-                record.Discount = CDbl(reader.GetValue(7))
-                record.Total = CDbl(reader.GetValue(8))
+                record.Total = CDbl(reader.GetValue(7))
+                record.Balance = CDbl(reader.GetValue(8))
                 record.Remark = CStr(reader.GetValue(9))
                 reader.Close()
                 Return record
@@ -103,13 +103,13 @@ Namespace ReportData2
             End If
             Dim record As SessionRecord = DirectCast(item, SessionRecord)
             params(0).Value = record.Label
-            params(1).Value = record.EntryDate
+            params(1).Value = record.Timestamp
             params(2).Value = record.Note
             params(3).Value = record.Amount
             params(4).Value = record.Offset
             params(5).Value = record.Scale
-            params(6).Value = record.Discount
-            params(7).Value = record.Total
+            params(6).Value = record.Total
+            params(7).Value = record.Balance
             params(8).Value = record.Remark
             ' Returns True only if at least one row was affected.
             If cmd.ExecuteNonQuery() > 0 Then
@@ -135,13 +135,13 @@ Namespace ReportData2
                 cmd.Parameters.AddRange(params)
             End If
             params(0).Value = record.Label
-            params(1).Value = record.EntryDate
+            params(1).Value = record.Timestamp
             params(2).Value = record.Note
             params(3).Value = record.Amount
             params(4).Value = record.Offset
             params(5).Value = record.Scale
-            params(6).Value = record.Discount
-            params(7).Value = record.Total
+            params(6).Value = record.Total
+            params(7).Value = record.Balance
             params(8).Value = record.Remark
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
@@ -173,13 +173,13 @@ Namespace ReportData2
             If found Then
                 record.ElapsedTicks = CLng(reader.GetValue(0))
                 record.Label = CStr(reader.GetValue(1))
-                record.EntryDate = CDate(reader.GetValue(2))
+                record.Timestamp = CDate(reader.GetValue(2))
                 record.Note = CStr(reader.GetValue(3))
                 record.Amount = CDbl(reader.GetValue(4))
                 record.Offset = CDbl(reader.GetValue(5))
                 record.Scale = CDbl(reader.GetValue(6))
-                record.Discount = CDbl(reader.GetValue(7))
-                record.Total = CDbl(reader.GetValue(8))
+                record.Total = CDbl(reader.GetValue(7))
+                record.Balance = CDbl(reader.GetValue(8))
                 record.Remark = CStr(reader.GetValue(9))
                 reader.Close()
                 Return record

@@ -54,15 +54,15 @@ Partial Friend Class DataAccess12
             ' Columns are read by position 0 to 9, so the select in the resource string must
             ' return them in this order. A DBNull in any of them makes its conversion throw.
             record.BaseTicks = CLng(dr.GetValue(0))
-            record.EntryDate = CDate(dr.GetValue(1))
-            record.Code = CStr(dr.GetValue(2))
-            record.Description = CStr(dr.GetValue(3))
+            record.CurrentDate = CDate(dr.GetValue(1))
+            record.FirstText = CStr(dr.GetValue(2))
+            record.SecondText = CStr(dr.GetValue(3))
             record.Amount = CDbl(dr.GetValue(4))
             record.Weight = CDbl(dr.GetValue(5))
-            record.Category = CStr(dr.GetValue(6))
+            record.Label = CStr(dr.GetValue(6))
             record.StartedAt = CDate(dr.GetValue(7))
             record.Prefix = CStr(dr.GetValue(8))
-            record.Notes = CStr(dr.GetValue(9))
+            record.Suffix = CStr(dr.GetValue(9))
             dr.Close()
             result = record
         Else
@@ -95,15 +95,15 @@ Partial Friend Class DataAccess12
             cmd.Parameters.AddRange(parameters)
         End If
         Dim record As TimestampCache = CType(item, TimestampCache)
-        parameters(0).Value = record.EntryDate
-        parameters(1).Value = record.Code
-        parameters(2).Value = record.Description
+        parameters(0).Value = record.CurrentDate
+        parameters(1).Value = record.FirstText
+        parameters(2).Value = record.SecondText
         parameters(3).Value = record.Amount
         parameters(4).Value = record.Weight
-        parameters(5).Value = record.Category
+        parameters(5).Value = record.Label
         parameters(6).Value = record.StartedAt
         parameters(7).Value = record.Prefix
-        parameters(8).Value = record.Notes
+        parameters(8).Value = record.Suffix
         ' True only when at least one row was written.
         If cmd.ExecuteNonQuery() > 0 Then
             Return True
@@ -134,15 +134,15 @@ Partial Friend Class DataAccess12
             cmd.Parameters.AddRange(parameters)
         End If
         Dim record As TimestampCache = CType(item, TimestampCache)
-        parameters(0).Value = record.EntryDate
-        parameters(1).Value = record.Code
-        parameters(2).Value = record.Description
+        parameters(0).Value = record.CurrentDate
+        parameters(1).Value = record.FirstText
+        parameters(2).Value = record.SecondText
         parameters(3).Value = record.Amount
         parameters(4).Value = record.Weight
-        parameters(5).Value = record.Category
+        parameters(5).Value = record.Label
         parameters(6).Value = record.StartedAt
         parameters(7).Value = record.Prefix
-        parameters(8).Value = record.Notes
+        parameters(8).Value = record.Suffix
         If cmd.ExecuteNonQuery() > 0 Then
             Return True
         End If
@@ -165,9 +165,9 @@ Partial Friend Class DataAccess12
         Dim record As SessionRecord = CType(item, SessionRecord)
         ' The first value is a fixed resource string, not taken from the record.
         parameters(0).Value = ResourceStrings.GetString(20648)
-        parameters(1).Value = record.StartedAt
+        parameters(1).Value = record.Timestamp
         parameters(2).Value = record.Label
-        parameters(3).Value = record.Notes
+        parameters(3).Value = record.Remark
         If cmd.ExecuteNonQuery() > 0 Then
             Return True
         End If

@@ -197,8 +197,8 @@ Friend Class QuickLoginForm
                 ShowTip("手机号码不能为空")
                 Return
             End If
-            userNameText = Settings2.ReplaceTextInFile(Settings2.ExtractValue(Settings2.ReadRegistryStringC(), ""))
-            passwordText = Settings2.ReplaceTextInFile(Settings2.ExtractValue(Settings2.ReadRegistryStringD(), ""))
+            userNameText = Settings2.ReplaceTextInFile(Settings2.DecryptValue(Settings2.ReadRegistryStringC(), ""))
+            passwordText = Settings2.ReplaceTextInFile(Settings2.DecryptValue(Settings2.ReadRegistryStringD(), ""))
             ' If either stored credential is empty, the password dialog opens instead of a login
             ' attempt.
             If userNameText.Trim() <> "" And passwordText.Trim() <> "" Then
@@ -317,7 +317,7 @@ Friend Class QuickLoginForm
         ' Slot01 always ends up in encoded form. The hardware id is encoded here, and the registry
         ' fallback stores the encoded value and reads it back.
         If Settings2.Slot01 <> "" Then
-            Settings2.Slot01 = Settings2.EncodeWithKey(Settings2.Slot01, Settings2.Slot01)
+            Settings2.Slot01 = Settings2.dtn(Settings2.Slot01, Settings2.Slot01)
         Else
             Settings2.Slot01 = Settings2.ReadRegistryStringE()
             If Settings2.Slot01.Trim() = "" Then
@@ -326,7 +326,7 @@ Friend Class QuickLoginForm
                 ' to 999999998, always 9 digits.
                 Dim number As Integer = rnd.Next(100000000, 999999999)
                 Settings2.Slot01 = number.ToString()
-                Settings2.WriteRegistryValueE(Settings2.EncodeWithKey(Settings2.Slot01, Settings2.Slot01))
+                Settings2.WriteRegistryValueE(Settings2.dtn(Settings2.Slot01, Settings2.Slot01))
                 Settings2.Slot01 = Settings2.ReadRegistryStringE()
                 ' If the value cannot be read back from the registry, no machine id is available
                 ' and the process ends.
@@ -406,7 +406,7 @@ Friend Class QuickLoginForm
     ''' </summary>
     Private Sub BackgroundWorker2_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Settings2.Slot14.BuildPath(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
-        Dim conn As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.Server)
+        Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
         conn._mySqlSession.ApplyInfo(Settings2.Slot14)
         Dim opened As Boolean = conn.TryOpen()
         If opened Then
@@ -420,13 +420,13 @@ Friend Class QuickLoginForm
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         If loginDbConnected Then
-            Dim conn As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.Server)
+            Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
             conn._mySqlSession.ApplyInfo(Settings2.Slot14)
             If conn.TryOpen() Then
                 ' The name and password are each encoded with themselves as key. The account
                 ' lookup and the password comparison below both use these encoded forms.
-                Settings2.Slot04 = Settings2.EncodeWithKey(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(userNameText.Trim()))
-                Settings2.Slot05 = Settings2.EncodeWithKey(Settings2.ReplaceTextInFile(passwordText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
+                Settings2.Slot04 = Settings2.dtn(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(userNameText.Trim()))
+                Settings2.Slot05 = Settings2.dtn(Settings2.ReplaceTextInFile(passwordText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
                 Settings2.Slot07 = aj.Encoder.EncodeText(Settings2.ReplaceTextInFile(userNameText.Trim())).Replace("", "")
                 Settings2.Slot03 = Settings2.ReplaceTextInFile(userNameText.Trim())
                 Dim account As New UserAccounts.AccountInfo()

@@ -26,7 +26,7 @@ Friend Class LicenseForm
                 Timer2.Enabled = True
                 Me.CommandLink2.Enabled = False
                 submitCountdown = 5
-                Dim connector As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.MySql)
+                Dim connector As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
                 connector._mySqlSession.ApplyInfo(AppCore.Settings2.Slot13)
                 If connector.TryOpen() Then
                     If Registration.RecordGateway.CheckDuplicate(accountKey, ComputeMd5Hex(Me.MyTextBox2.Text.Trim()), AppCore.Settings2.Slot01, connector.GetMySqlConnection()) Then
@@ -69,7 +69,7 @@ Friend Class LicenseForm
 
     Private Sub CommandLink1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CommandLink1.Click
         If Me.validator1.Validate() Then
-            Dim connector As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.MySql)
+            Dim connector As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
             connector._mySqlSession.ApplyInfo(AppCore.Settings2.Slot13)
             If connector.TryOpen() Then
                 Timer1.Enabled = True

@@ -122,7 +122,7 @@ Partial Class ReportContext
             ' The captcha check ignores case and surrounding spaces. It runs only after the
             ' validator passes, and before the database is opened.
             If yanzhengm.ToLower = MyTextBox5.Text.Trim.ToLower Then
-                Dim conn As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.MySql)
+                Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
                 conn._mySqlSession.ApplyInfo(AppCore.Settings2.Slot13)
                 If conn.TryOpen() Then
                     Dim count As Long = 0
@@ -187,7 +187,7 @@ Partial Class ReportContext
             Dim result As String
 
 
-            Dim encodedName As String = aj.Encoder.ecl(MyTextBox1.Text)
+            Dim encodedName As String = aj.Encoder.EncodeText(MyTextBox1.Text)
             encodedName = encodedName.Replace(ho.ResourceStrings.agff(13752), "")
             ' The service gets eight "@"-joined fields in this fixed order.
             result = Servicephp.BSService.Module1.ws.add(MyTextBox1.Text & "@" & encodedName & "@" & AppCore.Settings2.dtn(MyTextBox1.Text, MyTextBox1.Text) & "@" & tel & "@" & MyTextBox3.Text.Trim & "@" & AppCore.Settings2.dtn(MyTextBox3.Text, MyTextBox3.Text) & "@" & AppCore.Settings2.Slot01 & "@" & AppCore.Settings2.dtn(MyTextBox1.Text, ho.ResourceStrings.agff(13504)), ho.ResourceStrings.agff(20524))

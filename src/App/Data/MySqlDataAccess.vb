@@ -104,7 +104,8 @@ Namespace App.Data
                        New MySqlParameter("?@CaoZuoYuanH", MySqlDbType.VarChar),
                        New MySqlParameter("?@BuMenH", MySqlDbType.VarChar),
                        New MySqlParameter("?@chrDaHuoH", MySqlDbType.VarChar),
-                       New MySqlParameter("?@chrGanKuanJinE", MySqlDbType.VarChar)
+                       New MySqlParameter("?@chrGanKuanJinE", MySqlDbType.VarChar),
+                       New MySqlParameter("?9", MySqlDbType.VarChar)
                    }
             Dim conn As MySqlConnection = Settings2.Slot11.GetMySqlConnection()
             Dim cmd As MySqlCommand = New MySqlCommand(sql, conn)
@@ -142,7 +143,6 @@ Namespace App.Data
             parameters(2).Value = DirectCast(record, LicenseInfo).DianNaoShiBieMa
             parameters(3).Value = DirectCast(record, LicenseInfo).DianNaoRiQi
             parameters(4).Value = DirectCast(record, LicenseInfo).AppId
-            parameters(5).Value = DirectCast(record, LicenseInfo).AppDate
 
             UpdateRecord = cmd.ExecuteNonQuery > 0
         End Function
@@ -258,15 +258,15 @@ Namespace App.Data
                 ' Every KeyTableC tag must match one of these five branches. Otherwise that slot
                 ' stays Nothing.
                 If LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15278) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.DateTime)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.DateTime)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(14048) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.VarChar)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.VarChar)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15286) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.Int32)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.Int32)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15296) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.Decimal)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.Decimal)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15306) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.MediumBlob)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.MediumBlob)
                 End If
             Next
 
@@ -304,15 +304,15 @@ Namespace App.Data
             Dim parameters As MySqlParameter() = New MySqlParameter(colums - 1) {}
             For i As Integer = 1 To colums
                 If LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15278) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.DateTime)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.DateTime)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(14048) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.VarChar)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.VarChar)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15286) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.Int32)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.Int32)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15296) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.Decimal)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.Decimal)
                 ElseIf LicenseInfo.KeyTableC(i) = ResourceStrings.GetString(15306) Then
-                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & LicenseInfo.KeyTableA(i), MySqlDbType.MediumBlob)
+                    parameters(i - 1) = New MySqlParameter(ResourceStrings.GetString(15206) & CStr(LicenseInfo.KeyTableA(i)), MySqlDbType.MediumBlob)
                 End If
             Next
 

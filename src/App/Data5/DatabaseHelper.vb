@@ -144,8 +144,8 @@ Partial Friend Class DatabaseHelper
     End Function
 
 
-    Public Shared Function LoadEntity(ByVal key As Object) As bv.SessionState
-        Dim state As New bv.SessionState, db As OleDb.OleDbConnection = AppCore.Settings2.Slot12.GetOleDbConnection()
+    Public Shared Function LoadEntity(ByVal key As Object) As App.Session.SessionState
+        Dim state As New App.Session.SessionState, db As OleDb.OleDbConnection = AppCore.Settings2.Slot12.GetOleDbConnection()
 
 
         Dim sqlstr As String
@@ -198,7 +198,7 @@ Partial Friend Class DatabaseHelper
         If returnvalue Then cmd.Parameters.AddRange(param)
 
 
-        param(0).Value = DirectCast(entity, bv.SessionState).Label
+        param(0).Value = DirectCast(entity, App.Session.SessionState).Label
 
 
         If cmd.ExecuteNonQuery() > 0 Then
@@ -239,7 +239,7 @@ Partial Friend Class DatabaseHelper
         If returnvalue Then cmd.Parameters.AddRange(param)
 
 
-        param(0).Value = DirectCast(entity, bv.SessionState).Label
+        param(0).Value = DirectCast(entity, App.Session.SessionState).Label
 
 
         If cmd.ExecuteNonQuery() > 0 Then Return True

@@ -125,16 +125,16 @@ Namespace App.Data7
         ''' Never returns Nothing. When no row matches, it returns a new Session with default field
         ''' values.
         ''' </summary>
-        Public Shared Function ReadRecord(ByVal key As Object) As Session
-            Dim result As Session
-            Dim session As Session
+        Public Shared Function ReadRecord(ByVal key As Object) As Global.Sessions.Session
+            Dim result As Global.Sessions.Session
+            Dim session As Global.Sessions.Session
             Dim connection As OleDb.OleDbConnection
             Dim commandText As String
             Dim command As OleDb.OleDbCommand
             Dim reader As OleDb.OleDbDataReader
             Dim found As Boolean
 
-            session = New Session()
+            session = New Global.Sessions.Session()
             connection = CType(CType(Settings2.Slot12, DatabaseConnector).GetOleDbConnection(), OleDb.OleDbConnection)
             commandText = ResourceStrings.GetString(70296) & Replace(CStr(key), "'", "''") & ResourceStrings.GetString(7972)
             command = New OleDb.OleDbCommand(commandText, connection)
@@ -173,7 +173,7 @@ Namespace App.Data7
             Dim connection As OleDb.OleDbConnection
             Dim command As OleDb.OleDbCommand
             Dim hasParameters As Boolean
-            Dim session As Session = CType(record, Session)
+            Dim session As Global.Sessions.Session = CType(record, Global.Sessions.Session)
 
             commandText = ResourceStrings.GetString(70444)
 
@@ -230,7 +230,7 @@ Namespace App.Data7
             Dim connection As OleDb.OleDbConnection
             Dim command As OleDb.OleDbCommand
             Dim hasParameters As Boolean
-            Dim session As Session = CType(record, Session)
+            Dim session As Global.Sessions.Session = CType(record, Global.Sessions.Session)
 
             commandText = ResourceStrings.GetString(70674) & Replace(CStr(session.Prefix), "'", "''") & ResourceStrings.GetString(7972)
 

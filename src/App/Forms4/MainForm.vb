@@ -61,7 +61,7 @@ Namespace App.Forms4
         ''' The connector is built in Server mode when the form is constructed; Load and the
         ''' background sync both use this one instance.
         ''' </summary>
-        Private _dbConnection As Object = New Global.DataAccess9.DatabaseConnector(Global.DataConfig.ConnectionSettings.ConnectionMode.Server)
+        Private _dbConnection As Object = New Global.DataAccess9.DatabaseConnector(Global.DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
 
         Friend WithEvents _menuStrip As System.Windows.Forms.MenuStrip
         Friend WithEvents _toolStrip As System.Windows.Forms.ToolStrip

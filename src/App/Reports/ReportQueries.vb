@@ -45,19 +45,19 @@ Namespace App.Reports
 
             If reader.Read() Then
                 Try
-                    result.Quantity = CDbl(reader.GetValue(0))
+                    result.数量 = CDbl(reader.GetValue(0))
                 Catch ex As Exception
 
                 End Try
 
                 Try
-                    result.Price = CDbl(reader.GetValue(1))
+                    result.配货数量 = CDbl(reader.GetValue(1))
                 Catch ex As Exception
 
                 End Try
 
                 Try
-                    result.Amount = CDbl(reader.GetValue(2))
+                    result.金额 = CDbl(reader.GetValue(2))
                 Catch ex As Exception
 
                 End Try
@@ -112,17 +112,17 @@ Namespace App.Reports
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
 
             If reader.Read() Then
-                result.RecordId = CLng(reader.GetValue(0))
-                result.RecordDate = CDate(reader.GetValue(1))
-                result.ItemName = CStr(reader.GetValue(2))
-                result.ItemCode = CStr(reader.GetValue(3))
+                result.编号 = CLng(reader.GetValue(0))
+                result.开单日期 = CDate(reader.GetValue(1))
+                result.供应商 = CStr(reader.GetValue(2))
+                result.单据编号 = CStr(reader.GetValue(3))
                 result.Note = CStr(reader.GetValue(4))
-                result.Quantity = CDbl(reader.GetValue(5))
-                result.Price = CDbl(reader.GetValue(6))
-                result.Amount = CDbl(reader.GetValue(7))
-                result.Handler = CStr(reader.GetValue(8))
-                result.Status = CStr(reader.GetValue(9))
-                result.Remark = CStr(reader.GetValue(10))
+                result.数量 = CDbl(reader.GetValue(5))
+                result.配货数量 = CDbl(reader.GetValue(6))
+                result.金额 = CDbl(reader.GetValue(7))
+                result.区域 = CStr(reader.GetValue(8))
+                result.款号 = CStr(reader.GetValue(9))
+                result.配货方式 = CStr(reader.GetValue(10))
                 reader.Close()
                 Return result
             Else
@@ -151,16 +151,16 @@ Namespace App.Reports
                 cmd.Parameters.AddRange(parameters)
             End If
 
-            parameters(0).Value = DirectCast(record, TimingState).RecordDate
-            parameters(1).Value = DirectCast(record, TimingState).ItemName
-            parameters(2).Value = DirectCast(record, TimingState).ItemCode
+            parameters(0).Value = DirectCast(record, TimingState).开单日期
+            parameters(1).Value = DirectCast(record, TimingState).供应商
+            parameters(2).Value = DirectCast(record, TimingState).单据编号
             parameters(3).Value = DirectCast(record, TimingState).Note
-            parameters(4).Value = DirectCast(record, TimingState).Quantity
-            parameters(5).Value = DirectCast(record, TimingState).Price
-            parameters(6).Value = DirectCast(record, TimingState).Amount
-            parameters(7).Value = DirectCast(record, TimingState).Handler
-            parameters(8).Value = DirectCast(record, TimingState).Status
-            parameters(9).Value = DirectCast(record, TimingState).Remark
+            parameters(4).Value = DirectCast(record, TimingState).数量
+            parameters(5).Value = DirectCast(record, TimingState).配货数量
+            parameters(6).Value = DirectCast(record, TimingState).金额
+            parameters(7).Value = DirectCast(record, TimingState).区域
+            parameters(8).Value = DirectCast(record, TimingState).款号
+            parameters(9).Value = DirectCast(record, TimingState).配货方式
 
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
@@ -171,7 +171,7 @@ Namespace App.Reports
 
         '修改记录
         Public Shared Function UpdateRecord(ByVal record As Object) As Boolean
-            Dim sql As String = Localization.ResourceStrings.GetString(77250) & DirectCast(record, TimingState).ItemName & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(77250) & DirectCast(record, TimingState).供应商 & Localization.ResourceStrings.GetString(7972)
             Dim parameters As OleDbParameter() = New OleDbParameter() {New OleDbParameter(Localization.ResourceStrings.GetString(73650), OleDbType.DBTimeStamp),
                                                                         New OleDbParameter(Localization.ResourceStrings.GetString(42282), OleDbType.VarChar),
                                                                         New OleDbParameter(Localization.ResourceStrings.GetString(73664), OleDbType.VarChar),
@@ -189,16 +189,16 @@ Namespace App.Reports
                 cmd.Parameters.AddRange(parameters)
             End If
 
-            parameters(0).Value = DirectCast(record, TimingState).RecordDate
-            parameters(1).Value = DirectCast(record, TimingState).ItemName
-            parameters(2).Value = DirectCast(record, TimingState).ItemCode
+            parameters(0).Value = DirectCast(record, TimingState).开单日期
+            parameters(1).Value = DirectCast(record, TimingState).供应商
+            parameters(2).Value = DirectCast(record, TimingState).单据编号
             parameters(3).Value = DirectCast(record, TimingState).Note
-            parameters(4).Value = DirectCast(record, TimingState).Quantity
-            parameters(5).Value = DirectCast(record, TimingState).Price
-            parameters(6).Value = DirectCast(record, TimingState).Amount
-            parameters(7).Value = DirectCast(record, TimingState).Handler
-            parameters(8).Value = DirectCast(record, TimingState).Status
-            parameters(9).Value = DirectCast(record, TimingState).Remark
+            parameters(4).Value = DirectCast(record, TimingState).数量
+            parameters(5).Value = DirectCast(record, TimingState).配货数量
+            parameters(6).Value = DirectCast(record, TimingState).金额
+            parameters(7).Value = DirectCast(record, TimingState).区域
+            parameters(8).Value = DirectCast(record, TimingState).款号
+            parameters(9).Value = DirectCast(record, TimingState).配货方式
 
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True

@@ -13,7 +13,7 @@ Class SessionRecord
     Sub New()
         Id = 0
         ' Format yields a string that converts back to Date here, keeping only what RQGS includes.
-        CreatedAt = Format(Now, RQGS)
+        CreatedAt = Format(Now, AppCore.Settings2.RQGS)
         Label = ""
         Notes = ""
         Total = 0

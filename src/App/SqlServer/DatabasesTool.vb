@@ -17,7 +17,11 @@ Namespace App.SqlServer
         Dim ConnectionString As String = ""
 
 
-        Public Sub Configure(ByVal host As String, ByVal db As String, ByVal userId As String, ByVal pwd As String, ByVal connectTimeout As String)
+        ''' <summary>
+        ''' The settings come in the order the INI file and DatabaseConnector keep them: server,
+        ''' timeout, user, password, database.
+        ''' </summary>
+        Public Sub Configure(ByVal host As String, ByVal connectTimeout As String, ByVal userId As String, ByVal pwd As String, ByVal db As String)
             Me.ServerName = host
             Me.Databases = db
             Me.UID = userId
@@ -91,7 +95,7 @@ End Namespace
 
 Namespace App.MySql
     ''' <summary>
-    ''' Same contract as the SQL Server class, but the fifth setting is the port instead of a
+    ''' Same contract as the SQL Server class, but the second setting is the port instead of a
     ''' timeout.
     ''' </summary>
     Class MySqlConnectionManager
@@ -103,7 +107,7 @@ Namespace App.MySql
         Dim Port As String = ""
         Dim ConnectionString As String = ""
 
-        Public Sub Configure(ByVal host As String, ByVal db As String, ByVal userId As String, ByVal pwd As String, ByVal portNumber As String)
+        Public Sub Configure(ByVal host As String, ByVal portNumber As String, ByVal userId As String, ByVal pwd As String, ByVal db As String)
             Me.ServerName = host
             Me.Databases = db
             Me.UID = userId
@@ -116,15 +120,15 @@ Namespace App.MySql
         End Sub
 
         ''' <summary>
-        ''' Settings map as host to server, title to database, path to user, prefix to password and
-        ''' suffix to port.
+        ''' Settings map as host to server, title to port, path to user, prefix to password and
+        ''' suffix to database (SettingsLoader.BuildPath makes the suffix per user).
         ''' </summary>
         Public Sub ApplyInfo(ByVal info As Global.Configuration.SettingsLoader)
             Me.ServerName = info._host
-            Me.Databases = info._title
+            Me.Databases = info._suffix
             Me.UID = info._path
             Me.Password = info._prefix
-            Me.Port = info._suffix
+            Me.Port = info._title
             ' Keep this string identical to the one built in Configure.
             Me.ConnectionString = String.Format("server=" & Me.ServerName & ";port=" & Me.Port & ";database=" & Me.Databases & ";user id=" & Me.UID & ";" & "password=" + Me.Password)
         End Sub

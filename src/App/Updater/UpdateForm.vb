@@ -11,7 +11,7 @@ Imports Localization
 
 Namespace App.Updater
 Partial Class UpdateForm
-    Private data As DatabaseConnector = New DatabaseConnector(fu.qn.ConnectionMode.MySql)
+    Private data As DatabaseConnector = New DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
     Dim trbool As Boolean = False
     Dim trdibu As Long = 1
     Dim trflag As Boolean = False

@@ -246,11 +246,11 @@ Friend Class DatabaseHelper
         Dim na As New dd.AppState
         Dim cnn As OleDbConnection = AppCore.Settings2.Slot12.GetOleDbConnection()
         Dim qt As String = ""
-        qt = qt & "" & CType(码表, ge.OrderRecord).ylk & "" & CType(码表, ge.OrderRecord).yll &
-            "" & CType(码表, ge.OrderRecord).ylj & "" & CType(码表, ge.OrderRecord).ylm &
-            "" & CType(码表, ge.OrderRecord).yln & "" & CType(码表, ge.OrderRecord).ylo &
-            "" & CType(码表, ge.OrderRecord).ylt & "" & CType(码表, ge.OrderRecord).ylp &
-            "" & CType(码表, ge.OrderRecord).ylq & ""
+        qt = qt & "" & CType(码表, ge.OrderRecord).Suffix & "" & CType(码表, ge.OrderRecord).Header &
+            "" & CType(码表, ge.OrderRecord).Prefix & "" & CType(码表, ge.OrderRecord).Footer &
+            "" & CType(码表, ge.OrderRecord).Tag & "" & CType(码表, ge.OrderRecord).[Alias] &
+            "" & CType(码表, ge.OrderRecord).Description & "" & CType(码表, ge.OrderRecord).Message &
+            "" & CType(码表, ge.OrderRecord).Comment & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
         If red.Read Then

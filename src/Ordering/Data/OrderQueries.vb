@@ -70,15 +70,15 @@ Namespace Ordering.Data
                 Exit Function
             End If
             Try
-                record.yls = CDbl(reader.GetValue(0))
+                record.Offset = CDbl(reader.GetValue(0))
             Catch ex As Exception
             End Try
             Try
-                record.ylw = CDbl(reader.GetValue(1))
+                record.Limit = CDbl(reader.GetValue(1))
             Catch ex As Exception
             End Try
             Try
-                record.ylx = CDbl(reader.GetValue(2))
+                record.Threshold = CDbl(reader.GetValue(2))
             Catch ex As Exception
             End Try
             reader.Close()
@@ -144,28 +144,28 @@ Namespace Ordering.Data
                 ReadOrderRecord = record
                 Exit Function
             End If
-            record.yle = CLng(reader.GetValue(0))
-            record.ylf = CDate(reader.GetValue(1))
-            record.ylg = CStr(reader.GetValue(2))
-            record.ylh = CStr(reader.GetValue(3))
-            record.yli = CStr(reader.GetValue(4))
-            record.ylj = CStr(reader.GetValue(5))
-            record.ylk = CStr(reader.GetValue(6))
-            record.yll = CStr(reader.GetValue(7))
-            record.ylm = CStr(reader.GetValue(8))
-            record.yln = CStr(reader.GetValue(9))
-            record.ylo = CStr(reader.GetValue(10))
-            record.ylp = CStr(reader.GetValue(11))
-            record.ylq = CStr(reader.GetValue(12))
-            record.ylr = CDbl(reader.GetValue(13))
-            record.yls = CDbl(reader.GetValue(14))
-            record.ylt = CStr(reader.GetValue(15))
-            record.ylv = CDbl(reader.GetValue(16))
-            record.ylw = CDbl(reader.GetValue(17))
-            record.ylx = CDbl(reader.GetValue(18))
-            record.yly = CStr(reader.GetValue(19))
-            record.ylz = CStr(reader.GetValue(20))
-            record.ylu = CDbl(reader.GetValue(21))
+            record.Revision = CLng(reader.GetValue(0))
+            record.LastUpdated = CDate(reader.GetValue(1))
+            record.Title = CStr(reader.GetValue(2))
+            record.Subtitle = CStr(reader.GetValue(3))
+            record.Notes = CStr(reader.GetValue(4))
+            record.Prefix = CStr(reader.GetValue(5))
+            record.Suffix = CStr(reader.GetValue(6))
+            record.Header = CStr(reader.GetValue(7))
+            record.Footer = CStr(reader.GetValue(8))
+            record.Tag = CStr(reader.GetValue(9))
+            record.[Alias] = CStr(reader.GetValue(10))
+            record.Message = CStr(reader.GetValue(11))
+            record.Comment = CStr(reader.GetValue(12))
+            record.Scale = CDbl(reader.GetValue(13))
+            record.Offset = CDbl(reader.GetValue(14))
+            record.Description = CStr(reader.GetValue(15))
+            record.Rate = CDbl(reader.GetValue(16))
+            record.Limit = CDbl(reader.GetValue(17))
+            record.Threshold = CDbl(reader.GetValue(18))
+            record.Caption = CStr(reader.GetValue(19))
+            record.Summary = CStr(reader.GetValue(20))
+            record.Weight = CDbl(reader.GetValue(21))
             reader.Close()
             ReadOrderRecord = record
         End Function
@@ -186,27 +186,27 @@ Namespace Ordering.Data
             If hasParameters Then
                 cmd.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = record.ylf
-            parameters(1).Value = record.ylg
-            parameters(2).Value = record.ylh
-            parameters(3).Value = record.yli
-            parameters(4).Value = record.ylj
-            parameters(5).Value = record.ylk
-            parameters(6).Value = record.yll
-            parameters(7).Value = record.ylm
-            parameters(8).Value = record.yln
-            parameters(9).Value = record.ylo
-            parameters(10).Value = record.ylp
-            parameters(11).Value = record.ylq
-            parameters(12).Value = record.ylr
-            parameters(13).Value = record.yls
-            parameters(14).Value = record.ylt
-            parameters(15).Value = record.ylv
-            parameters(16).Value = record.ylw
-            parameters(17).Value = record.ylx
-            parameters(18).Value = record.yly
-            parameters(19).Value = record.ylz
-            parameters(20).Value = record.ylu
+            parameters(0).Value = record.LastUpdated
+            parameters(1).Value = record.Title
+            parameters(2).Value = record.Subtitle
+            parameters(3).Value = record.Notes
+            parameters(4).Value = record.Prefix
+            parameters(5).Value = record.Suffix
+            parameters(6).Value = record.Header
+            parameters(7).Value = record.Footer
+            parameters(8).Value = record.Tag
+            parameters(9).Value = record.[Alias]
+            parameters(10).Value = record.Message
+            parameters(11).Value = record.Comment
+            parameters(12).Value = record.Scale
+            parameters(13).Value = record.Offset
+            parameters(14).Value = record.Description
+            parameters(15).Value = record.Rate
+            parameters(16).Value = record.Limit
+            parameters(17).Value = record.Threshold
+            parameters(18).Value = record.Caption
+            parameters(19).Value = record.Summary
+            parameters(20).Value = record.Weight
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
             Else
@@ -230,27 +230,27 @@ Namespace Ordering.Data
             If hasParameters Then
                 cmd.Parameters.AddRange(parameters)
             End If
-            parameters(0).Value = record.ylf
-            parameters(1).Value = record.ylg
-            parameters(2).Value = record.ylh
-            parameters(3).Value = record.yli
-            parameters(4).Value = record.ylj
-            parameters(5).Value = record.ylk
-            parameters(6).Value = record.yll
-            parameters(7).Value = record.ylm
-            parameters(8).Value = record.yln
-            parameters(9).Value = record.ylo
-            parameters(10).Value = record.ylp
-            parameters(11).Value = record.ylq
-            parameters(12).Value = record.ylr
-            parameters(13).Value = record.yls
-            parameters(14).Value = record.ylt
-            parameters(15).Value = record.ylv
-            parameters(16).Value = record.ylw
-            parameters(17).Value = record.ylx
-            parameters(18).Value = record.yly
-            parameters(19).Value = record.ylz
-            parameters(20).Value = record.ylu
+            parameters(0).Value = record.LastUpdated
+            parameters(1).Value = record.Title
+            parameters(2).Value = record.Subtitle
+            parameters(3).Value = record.Notes
+            parameters(4).Value = record.Prefix
+            parameters(5).Value = record.Suffix
+            parameters(6).Value = record.Header
+            parameters(7).Value = record.Footer
+            parameters(8).Value = record.Tag
+            parameters(9).Value = record.[Alias]
+            parameters(10).Value = record.Message
+            parameters(11).Value = record.Comment
+            parameters(12).Value = record.Scale
+            parameters(13).Value = record.Offset
+            parameters(14).Value = record.Description
+            parameters(15).Value = record.Rate
+            parameters(16).Value = record.Limit
+            parameters(17).Value = record.Threshold
+            parameters(18).Value = record.Caption
+            parameters(19).Value = record.Summary
+            parameters(20).Value = record.Weight
             If cmd.ExecuteNonQuery() > 0 Then
                 Return True
             Else
