@@ -57,7 +57,7 @@ Partial Class BarcodePrintForm
     Private Sub GenerateBarcodeImage()
         ' The printer comes from settings on every print. An unknown printer name makes Print
         ' throw, which the click handler catches.
-        Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = AppCore.Settings2.Values.dxi
+        Me.Print_BarCode.PrinterSettings.DefaultPageSettings.PrinterSettings.PrinterName = AppCore.Settings2.Values.PrinterName
         Me.Print_BarCode.Print()
     End Sub
     Private Sub Print_BarCode_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Print_BarCode.PrintPage

@@ -53,7 +53,7 @@ Partial Class RecordEditorForm
     End Sub
 
     Private Function HasAccess() As Boolean
-        Return al.AccessChecker.CheckAccess(Localization.ResourceStrings.GetString(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+        Return al.AccessChecker.CheckAccess(Localization.ResourceStrings.GetString(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
     End Function
 
     Private Sub ShowMessage(ByVal textKey As Integer)

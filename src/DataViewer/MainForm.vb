@@ -111,7 +111,7 @@ Friend Class MainForm
     Private Sub CrystalButton1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton1.MouseClick
         ' Refresh and both exports all check the same permission key for the current user and
         ' group.
-        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserGroup) Then
+        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             BackgroundWorker1.WorkerReportsProgress = True
             BackgroundWorker1.WorkerSupportsCancellation = True
             If Not BackgroundWorker1.IsBusy Then
@@ -211,7 +211,7 @@ Friend Class MainForm
     End Sub
 
     Private Sub CrystalButton2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton2.MouseClick
-        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserGroup) Then
+        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             ' The success dialog appears only when ExportGridToFile returns True.
             If DataExport.DataExporter.ExportGridToFile(DataGridView1, ResourceStrings.GetString(71676)) Then
                 Dim b As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(ResourceStrings.GetString(25346), ResourceStrings.GetString(4188))
@@ -223,7 +223,7 @@ Friend Class MainForm
         End If
     End Sub
     Private Sub CrystalButton3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton3.MouseClick
-        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserGroup) Then
+        If al.AccessChecker.CheckPermission(ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             If DataExport.DataExporter.ExportGridToFile(DataGridView2, ResourceStrings.GetString(71690)) Then
                 Dim b As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(ResourceStrings.GetString(25346), ResourceStrings.GetString(4188))
                 b.ShowDialog()

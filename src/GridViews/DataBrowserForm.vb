@@ -253,7 +253,7 @@ Partial Friend Class DataBrowserForm
     Private Sub CrystalButton1_MouseClick(sender As Object, e As MouseEventArgs) Handles CrystalButton1.MouseClick
         ' Refresh and both export buttons check the same permission key. Failing the check only
         ' shows a dialog.
-        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser, CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentRole) Then
+        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             Me.BackgroundWorker1.WorkerReportsProgress = True
             Me.BackgroundWorker1.WorkerSupportsCancellation = True
 
@@ -267,7 +267,7 @@ Partial Friend Class DataBrowserForm
     End Sub
 
     Private Sub CrystalButton2_MouseClick(sender As Object, e As MouseEventArgs) Handles CrystalButton2.MouseClick
-        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser, CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentRole) Then
+        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             ' The success dialog appears only when the exporter returns True.
             If DataExport.DataExporter.ExportGridToFile(DataGridView1, Localization.ResourceStrings.GetString(71728)) Then
                 Dim kkk As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(25346), Localization.ResourceStrings.GetString(4188))
@@ -280,7 +280,7 @@ Partial Friend Class DataBrowserForm
     End Sub
 
     Private Sub CrystalButton3_MouseClick(sender As Object, e As MouseEventArgs) Handles CrystalButton3.MouseClick
-        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser, CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentRole) Then
+        If al.AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             If DataExport.DataExporter.ExportGridToFile(DataGridView2, Localization.ResourceStrings.GetString(71742)) Then
                 Dim kkk As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(25346), Localization.ResourceStrings.GetString(4188))
                 kkk.ShowDialog()

@@ -140,7 +140,7 @@ Class MainForm
     ''' is inserted and added as a child of the selected node.
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).UserName, CType(Settings2.Slot09, AppSettings).UserRole) Then
+        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             Dim msg As New TitleDragForm("", "")
             msg.ShowDialog()
             Exit Sub
@@ -188,7 +188,7 @@ Class MainForm
     End Sub
 
     Private Sub ToolStripLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
-        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).UserName, CType(Settings2.Slot09, AppSettings).UserRole) Then
+        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             Dim msg As New TitleDragForm("", "")
             msg.ShowDialog()
             Exit Sub
@@ -245,7 +245,7 @@ Class MainForm
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).UserName, CType(Settings2.Slot09, AppSettings).UserRole) Then
+        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             Dim msg As New TitleDragForm("", "")
             msg.ShowDialog()
             Exit Sub
@@ -269,7 +269,7 @@ Class MainForm
     End Sub
 
     Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
-        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).UserName, CType(Settings2.Slot09, AppSettings).UserRole) Then
+        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             Dim msg As New TitleDragForm("", "")
             msg.ShowDialog()
             Exit Sub
@@ -288,7 +288,7 @@ Class MainForm
     ''' Only restores the browse toolbar. Field contents are left unchanged.
     ''' </summary>
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).UserName, CType(Settings2.Slot09, AppSettings).UserRole) Then
+        If Not AccessChecker.HasPermission("", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             Dim msg As New TitleDragForm("", "")
             msg.ShowDialog()
             Exit Sub

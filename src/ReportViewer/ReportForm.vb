@@ -141,7 +141,7 @@ Class ReportForm
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserId, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserLevel)
+        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not 有权限 Then
             Dim 提示 As New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
             提示.ShowDialog()
@@ -228,7 +228,7 @@ Class ReportForm
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserId, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserLevel)
+        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not 有权限 Then
             Dim 提示 As New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
             提示.ShowDialog()
@@ -274,7 +274,7 @@ Class ReportForm
             记录.Scale = Val(Me.MyTextBox4.Text)
             记录.PreviousBalance = Val(Me.MyTextBox1.Text)
             记录.Balance = 数据对象集.Balance + 计算重量合计() + Val(Me.MyTextBox3.Text) - Val(Me.MyTextBox4.Text)
-            记录.OperatorName = CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName
+            记录.OperatorName = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             ' SaveItem runs only after InsertRecord reports success; on failure nothing else is
             ' written and the inputs are kept.
             If hc.ReportQueries.InsertRecord(记录) Then
@@ -300,7 +300,7 @@ Class ReportForm
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserId, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserLevel)
+        Dim 有权限 As Boolean = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not 有权限 Then
             Dim 提示 As New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
             提示.ShowDialog()

@@ -24,7 +24,7 @@ Partial Friend Class MainForm
         _gridColumnCount = DataGridView1.RowTemplate.Height
         InitializeGridState()
         ' CType throws if Slot09 does not hold a bi.AppSettings.
-        ComboBox1.Text = CType(AppCore.Settings2.Slot09, bi.AppSettings).DefaultSelection
+        ComboBox1.Text = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
         LoadImportData()
         ' The flag is set only after the import data has loaded.
         _isInitialized = True

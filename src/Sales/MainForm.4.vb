@@ -107,7 +107,7 @@ Namespace Sales
             Dim found As Boolean
             Dim belowOne As Boolean
 
-            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).Permissions, DirectCast(Settings2.Slot09, AppSettings).RoleName)
+            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).gwk, DirectCast(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 deniedMessage = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowDialogResult(deniedMessage)
@@ -167,7 +167,7 @@ Namespace Sales
             Dim deniedMessage As TitleDragForm
             Dim confirmed As Boolean
 
-            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).Permissions, DirectCast(Settings2.Slot09, AppSettings).RoleName)
+            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).gwk, DirectCast(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 deniedMessage = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowDialogResult(deniedMessage)
@@ -203,7 +203,7 @@ Namespace Sales
             Dim alreadyDone As Boolean
             Dim alreadyDoneMessage As TitleDragForm
 
-            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).Permissions, DirectCast(Settings2.Slot09, AppSettings).RoleName)
+            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).gwk, DirectCast(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 deniedMessage = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowDialogResult(deniedMessage)
@@ -254,7 +254,7 @@ Namespace Sales
             Dim deniedMessage As TitleDragForm
             Dim confirmed As Boolean
 
-            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).Permissions, DirectCast(Settings2.Slot09, AppSettings).RoleName)
+            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).gwk, DirectCast(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 deniedMessage = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowDialogResult(deniedMessage)
@@ -291,7 +291,7 @@ Namespace Sales
             Dim j As Integer
             Dim header As ReportHeader
 
-            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).Permissions, DirectCast(Settings2.Slot09, AppSettings).RoleName)
+            allowed = CheckCondition(ResourceStrings.GetString(4364), DirectCast(Settings2.Slot09, AppSettings).gwk, DirectCast(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 deniedMessage = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowDialogResult(deniedMessage)
@@ -338,12 +338,12 @@ Namespace Sales
             record.RecordDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
             record.Number = GetTextBoxText(GetLineTextBox3(Me))
             record.Summary = GetTextBoxText(GetLineTextBox2(Me))
-            record.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).UserName
+            record.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
             record.TotalQuantity = totalQuantity
             ' Amounts are summed unrounded and rounded once here, with _currentRow as the second
             ' argument.
             record.TotalAmount = RoundValue(totalAmount, _currentRow)
-            record.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).UserName
+            record.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
             record.Note = GetTextBoxText(GetLineTextBox1(Me))
             record.Status = ResourceStrings.GetString(72058)
 
@@ -366,8 +366,8 @@ Namespace Sales
                 header = BuildRecord(j)
                 header.Timestamp = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
                 header.Label = GetTextBoxText(GetLineTextBox3(Me))
-                header.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).UserName
-                header.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).UserName
+                header.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
+                header.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
                 header.Remark = GetTextBoxText(GetLineTextBox1(Me))
                 IsStateActive(header)
             Next

@@ -65,10 +65,10 @@ Partial Friend Class MainForm
         state.BillDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
         state.Code = GetTextBoxText(GetLineTextBox3(Me))
         state.Remark = GetTextBoxText(GetLineTextBox2(Me))
-        state.Clerk = CType(Settings2.Slot09, AppSettings).UserName
+        state.Clerk = CType(Settings2.Slot09, AppSettings).gwf
         state.Quantity = quantity
         state.Amount = RoundValue(amount, _currentRow)
-        state.Creator = CType(Settings2.Slot09, AppSettings).UserName
+        state.Creator = CType(Settings2.Slot09, AppSettings).gwf
         state.Note = CType(_context, SessionState).Title
         state.State = ResourceStrings.GetString(81486)
         If IsHelperReady(GetTextBoxText(GetLineTextBox3(Me))) Then
@@ -85,8 +85,8 @@ Partial Friend Class MainForm
             header = BuildRecord(i)
             header.Timestamp = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
             header.Label = GetTextBoxText(GetLineTextBox3(Me))
-            header.Clerk = CType(Settings2.Slot09, AppSettings).UserName
-            header.Creator = CType(Settings2.Slot09, AppSettings).UserName
+            header.Clerk = CType(Settings2.Slot09, AppSettings).gwf
+            header.Creator = CType(Settings2.Slot09, AppSettings).gwf
             header.Session = CType(_context, SessionState).Title
             header.Banner = ResourceStrings.GetString(81486)
             IsStateActive(header)
@@ -119,12 +119,12 @@ Partial Friend Class MainForm
         Dim cache As New TimestampCache()
         cache.Code = GetTextBoxText(GetLineTextBox3(Me))
         cache.BillDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
-        cache.Clerk = CType(Settings2.Slot09, AppSettings).UserName
+        cache.Clerk = CType(Settings2.Slot09, AppSettings).gwf
         cache.Quantity = quantity
         ' Weight gets the unrounded amount, while state.Amount holds the rounded one.
         cache.Weight = amount
         cache.Kind = ResourceStrings.GetString(27240)
-        cache.Creator = CType(Settings2.Slot09, AppSettings).UserName
+        cache.Creator = CType(Settings2.Slot09, AppSettings).gwf
         IsParserValid(cache)
 
         ' Member figures change only when a member is attached. The sale total is added to both
@@ -138,7 +138,7 @@ Partial Friend Class MainForm
             IsItemVisible(session)
         End If
 
-        If StringToNumber(Settings2.Values.AutoPrint) = 1 Then
+        If StringToNumber(Settings2.Values.AutoNumber) = 1 Then
             DrawPage(DirectCast(GetTextBoxText(GetLineTextBox3(Me)), String))
         End If
 
@@ -165,7 +165,7 @@ Partial Friend Class MainForm
     ''' This handler and OnMouseClick apply the same permission check before saving.
     ''' </summary>
     Private Sub OnFormShown(sender As Object, e As EventArgs)
-        If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).UserCode, CType(Settings2.Slot09, AppSettings).StoreId) Then
+        If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             BuildReport()
         Else
             Dim s As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -173,7 +173,7 @@ Partial Friend Class MainForm
         End If
     End Sub
     Private Sub OnMouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
-        If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).UserCode, CType(Settings2.Slot09, AppSettings).StoreId) Then
+        If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             BuildReport()
         Else
             Dim s As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))

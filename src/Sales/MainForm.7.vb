@@ -54,7 +54,7 @@ Namespace Sales
 
             ' If the user declines the confirmation, a notice is shown and the settings dialog
             ' never opens.
-            confirmed = CheckCondition(Localization.ResourceStrings.GetString(4364), CType(Settings2.Slot09, bi.AppSettings).ConfirmText, CType(Settings2.Slot09, bi.AppSettings).CancelText)
+            confirmed = CheckCondition(Localization.ResourceStrings.GetString(4364), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
             If confirmed = False Then
                 notice = New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 ShowDialogResult(notice)
@@ -165,13 +165,13 @@ Namespace Sales
                             Dim fieldText As String = ""
                             Select Case _importBatch.Controls(CInt(k)).Hint
                                 Case Localization.ResourceStrings.GetString(81664)
-                                    fieldText = Settings2.Values.StoreName
+                                    fieldText = Settings2.Values.PrintText1
                                 Case Localization.ResourceStrings.GetString(49770)
                                     fieldText = timing.Quantity.ToString()
                                 Case Localization.ResourceStrings.GetString(81656)
                                     fieldText = timing.Amount.ToString()
                                 Case Localization.ResourceStrings.GetString(81672)
-                                    fieldText = Settings2.Values.StoreAddress
+                                    fieldText = Settings2.Values.PrintText2
                                 Case Localization.ResourceStrings.GetString(81680)
                                     fieldText = CStr(FormatText(GetCurrentTime(), Localization.ResourceStrings.GetString(4084)))
                             End Select
@@ -203,13 +203,13 @@ Namespace Sales
                             Dim fieldText As String = ""
                             Select Case _importBatch.Controls(CInt(k)).Hint
                                 Case Localization.ResourceStrings.GetString(81664)
-                                    fieldText = Settings2.Values.StoreName
+                                    fieldText = Settings2.Values.PrintText1
                                 Case Localization.ResourceStrings.GetString(49770)
                                     fieldText = timing.Quantity.ToString()
                                 Case Localization.ResourceStrings.GetString(81656)
                                     fieldText = timing.Amount.ToString()
                                 Case Localization.ResourceStrings.GetString(81672)
-                                    fieldText = Settings2.Values.StoreAddress
+                                    fieldText = Settings2.Values.PrintText2
                                 Case Localization.ResourceStrings.GetString(81680)
                                     fieldText = CStr(FormatText(GetCurrentTime(), Localization.ResourceStrings.GetString(4084)))
                             End Select

@@ -79,7 +79,7 @@ Partial Friend Class MainForm
         If e.KeyCode = Keys.F1 Then
             ' F1 to F4 all check the same rights string against the session user's rights and
             ' role.
-            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.Rights, Settings2.Slot09.Role) Then
+            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.gwk, Settings2.Slot09.gwi) Then
                 BuildReport()
             Else
                 Dim notice As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -89,7 +89,7 @@ Partial Friend Class MainForm
         End If
 
         If e.KeyCode = Keys.F2 Then
-            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.Rights, Settings2.Slot09.Role) Then
+            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.gwk, Settings2.Slot09.gwi) Then
                 ' With one grid row or none, there is no line to save.
                 If DataGridView1.RowCount <= 1 Then
                     Dim notice As New TitleDragForm(ResourceStrings.GetString(81522), ResourceStrings.GetString(4188))
@@ -125,13 +125,13 @@ Partial Friend Class MainForm
                         state.OrderDate = CDate(Format(picker.Value, ResourceStrings.GetString(4084)))
                         state.Number = LineTextBox3.Text
                         state.Customer = LineTextBox2.Text
-                        state.Operator = Settings2.Slot09.UserName
+                        state.Operator = Settings2.Slot09.gwf
                         state.TotalQuantity = totalQuantity
                         ' Math.Round takes _currentRow as the number of decimals; it must be 0 to
                         ' 15, or ArgumentOutOfRangeException is thrown. With 2, a total of 123.456
                         ' is saved as 123.46.
                         state.TotalAmount = Math.Round(totalAmount, _currentRow)
-                        state.Creator = Settings2.Slot09.UserName
+                        state.Creator = Settings2.Slot09.gwf
                         state.Note = LineTextBox1.Text
                         state.Status = ResourceStrings.GetString(72058)
                         ' IsHelperReady on the order number decides which of the two header calls
@@ -152,8 +152,8 @@ Partial Friend Class MainForm
                             ' value, so header and lines carry one timestamp.
                             record.Timestamp = CDate(Format(picker.Value, ResourceStrings.GetString(4084)))
                             record.Label = LineTextBox3.Text
-                            record.Creator = Settings2.Slot09.UserName
-                            record.Operator = Settings2.Slot09.UserName
+                            record.Creator = Settings2.Slot09.gwf
+                            record.Operator = Settings2.Slot09.gwf
                             record.Note = LineTextBox1.Text
                             IsStateActive(record)
                         Next
@@ -170,7 +170,7 @@ Partial Friend Class MainForm
         End If
 
         If e.KeyCode = Keys.F3 Then
-            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.Rights, Settings2.Slot09.Role) Then
+            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.gwk, Settings2.Slot09.gwi) Then
                 Dim confirm As New ConfirmDialog(ResourceStrings.GetString(81464) & LineTextBox3.Text, ResourceStrings.GetString(12512))
                 If confirm.ShowDialog() = DialogResult.OK Then
                     Dim current As New TimingState()
@@ -206,7 +206,7 @@ Partial Friend Class MainForm
         End If
 
         If e.KeyCode = Keys.F4 Then
-            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.Rights, Settings2.Slot09.Role) Then
+            If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.gwk, Settings2.Slot09.gwi) Then
                 Dim confirm As New ConfirmDialog(ResourceStrings.GetString(50682), ResourceStrings.GetString(12512))
                 If confirm.ShowDialog() = DialogResult.OK Then
                     ConfigureGridColumns()

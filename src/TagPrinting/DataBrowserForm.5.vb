@@ -10,7 +10,7 @@ Namespace TagPrinting
         Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs)
             ' Every handler repeats this check on its own, so a denied operator gets the same
             ' message whichever control was used.
-            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRights)
+            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedDialog)
@@ -50,7 +50,7 @@ Namespace TagPrinting
         End Sub
 
         Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRights)
+            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedDialog)
@@ -73,7 +73,7 @@ Namespace TagPrinting
         End Sub
 
         Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRights)
+            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedDialog)
@@ -92,7 +92,7 @@ Namespace TagPrinting
         End Sub
 
         Private Sub HandleValidate(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRights)
+            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedDialog)
@@ -118,7 +118,7 @@ Namespace TagPrinting
         End Sub
 
         Private Sub HandleSubmit(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRights)
+            Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedDialog)

@@ -17,7 +17,7 @@ Partial Class MainForm
         Dim report As go.ReportForm
         Dim deniedForm As Dialogs.TitleDragForm
 
-        If CheckAlValues(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRights) Then
+        If CheckAlValues(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             report = New go.ReportForm()
             ShowFormDialog(report)
 
@@ -178,7 +178,7 @@ Partial Class MainForm
 
         ' This is the same permission check as when selecting a batch, repeated because the save
         ' can be clicked on its own.
-        If Not CheckAlValues(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRights) Then
+        If Not CheckAlValues(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             deniedForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
             ShowFormDialog(deniedForm)
             Exit Sub
@@ -239,7 +239,7 @@ Partial Class MainForm
         newSession.Prefix = GetTextBoxText(GetMyLineTextBox3(Me))
         newSession.Suffix = GetComboText(GetMyComboBox1(Me))
         newSession.Description = GetTextBoxText(GetMyLineTextBox2(Me))
-        newSession.Note = CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName
+        newSession.Note = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
         newSession.Weight = totalQuantity
         newSession.Scale = totalAmount
         newSession.Offset = totalCost
@@ -264,7 +264,7 @@ Partial Class MainForm
             record.LastUpdated = ParseDate(FormatValue(GetDateTimePickerValue(picker), Localization.ResourceStrings.GetString(4084)))
             record.Title = GetTextBoxText(GetMyLineTextBox3(Me))
             record.Subtitle = GetComboText(GetMyComboBox1(Me))
-            record.Summary = CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName
+            record.Summary = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             record.Caption = Localization.ResourceStrings.GetString(71314)
 
             ' A StartupState is built and passed to IsBeGduValid only when IsBeGdoValid returns

@@ -12,7 +12,7 @@ Namespace TagPrinting3
         Private Sub HandleMouseClick(sender As Object, e As MouseEventArgs)
             ' Every handler checks rights first and returns before any dialog, grid change or
             ' save.
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -83,7 +83,7 @@ Namespace TagPrinting3
         End Sub
 
         Private Sub HandleCommandSetup(sender As Object, e As EventArgs)
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -95,7 +95,7 @@ Namespace TagPrinting3
         End Sub
 
         Private Sub RunDialogFlow(sender As Object, e As EventArgs)
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -111,7 +111,7 @@ Namespace TagPrinting3
         End Sub
 
         Private Sub ProcessSubmit(sender As Object, e As EventArgs)
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -159,7 +159,7 @@ Namespace TagPrinting3
         End Sub
 
         Private Sub HandleCancel(sender As Object, e As EventArgs)
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -182,7 +182,7 @@ Namespace TagPrinting3
         End Sub
 
         Private Sub ExportRecords(sender As Object, e As EventArgs)
-            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorName, CType(AppCore.Settings2.Slot09, bi.AppSettings).OperatorRole)
+            Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(denied)
@@ -234,7 +234,7 @@ Namespace TagPrinting3
             record.Label = GetTextBoxText(GetLineTextBox3(Me))
             record.Notes = GetComboText(GetComboBox1(Me))
             record.Owner = GetTextBoxText(GetLineTextBox2(Me))
-            record.Comment = CType(AppCore.Settings2.Slot09, bi.AppSettings).StoreName
+            record.Comment = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             record.Total = totalQuantity
             record.Average = amountSum
             record.Rate = costSum
@@ -260,7 +260,7 @@ Namespace TagPrinting3
                 line.OrderDate = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
                 line.OrderNo = GetTextBoxText(GetLineTextBox3(Me))
                 line.Customer = GetComboText(GetComboBox1(Me))
-                line.Store = CType(AppCore.Settings2.Slot09, bi.AppSettings).StoreName
+                line.Store = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
                 IsFlagSetB(line)
             Next
 

@@ -19,7 +19,7 @@ Partial Class MainForm
 
         ' The same edit check guards saving. When it fails, a notice is shown and nothing is
         ' loaded.
-        canEdit = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, AppSettings).UserId, CType(Settings2.Slot09, AppSettings).UserRole)
+        canEdit = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
         If Not canEdit Then
             notice = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             ShowFormDialog(notice)
@@ -187,7 +187,7 @@ Partial Class MainForm
         Dim stockAdded As Boolean
         Dim parts(6) As String
 
-        canEdit = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, AppSettings).UserId, CType(Settings2.Slot09, AppSettings).UserRole)
+        canEdit = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
         If Not canEdit Then
             denyNotice = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             ShowFormDialog(denyNotice)
@@ -258,7 +258,7 @@ Partial Class MainForm
         session.Label = GetTextBoxText(GetLineTextBox3(Me))
         session.Notes = GetComboText(GetComboBox1(Me))
         session.Owner = GetTextBoxText(GetLineTextBox2(Me))
-        session.Comment = CType(Settings2.Slot09, AppSettings).OperatorName
+        session.Comment = CType(Settings2.Slot09, AppSettings).gwf
         session.Total = totalQuantity
         session.Average = totalCost
         session.Rate = totalAmount
@@ -281,7 +281,7 @@ Partial Class MainForm
             item.ItemDate = ParseDate(FormatValue(GetDatePickerValue(entryPicker), ResourceStrings.GetString(4084)))
             item.BatchLabel = GetTextBoxText(GetLineTextBox3(Me))
             item.Category = GetComboText(GetComboBox1(Me))
-            item.OperatorName = CType(Settings2.Slot09, AppSettings).OperatorName
+            item.OperatorName = CType(Settings2.Slot09, AppSettings).gwf
             item.Status = ResourceStrings.GetString(71560)
 
             ' A tag is built only for non-blank items, but the stock step below runs for every

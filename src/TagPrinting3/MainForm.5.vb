@@ -77,7 +77,7 @@ Partial Friend Class MainForm
 
     Private Sub CheckSettings(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Export requires the same edit permission check as import.
-        Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).PermissionList, CType(Settings2.Slot09, bi.AppSettings).UserId)
+        Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If Not Bgc Then
             Dim deniedForm As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             deniedForm.ShowDialog()
@@ -92,7 +92,7 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub ImportFile(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).PermissionList, CType(Settings2.Slot09, bi.AppSettings).UserId)
+        Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If Not Bgc Then
             Dim deniedForm As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             deniedForm.ShowDialog()
@@ -155,7 +155,7 @@ Partial Friend Class MainForm
         session.Label = GetLineTextBox3(Me).Text
         session.Notes = GetComboBox1(Me).Text
         session.Owner = GetLineTextBox2(Me).Text
-        session.Comment = CType(Settings2.Slot09, bi.AppSettings).OperatorName
+        session.Comment = CType(Settings2.Slot09, bi.AppSettings).gwf
         session.Total = totalQuantity
         session.Average = totalSale
         session.Rate = totalCost
@@ -177,7 +177,7 @@ Partial Friend Class MainForm
                 item.ImportedAt = CDate(Format(datePicker.Value, ResourceStrings.GetString(4084)))
                 item.BatchLabel = GetLineTextBox3(Me).Text
                 item.Location = GetComboBox1(Me).Text
-                item.EnteredBy = CType(Settings2.Slot09, bi.AppSettings).OperatorName
+                item.EnteredBy = CType(Settings2.Slot09, bi.AppSettings).gwf
                 SetPrinterDevice(GetProgressOne(Me), ResourceStrings.GetString(50862) & item.Code)
                 ' Only items for which IsFlagSetB returns True are counted, so the final message
                 ' can show fewer than the rows read.

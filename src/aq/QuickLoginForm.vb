@@ -515,22 +515,22 @@ Friend Class QuickLoginForm
             ' A row that fails to convert, such as one with a non-numeric id, is skipped without
             ' stopping the others.
             Try
-                shop.Id = CLng(Convert.ToString(shopTable.Rows(i)(0).ToString()))
-                shop.Code = Convert.ToString(shopTable.Rows(i)(1).ToString())
-                shop.ShopName = Convert.ToString(shopTable.Rows(i)(2).ToString())
-                shop.Phone = Convert.ToString(shopTable.Rows(i)(3).ToString())
-                shop.LoginPassword = Convert.ToString(shopTable.Rows(i)(4).ToString())
-                shop.Role = Convert.ToString(shopTable.Rows(i)(5).ToString())
-                shop.Address = Convert.ToString(shopTable.Rows(i)(6).ToString())
-                shop.Remark = Convert.ToString(shopTable.Rows(i)(7).ToString())
-                shop.Extra = Convert.ToString(shopTable.Rows(i)(8).ToString())
+                shop.gwd = CLng(Convert.ToString(shopTable.Rows(i)(0).ToString()))
+                shop.gwe = Convert.ToString(shopTable.Rows(i)(1).ToString())
+                shop.gwf = Convert.ToString(shopTable.Rows(i)(2).ToString())
+                shop.gwg = Convert.ToString(shopTable.Rows(i)(3).ToString())
+                shop.gwh = Convert.ToString(shopTable.Rows(i)(4).ToString())
+                shop.gwi = Convert.ToString(shopTable.Rows(i)(5).ToString())
+                shop.gwj = Convert.ToString(shopTable.Rows(i)(6).ToString())
+                shop.gwk = Convert.ToString(shopTable.Rows(i)(7).ToString())
+                shop.gwl = Convert.ToString(shopTable.Rows(i)(8).ToString())
                 ' Rows without a shop name are not listed. An empty role gets the 店长 icon and any
                 ' other role gets the 店员 icon.
-                If shop.ShopName <> "" Then
-                    If shop.Role = "" Then
-                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.ShopName, AppResources.ImageResources.店长))
+                If shop.gwf <> "" Then
+                    If shop.gwi = "" Then
+                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.gwf, AppResources.ImageResources.店长))
                     Else
-                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.ShopName, AppResources.ImageResources.店员))
+                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.gwf, AppResources.ImageResources.店员))
                     End If
                 End If
             Catch ex As Exception
@@ -539,7 +539,7 @@ Friend Class QuickLoginForm
         If shopTable.Rows.Count = 0 Then
             Dim admin As New bi.AppSettings()
             admin = CType(Database.OleDbRecordAccess.ReadRecord("管理员"), bi.AppSettings)
-            If admin.ShopName = "管理员" And admin.LoginPassword = "" Then
+            If admin.gwf = "管理员" And admin.gwh = "" Then
                 MyTextBox1.Text = ""
             End If
         End If
@@ -554,7 +554,7 @@ Friend Class QuickLoginForm
             ElseIf Database.OleDbRecordAccess.QueryRecordExists("管理员", MyTextBox1.Text) Then
                 ' On a match, the whole record goes to Slot09 and its login password to Slot06.
                 Settings2.Slot09 = Database.OleDbRecordAccess.ReadRecord("管理员")
-                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).LoginPassword
+                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).gwh
                 Return True
             Else
                 ShowTip("")
@@ -572,7 +572,7 @@ Friend Class QuickLoginForm
             shopName = Mid(ImagedComboBox1.Text, 4, Len(ImagedComboBox1.Text) - 3)
             If Database.OleDbRecordAccess.QueryRecordExists(shopName, MyTextBox1.Text) Then
                 Settings2.Slot09 = Database.OleDbRecordAccess.ReadRecord(shopName)
-                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).LoginPassword
+                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).gwh
                 Return True
             Else
                 ShowTip("")

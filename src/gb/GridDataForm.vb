@@ -275,7 +275,7 @@ Partial Class GridDataForm
         Dim allowed As Boolean
         ' The load only starts after the permission check. The IsBusy test ignores clicks while a
         ' load is running.
-        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).RoleName)
+        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             Me.DataWorker.WorkerReportsProgress = True
             Me.DataWorker.WorkerSupportsCancellation = True
@@ -383,7 +383,7 @@ Partial Class GridDataForm
     Private Sub CrystalButton2_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton2.MouseClick
         Dim allowed As Boolean
         Dim exported As Boolean
-        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).RoleName)
+        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             ' The done dialog appears only when the exporter reports success. This button exports
             ' the summary grid, while the other export button exports the detail grid.
@@ -401,7 +401,7 @@ Partial Class GridDataForm
     Private Sub CrystalButton3_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton3.MouseClick
         Dim allowed As Boolean
         Dim exported As Boolean
-        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).RoleName)
+        allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             exported = aa.DataExporter.ExportGridToFile(Me.DataGridView4, ho.ResourceStrings.GetString(64360))
             If exported Then

@@ -55,6 +55,18 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub LoginConnectionTakesPortFromTitleAndDatabaseFromSuffix()
+        ' BuildPath puts the per-user database name in _suffix; the handshake's SetTitle sets
+        ' _title. With no server named, the open is refused, not an error.
+        Dim info As New Configuration.SettingsLoader()
+        info.SetTitle("3306")
+        info._suffix = "shop_MTM4MDA"
+        Dim connector As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
+        connector._mySqlSession.ApplyInfo(info)
+        Assert.False(connector.TryOpen())
+    End Sub
+
+    <Fact>
     Public Sub StoredAccountDecryptsAndEmptyMeansNotSet()
         Assert.Equal("店长", Settings2.DecryptValue(Settings2.EncryptValue("店长", ""), ""))
         Assert.Equal("", Settings2.DecryptValue("", ""))

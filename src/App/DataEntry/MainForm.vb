@@ -60,7 +60,7 @@ Friend Class MainForm
 
         ' Permission is checked on every click, not once. A refusal leaves inputs and buttons as
         ' they were.
-        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole)
+        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             isAdding = True
             UnlockInputs()
@@ -84,7 +84,7 @@ Friend Class MainForm
         Dim allowed As Boolean
         Dim alert As Dialogs.TitleDragForm
 
-        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole)
+        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             s_code = ReadRecord()
             ' Editing starts only when a record is shown. With an empty Name box the click does
@@ -114,7 +114,7 @@ Friend Class MainForm
         Dim done As Dialogs.TitleDragForm
         Dim failed As Dialogs.TitleDragForm
 
-        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole)
+        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
@@ -158,7 +158,7 @@ Friend Class MainForm
         Dim allowed As Boolean
         Dim alert As Dialogs.TitleDragForm
 
-        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole)
+        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             LockInputs()
             ToolStripLabel1.Enabled = True
@@ -193,7 +193,7 @@ Friend Class MainForm
         Dim edited As App.Models3.RecordState
         Dim isValid As Boolean
 
-        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole)
+        allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()

@@ -6,7 +6,7 @@ Namespace App.Forms
             Dim allowed As Boolean
             ' Permission is checked before anything is read or saved, and the same gate guards
             ' export.
-            allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserId)
+            allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim deniedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
                 ShowDialogBox(deniedDialog)
@@ -306,7 +306,7 @@ Namespace App.Forms
             Dim allowed As Boolean
             Dim exported As Boolean
 
-            allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserId)
+            allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim deniedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
                 ShowDialogBox(deniedDialog)

@@ -10,7 +10,7 @@ Partial Friend Class DataEntryForm
 
     Private Sub OnOpenFileClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Permission is checked before any file dialog opens.
-        Dim 有权限 As Boolean = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole)
+        Dim 有权限 As Boolean = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
         If Not 有权限 Then
             Dim 权限提示 As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             权限提示.ShowDialog()

@@ -4,7 +4,7 @@ Namespace App.Forms3
 
         Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs)
             Dim allowed As Boolean
-            allowed = EvaluateFlag(ho.ResourceStrings.GetString(4400), DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).RoleName, DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).Permissions)
+            allowed = EvaluateFlag(ho.ResourceStrings.GetString(4400), DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwk, DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim deniedDialog As Dialogs.TitleDragForm
                 deniedDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
@@ -75,7 +75,7 @@ Namespace App.Forms3
             order.OrderDate = ParseDate(FormatValue(GetPickerValue(picker), ho.ResourceStrings.GetString(4084)))
             order.OrderNumber = GetTextBoxText(ReadMyLineTextBox3(Me))
             order.CustomerName = GetTextBoxText(ReadMyLineTextBox2(Me))
-            order.OperatorName = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).UserName
+            order.OperatorName = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             order.TotalQuantity = totalQuantity
             order.TotalAmount = totalAmount
             order.Status = ho.ResourceStrings.GetString(50956)
@@ -98,7 +98,7 @@ Namespace App.Forms3
                 ' Every line gets the header's timestamp, order number, operator and status value.
                 item.CreatedAt = ParseDate(FormatValue(GetPickerValue(picker), ho.ResourceStrings.GetString(4084)))
                 item.Title = GetTextBoxText(ReadMyLineTextBox3(Me))
-                item.Note = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).UserName
+                item.Note = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwf
                 item.Payload = ho.ResourceStrings.GetString(50956)
                 Dim reportData As dd.AppState
                 reportData = New dd.AppState()

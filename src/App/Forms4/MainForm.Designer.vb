@@ -121,7 +121,7 @@ Friend Partial Class MainForm
     End Sub
 
     Private Sub InitializeComponent()
-        If CompareStrings(CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName, Localization.ResourceStrings.GetString(3330), False) = 0 Then
+        If CompareStrings(CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi, Localization.ResourceStrings.GetString(3330), False) = 0 Then
             SetItemVisible(GetChangePasswordMenuItem(Me), True)
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), True)
         Else
@@ -129,43 +129,43 @@ Friend Partial Class MainForm
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetVipMenuItem(Me), True)
         Else
             SetItemVisible(GetVipMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetProductInfoMenuItem(Me), True)
         Else
             SetItemVisible(GetProductInfoMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetBasicInfoMenuItem(Me), True)
         Else
             SetItemVisible(GetBasicInfoMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4292), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4292), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetPrintTemplateMenuItem(Me), True)
         Else
             SetItemVisible(GetPrintTemplateMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4230), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4230), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetStoreInfoMenuItem(Me), True)
         Else
             SetItemVisible(GetStoreInfoMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4304), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4304), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), True)
         Else
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetPurchaseInMenuItem(Me), True)
             SetControlVisible(GetImgButton1(Me), True)
         Else
@@ -173,25 +173,25 @@ Friend Partial Class MainForm
             SetControlVisible(GetImgButton1(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4328), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetPurchaseRecordMenuItem(Me), True)
         Else
             SetItemVisible(GetPurchaseRecordMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4340), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetPurchaseReturnMenuItem(Me), True)
         Else
             SetItemVisible(GetPurchaseReturnMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4352), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetReturnRecordMenuItem(Me), True)
         Else
             SetItemVisible(GetReturnRecordMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4364), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4364), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetFrontSalesMenuItem(Me), True)
             SetControlVisible(GetImgButton2(Me), True)
         Else
@@ -199,31 +199,31 @@ Friend Partial Class MainForm
             SetControlVisible(GetImgButton2(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4376), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4376), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetSalesRecordMenuItem(Me), True)
         Else
             SetItemVisible(GetSalesRecordMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4388), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetShiftManagementMenuItem(Me), True)
         Else
             SetItemVisible(GetShiftManagementMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4400), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4400), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetStockAdjustMenuItem(Me), True)
         Else
             SetItemVisible(GetStockAdjustMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetStockCountMenuItem(Me), True)
         Else
             SetItemVisible(GetStockCountMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetStockQueryMenuItem(Me), True)
             SetControlVisible(GetImgButton4(Me), True)
         Else
@@ -231,7 +231,7 @@ Friend Partial Class MainForm
             SetControlVisible(GetImgButton4(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4436), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4436), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetSalesStatsMenuItem(Me), True)
             SetItemVisible(GetToolStripButton3(Me), True)
             SetItemVisible(GetToolStripSeparator2(Me), True)
@@ -241,7 +241,7 @@ Friend Partial Class MainForm
             SetItemVisible(GetToolStripSeparator2(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetPurchaseStatsMenuItem(Me), True)
             SetItemVisible(GetToolStripButton2(Me), True)
             SetItemVisible(GetToolStripSeparator1(Me), True)
@@ -251,7 +251,7 @@ Friend Partial Class MainForm
             SetItemVisible(GetToolStripSeparator1(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4460), CType(AppCore.Settings2.Slot09, bi.AppSettings).UserRole, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserName) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4460), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             SetItemVisible(GetStockStatsMenuItem(Me), True)
         Else
             SetItemVisible(GetStockStatsMenuItem(Me), False)

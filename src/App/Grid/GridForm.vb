@@ -60,7 +60,7 @@ Namespace App.Grid
         End Sub
 
         Private Sub DeleteRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole) Then
+            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 Dim record As New AccountRecord()
                 record = ReadRecord()
                 ' An empty name means no account is shown, so Delete does nothing and shows no
@@ -92,7 +92,7 @@ Namespace App.Grid
         End Sub
 
         Private Sub EditRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole) Then
+            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 Dim record As New AccountRecord()
                 record = ReadRecord()
                 ' Edit is ignored when no account is shown.
@@ -114,7 +114,7 @@ Namespace App.Grid
         End Sub
 
         Private Sub CancelEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole) Then
+            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 LockInputs()
                 ToolStripLabel1.Enabled = True
                 ToolStripLabel2.Enabled = True
@@ -129,7 +129,7 @@ Namespace App.Grid
         End Sub
 
         Private Sub AddRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole) Then
+            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 isAdding = True
                 UnlockInputs()
                 ToolStripLabel1.Enabled = False
@@ -145,7 +145,7 @@ Namespace App.Grid
         End Sub
 
         Private Sub SaveRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-            If Not AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).CurrentUser, CType(Settings2.Slot09, AppSettings).CurrentRole) Then
+            If Not AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 Dim denied As New TitleDragForm("Text4242", "Text4188")
                 denied.ShowDialog()
                 Return

@@ -197,7 +197,7 @@ Partial Friend Class MainForm
     Private Sub SaveChanges()
 
         Dim allowed As Boolean
-        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).OperatorName, CType(Settings2.Slot09, AppSettings).OperatorRole)
+        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
 
         If Not allowed Then
 
@@ -315,7 +315,7 @@ Partial Friend Class MainForm
         Dim allowed As Boolean
         ' This uses the same permission rule and denied message as SaveChanges and
         ' RunEditorDialog.
-        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).OperatorName, CType(Settings2.Slot09, AppSettings).OperatorRole)
+        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
 
         If Not allowed Then
 
@@ -345,7 +345,7 @@ Partial Friend Class MainForm
     Private Sub RunEditorDialog(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim allowed As Boolean
-        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).OperatorName, CType(Settings2.Slot09, AppSettings).OperatorRole)
+        allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
 
         If Not allowed Then
 

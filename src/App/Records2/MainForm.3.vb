@@ -61,7 +61,7 @@ Namespace App.Records2
         Private Sub EditSelectedEntry(ByVal sender As Object, ByVal e As EventArgs)
             ' Every handler uses the same rule check, with resource 4412 plus the account name and
             ' level. A denied user always sees message 4242.
-            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).AccountName, CType(Settings2.Slot09, AppSettings).AccountLevel)
+            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If allowed Then
                 Dim confirm As New ConfirmDialog(CStr(ConcatTwoStrings(ResourceStrings.GetString(50534), GetTextBoxText(GetMyLineTextBox3(Me)))), ResourceStrings.GetString(12512))
                 If ShowFormDialog(confirm) = System.Windows.Forms.DialogResult.OK Then
@@ -95,7 +95,7 @@ Namespace App.Records2
         End Sub
 
         Private Sub RefreshTimePicker(ByVal sender As Object, ByVal e As EventArgs)
-            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).AccountName, CType(Settings2.Slot09, AppSettings).AccountLevel)
+            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 Dim deniedMessage As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedMessage)
@@ -141,7 +141,7 @@ Namespace App.Records2
             session.Timestamp = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
             session.Label = GetTextBoxText(GetMyLineTextBox3(Me))
             session.Note = GetTextBoxText(GetMyLineTextBox2(Me))
-            session.Description = CType(Settings2.Slot09, AppSettings).OperatorName
+            session.Description = CType(Settings2.Slot09, AppSettings).gwf
             ' The session totals come from the Offset, Scale and Weight fields of the SumRecords
             ' result.
             session.Rate = totals.Offset
@@ -170,7 +170,7 @@ Namespace App.Records2
                 ' 4084, so all saved rows share one timestamp.
                 entry.CurrentTime = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
                 entry.Prefix = GetTextBoxText(GetMyLineTextBox3(Me))
-                entry.Marker = CType(Settings2.Slot09, AppSettings).OperatorName
+                entry.Marker = CType(Settings2.Slot09, AppSettings).gwf
                 entry.DisplayText = ResourceStrings.GetString(46490)
                 IsRecordMarked(entry)
             Next
@@ -181,7 +181,7 @@ Namespace App.Records2
         End Sub
 
         Private Sub PromptAndSave(ByVal sender As Object, ByVal e As EventArgs)
-            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).AccountName, CType(Settings2.Slot09, AppSettings).AccountLevel)
+            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If allowed Then
                 Dim confirm As New ConfirmDialog(ResourceStrings.GetString(50682), ResourceStrings.GetString(12512))
                 If ShowFormDialog(confirm) = System.Windows.Forms.DialogResult.OK Then
@@ -195,7 +195,7 @@ Namespace App.Records2
         End Sub
 
         Private Sub ShowInitialPrompt(ByVal sender As Object, ByVal e As EventArgs)
-            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).AccountName, CType(Settings2.Slot09, AppSettings).AccountLevel)
+            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If allowed Then
                 SetTextBoxText(GetMyLineTextBox3(Me), GetDataContext())
                 SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDatePickerValue(GetDateTimePicker1(Me)), ResourceStrings.GetString(50408)))
@@ -206,7 +206,7 @@ Namespace App.Records2
         End Sub
 
         Private Sub ReloadData(ByVal sender As Object, ByVal e As EventArgs)
-            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).AccountName, CType(Settings2.Slot09, AppSettings).AccountLevel)
+            Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 Dim deniedMessage As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
                 ShowFormDialog(deniedMessage)

@@ -90,7 +90,7 @@ Partial Class MainForm
                 ' storing it.
                 recordStamps.CurrentTime = ParseDate(FormatValue(GetDatePickerValue(timePicker), Localization.ResourceStrings.GetString(4084)))
                 recordStamps.Prefix = ConcatTwoStrings(GetTextBoxText(GetMyLineTextBox3(Me)), Localization.ResourceStrings.GetString(50798))
-                recordStamps.Marker = CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser
+                recordStamps.Marker = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
                 recordStamps.DisplayText = Localization.ResourceStrings.GetString(50580)
                 IsRecordMarked(recordStamps)
             Next
@@ -102,7 +102,7 @@ Partial Class MainForm
         session.Timestamp = ParseDate(FormatValue(GetDatePickerValue(timePicker), Localization.ResourceStrings.GetString(4084)))
         session.Label = ConcatTwoStrings(GetTextBoxText(GetMyLineTextBox3(Me)), Localization.ResourceStrings.GetString(50798))
         session.Note = GetTextBoxText(GetMyLineTextBox2(Me))
-        session.Description = CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser
+        session.Description = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
         session.Rate = totals.Offset
         session.Amount = totals.Scale
         session.Total = totals.Weight
@@ -112,7 +112,7 @@ Partial Class MainForm
         session.Timestamp = ParseDate(FormatValue(GetDatePickerValue(timePicker), Localization.ResourceStrings.GetString(4084)))
         session.Label = GetTextBoxText(GetMyLineTextBox3(Me))
         session.Note = GetTextBoxText(GetMyLineTextBox2(Me))
-        session.Description = CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser
+        session.Description = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
         session.Rate = totals.Offset
         session.Amount = totals.Scale
         session.Total = totals.Weight
@@ -134,7 +134,7 @@ Partial Class MainForm
             rowStamps = ReadRecord(gridRow)
             rowStamps.CurrentTime = ParseDate(FormatValue(GetDatePickerValue(timePicker), Localization.ResourceStrings.GetString(4084)))
             rowStamps.Prefix = GetTextBoxText(GetMyLineTextBox3(Me))
-            rowStamps.Marker = CType(AppCore.Settings2.Slot09, bi.AppSettings).CurrentUser
+            rowStamps.Marker = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             rowStamps.DisplayText = Localization.ResourceStrings.GetString(50580)
             rowState = New dd.AppState
             rowState = GetStateValue(rowStamps)
@@ -264,7 +264,7 @@ Partial Class MainForm
         Dim doneDialog As Dialogs.TitleDragForm
         ' Export is allowed only when the access rule accepts both the current role code and the
         ' user code.
-        allowed = CheckAccessRule(Localization.ResourceStrings.GetString(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).RoleCode, CType(AppCore.Settings2.Slot09, bi.AppSettings).UserCode)
+        allowed = CheckAccessRule(Localization.ResourceStrings.GetString(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed = True Then
             exported = DataExport.DataExporter.PromptAndExportGrid(GetDevValue(GetDataGridView1(Me)), Localization.ResourceStrings.GetString(50830))
             ' No confirmation is shown when the exporter returns False.
