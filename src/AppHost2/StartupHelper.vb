@@ -22,6 +22,12 @@ Namespace AppHost2
         End Sub
         Sub RegisterInstance(ByVal instance As Object)
         End Sub
+        Sub icn(ByVal instance As Object)
+        End Sub
+        Sub acyw(ByVal instance As Object)
+        End Sub
+        Sub InitializeGateway(ByVal instance As Object)
+        End Sub
         Sub RegisterForm(ByVal instance As Object)
         End Sub
         Sub PrepareInstance(ByVal instance As Object)
@@ -47,12 +53,6 @@ Namespace AppHost2
         Sub idq(ByVal instance As Object)
         End Sub
         Sub ofb(ByVal instance As Object)
-        End Sub
-        Sub icn(ByVal instance As Object)
-        End Sub
-        Sub acyw(ByVal instance As Object)
-        End Sub
-        Sub InitializeGateway(ByVal instance As Object)
         End Sub
     End Module
 End Namespace
