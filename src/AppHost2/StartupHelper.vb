@@ -48,5 +48,13 @@ Namespace AppHost2
         End Sub
         Sub ofb(ByVal instance As Object)
         End Sub
+        Sub PrepareControl(ByVal instance As Object)
+        End Sub
+        Sub InitializeHandlers(ByVal instance As Object)
+        End Sub
+        Sub InitializeInstance(ByVal instance As Object)
+        End Sub
+        Sub InitializeControl(ByVal instance As Object)
+        End Sub
     End Module
 End Namespace

@@ -82,12 +82,12 @@ Partial Class ImageToolbar
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = Global.AppResources.ImageResources.GetImage085()
-        Me.PngButton1.DownImage(Global.AppResources.ImageResources.GetImage085())
-        Me.PngButton1.Caption("")
-        Me.PngButton1.EnterImage(Global.AppResources.ImageResources.GetImage086())
-        Me.PngButton1.Opacity(255)
-        Me.PngButton1.TintColor(System.Drawing.Color.White)
-        Me.PngButton1.LeaveImage(Global.AppResources.ImageResources.GetImage085())
+        Me.PngButton1.DownImage = Global.AppResources.ImageResources.GetImage085()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = Global.AppResources.ImageResources.GetImage086()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = Global.AppResources.ImageResources.GetImage085()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PngButton1.Location = New System.Drawing.Point(0, 0)

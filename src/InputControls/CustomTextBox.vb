@@ -20,6 +20,24 @@ Namespace InputControls
         Private _menuItem5 As ToolStripMenuItem
         Private _isFocused As Boolean
 
+        ' Integer takes digits only, Number also one decimal point. The designers name the same
+        ' values differently: Decimal, Numeric, 金额, Int = Number; Float, 数量 = Integer;
+        ' filename = Common (TagPrinting2 and TagPrinting3 set the same boxes under Decimal/Int
+        ' and Integer/Float).
+        Public Enum TextDataType
+            Common
+            [Integer]
+            Number
+            IPAddress
+            [Decimal] = Number
+            Numeric = Number
+            金额 = Number
+            Int = Number
+            Float = [Integer]
+            数量 = [Integer]
+            filename = Common
+        End Enum
+
         <Category("MyCustomize"), Description("是否显示自定义的右键菜单."), DefaultValue(False)>
         Public Property ShowContextMenu() As Boolean
             Get

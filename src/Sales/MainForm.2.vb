@@ -410,15 +410,15 @@ Partial Friend Class MainForm
         'PngButton1
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        ' NormalImage below uses the same source as BackgroundImage, so the button looks the same
+        ' LeaveImage below uses the same source as BackgroundImage, so the button looks the same
         ' before and after its image state is applied.
         Me.PngButton1.BackgroundImage = GetSharedAcr()
-        Me.PngButton1.HoverImage = GetSharedAct()
-        Me.PngButton1.TipText = ""
-        Me.PngButton1.PressedImage = GetSharedAcs()
-        Me.PngButton1.AlphaValue = 255
-        Me.PngButton1.OverlayColor = System.Drawing.Color.White
-        Me.PngButton1.NormalImage = GetSharedAcr()
+        Me.PngButton1.DownImage = GetSharedAct()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = GetSharedAcs()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = GetSharedAcr()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(383, 38)
         Me.PngButton1.Name = Localization.ResourceStrings.GetString(12266)

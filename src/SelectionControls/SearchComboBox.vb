@@ -17,6 +17,13 @@ Partial Friend Class SearchComboBox
     Private mMenuItem4 As ToolStripMenuItem
     Private mMenuItem5 As ToolStripMenuItem
 
+    Public Enum TextDataType
+        [String]
+        [Integer]
+        [Decimal]
+        IPAddress
+    End Enum
+
     ''' <summary>
     ''' The menu items are built once here. Their Name and Text come from the resource table.
     ''' </summary>

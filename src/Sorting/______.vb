@@ -1,6 +1,6 @@
 Namespace Sorting
 Class 对象
-    Inherits RowRecord
+    Inherits ek.RowRecord
     Protected _key, _value As Object '键值，数据
     Protected _visible As Boolean
     Protected _column As DataGridViewColumn
@@ -13,7 +13,7 @@ Class 对象
         _height = 34
     End Sub
 
-    Overridable Property Text() As String
+    Overrides Property Text() As String
         Get
             If _column Is Nothing Then
                 ' Mode 1 shows "↓". Any other mode shows its number before "↑", so mode 0 with key
@@ -36,7 +36,7 @@ Class 对象
             _key = value
         End Set
     End Property
-    Overridable Property Visible() As Boolean
+    Overrides Property Visible() As Boolean
         Get
             Return _visible
         End Get

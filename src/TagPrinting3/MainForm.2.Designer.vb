@@ -258,12 +258,12 @@ Partial Class MainForm
         '
         Me.PngButton7.BackColor = System.Drawing.Color.Transparent
         Me.PngButton7.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton7.HolderImage = GetHostCatalogFive()
-        Me.PngButton7.HolderText = ""
-        Me.PngButton7.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton7.HolderIndex = 255
-        Me.PngButton7.HolderColor = System.Drawing.Color.White
-        Me.PngButton7.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton7.DownImage = GetHostCatalogFive()
+        Me.PngButton7.Caption = ""
+        Me.PngButton7.EnterImage = GetHostCatalogSix()
+        Me.PngButton7.Opacity = 255
+        Me.PngButton7.TintColor = System.Drawing.Color.White
+        Me.PngButton7.LeaveImage = GetHostCatalogFour()
         Me.PngButton7.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton7.Location = New System.Drawing.Point(433, 169)
         Me.PngButton7.Name = Localization.ResourceStrings.GetString(26994)
@@ -275,12 +275,12 @@ Partial Class MainForm
         '
         Me.PngButton6.BackColor = System.Drawing.Color.Transparent
         Me.PngButton6.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton6.HolderImage = GetHostCatalogFive()
-        Me.PngButton6.HolderText = ""
-        Me.PngButton6.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton6.HolderIndex = 255
-        Me.PngButton6.HolderColor = System.Drawing.Color.White
-        Me.PngButton6.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton6.DownImage = GetHostCatalogFive()
+        Me.PngButton6.Caption = ""
+        Me.PngButton6.EnterImage = GetHostCatalogSix()
+        Me.PngButton6.Opacity = 255
+        Me.PngButton6.TintColor = System.Drawing.Color.White
+        Me.PngButton6.LeaveImage = GetHostCatalogFour()
         Me.PngButton6.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton6.Location = New System.Drawing.Point(433, 138)
         Me.PngButton6.Name = Localization.ResourceStrings.GetString(27030)
@@ -292,12 +292,12 @@ Partial Class MainForm
         '
         Me.PngButton5.BackColor = System.Drawing.Color.Transparent
         Me.PngButton5.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton5.HolderImage = GetHostCatalogFive()
-        Me.PngButton5.HolderText = ""
-        Me.PngButton5.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton5.HolderIndex = 255
-        Me.PngButton5.HolderColor = System.Drawing.Color.White
-        Me.PngButton5.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton5.DownImage = GetHostCatalogFive()
+        Me.PngButton5.Caption = ""
+        Me.PngButton5.EnterImage = GetHostCatalogSix()
+        Me.PngButton5.Opacity = 255
+        Me.PngButton5.TintColor = System.Drawing.Color.White
+        Me.PngButton5.LeaveImage = GetHostCatalogFour()
         Me.PngButton5.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton5.Location = New System.Drawing.Point(433, 110)
         Me.PngButton5.Name = Localization.ResourceStrings.GetString(27054)
@@ -309,12 +309,12 @@ Partial Class MainForm
         '
         Me.PngButton4.BackColor = System.Drawing.Color.Transparent
         Me.PngButton4.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton4.HolderImage = GetHostCatalogFive()
-        Me.PngButton4.HolderText = ""
-        Me.PngButton4.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton4.HolderIndex = 255
-        Me.PngButton4.HolderColor = System.Drawing.Color.White
-        Me.PngButton4.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton4.DownImage = GetHostCatalogFive()
+        Me.PngButton4.Caption = ""
+        Me.PngButton4.EnterImage = GetHostCatalogSix()
+        Me.PngButton4.Opacity = 255
+        Me.PngButton4.TintColor = System.Drawing.Color.White
+        Me.PngButton4.LeaveImage = GetHostCatalogFour()
         Me.PngButton4.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton4.Location = New System.Drawing.Point(433, 78)
         Me.PngButton4.Name = Localization.ResourceStrings.GetString(27078)
@@ -326,12 +326,12 @@ Partial Class MainForm
         '
         Me.PngButton3.BackColor = System.Drawing.Color.Transparent
         Me.PngButton3.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton3.HolderImage = GetHostCatalogFive()
-        Me.PngButton3.HolderText = ""
-        Me.PngButton3.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton3.HolderIndex = 255
-        Me.PngButton3.HolderColor = System.Drawing.Color.White
-        Me.PngButton3.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton3.DownImage = GetHostCatalogFive()
+        Me.PngButton3.Caption = ""
+        Me.PngButton3.EnterImage = GetHostCatalogSix()
+        Me.PngButton3.Opacity = 255
+        Me.PngButton3.TintColor = System.Drawing.Color.White
+        Me.PngButton3.LeaveImage = GetHostCatalogFour()
         Me.PngButton3.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton3.Location = New System.Drawing.Point(433, 46)
         Me.PngButton3.Name = Localization.ResourceStrings.GetString(27102)
@@ -343,12 +343,12 @@ Partial Class MainForm
         '
         Me.PngButton2.BackColor = System.Drawing.Color.Transparent
         Me.PngButton2.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton2.HolderImage = GetHostCatalogFive()
-        Me.PngButton2.HolderText = ""
-        Me.PngButton2.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton2.HolderIndex = 255
-        Me.PngButton2.HolderColor = System.Drawing.Color.White
-        Me.PngButton2.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton2.DownImage = GetHostCatalogFive()
+        Me.PngButton2.Caption = ""
+        Me.PngButton2.EnterImage = GetHostCatalogSix()
+        Me.PngButton2.Opacity = 255
+        Me.PngButton2.TintColor = System.Drawing.Color.White
+        Me.PngButton2.LeaveImage = GetHostCatalogFour()
         Me.PngButton2.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton2.Location = New System.Drawing.Point(433, 11)
         Me.PngButton2.Name = Localization.ResourceStrings.GetString(27126)
@@ -373,12 +373,12 @@ Partial Class MainForm
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = GetHostCatalogFour()
-        Me.PngButton1.HolderImage = GetHostCatalogFive()
-        Me.PngButton1.HolderText = ""
-        Me.PngButton1.HolderThumbnail = GetHostCatalogSix()
-        Me.PngButton1.HolderIndex = 255
-        Me.PngButton1.HolderColor = System.Drawing.Color.White
-        Me.PngButton1.HolderBackImage = GetHostCatalogFour()
+        Me.PngButton1.DownImage = GetHostCatalogFive()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = GetHostCatalogSix()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = GetHostCatalogFour()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(258, 40)
         Me.PngButton1.Name = Localization.ResourceStrings.GetString(12266)

@@ -40,12 +40,12 @@ Partial Class WelcomeForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = AppResources.ImageResources.GetImage078()
-        Me.PngButton1.DownImage(AppResources.ImageResources.GetImage080())
-        Me.PngButton1.Caption("")
-        Me.PngButton1.EnterImage(AppResources.ImageResources.GetImage079())
-        Me.PngButton1.Opacity(255)
-        Me.PngButton1.TintColor(System.Drawing.Color.White)
-        Me.PngButton1.LeaveImage(AppResources.ImageResources.GetImage078())
+        Me.PngButton1.DownImage = AppResources.ImageResources.GetImage080()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = AppResources.ImageResources.GetImage079()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = AppResources.ImageResources.GetImage078()
         Me.PngButton1.Location = New System.Drawing.Point(452, 0)
         Me.PngButton1.Name = "PngButton1"
         Me.PngButton1.Size = New System.Drawing.Size(43, 23)
