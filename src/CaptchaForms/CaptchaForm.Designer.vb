@@ -150,11 +150,11 @@ Partial Class CaptchaForm
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.CommandLink1.agqz = True
-        Me.CommandLink1.agra = ""
+        Me.CommandLink1.IconEnabled = True
+        Me.CommandLink1.CommandText = ""
         Me.CommandLink1.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.agqy = "点击刷新验证码"
-        Me.CommandLink1.agrb = Nothing
+        Me.CommandLink1.NoteText = "点击刷新验证码"
+        Me.CommandLink1.IconImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(121, 278)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(243, 39)

@@ -15,13 +15,13 @@ Friend Class AnimationControl
     Private Sub AnimationControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' ReDim with upper bound 4 makes five renderers, indices 0 to 4.
         ReDim Ptarray(4)
-        For i = 0 To Ptarray.Length - 1
+        For i As Integer = 0 To Ptarray.Length - 1
             Ptarray(i) = New PageRendering.PageRenderer(i)
         Next
     End Sub
 
     Private Sub AnimationControl_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        For i = 0 To Ptarray.Length - 1
+        For i As Integer = 0 To Ptarray.Length - 1
             Ptarray(i).DrawFrame(e, globalTicks_L, i, Width, Height)
         Next
         ' FrameCount is read from the class, not from one renderer; once it reaches 4 the time and

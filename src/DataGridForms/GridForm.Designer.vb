@@ -160,12 +160,12 @@ Partial Class GridForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb(Localization.ResourceStrings.agff(51106))
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = Localization.ResourceStrings.agff(51106)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(587, 9)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

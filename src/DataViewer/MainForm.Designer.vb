@@ -74,12 +74,12 @@ Partial Class MainForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton3.ButtonText = ResourceStrings.GetString(64092)
-        Me.CrystalButton3.ButtonCornerRadius = 192
-        Me.CrystalButton3.ButtonBorderWidth = 255
-        Me.CrystalButton3.ButtonImageSpacing = 255
-        Me.CrystalButton3.ButtonTextColor = System.Drawing.Color.Black
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font(ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(113, 12)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -90,12 +90,12 @@ Partial Class MainForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = ResourceStrings.GetString(64136)
-        Me.CrystalButton2.ButtonCornerRadius = 192
-        Me.CrystalButton2.ButtonBorderWidth = 255
-        Me.CrystalButton2.ButtonImageSpacing = 255
-        Me.CrystalButton2.ButtonTextColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(9, 12)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -117,12 +117,12 @@ Partial Class MainForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = ResourceStrings.GetString(51106)
-        Me.CrystalButton1.ButtonCornerRadius = 192
-        Me.CrystalButton1.ButtonBorderWidth = 255
-        Me.CrystalButton1.ButtonImageSpacing = 255
-        Me.CrystalButton1.ButtonTextColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(766, 12)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -343,12 +343,12 @@ Partial Class ReportGridForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton3.ubb(ResourceStrings.agff(64092))
-        Me.CrystalButton3.uax(192)
-        Me.CrystalButton3.uaz(255)
-        Me.CrystalButton3.ubf(255)
-        Me.CrystalButton3.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.ButtonText = ResourceStrings.agff(64092)
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(526, 12)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -359,12 +359,12 @@ Partial Class ReportGridForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton2.ubb(ResourceStrings.agff(64136))
-        Me.CrystalButton2.uax(192)
-        Me.CrystalButton2.uaz(255)
-        Me.CrystalButton2.ubf(255)
-        Me.CrystalButton2.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = ResourceStrings.agff(64136)
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(413, 12)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -420,12 +420,12 @@ Partial Class ReportGridForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb(ResourceStrings.agff(64158))
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = ResourceStrings.agff(64158)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(287, 12)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -225,12 +225,12 @@ Partial Class DataBrowserForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.ButtonBackColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton3.ButtonText = Localization.ResourceStrings.GetString(64092)
-        Me.CrystalButton3.Shade = 192
-        Me.CrystalButton3.ButtonOpacity = 255
-        Me.CrystalButton3.BorderWidth = 255
-        Me.CrystalButton3.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(113, 12)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -241,12 +241,12 @@ Partial Class DataBrowserForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonBackColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = Localization.ResourceStrings.GetString(64136)
-        Me.CrystalButton2.Shade = 192
-        Me.CrystalButton2.ButtonOpacity = 255
-        Me.CrystalButton2.BorderWidth = 255
-        Me.CrystalButton2.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(9, 12)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -268,12 +268,12 @@ Partial Class DataBrowserForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonBackColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = Localization.ResourceStrings.GetString(51106)
-        Me.CrystalButton1.Shade = 192
-        Me.CrystalButton1.ButtonOpacity = 255
-        Me.CrystalButton1.BorderWidth = 255
-        Me.CrystalButton1.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(832, 12)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

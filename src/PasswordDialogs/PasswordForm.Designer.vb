@@ -95,12 +95,12 @@ Partial Class PasswordForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.SetButtonBackColor(System.Drawing.Color.FromArgb(CType(CType(126, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(218, Byte), Integer)))
-        Me.CrystalButton1.SetButtonText("")
-        Me.CrystalButton1.SetButtonRadius(192)
-        Me.CrystalButton1.SetButtonOpacity(255)
-        Me.CrystalButton1.SetButtonBorderWidth(255)
-        Me.CrystalButton1.SetButtonBorderColor(System.Drawing.Color.FromArgb(CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer)))
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.FromArgb(CType(CType(126, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(218, Byte), Integer))
+        Me.CrystalButton1.ButtonText = ""
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.FromArgb(CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer))
         Me.CrystalButton1.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(126, 166)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

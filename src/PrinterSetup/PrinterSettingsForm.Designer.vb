@@ -90,12 +90,12 @@ Partial Class PrinterSettingsForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.SetButtonColor(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.SetButtonText(Localization.ResourceStrings.GetString(24756))
-        Me.CrystalButton1.SetButtonWidth(192)
-        Me.CrystalButton1.SetButtonHeight(255)
-        Me.CrystalButton1.SetButtonBorderWidth(255)
-        Me.CrystalButton1.SetButtonTextColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = Localization.ResourceStrings.GetString(24756)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(387, 223)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

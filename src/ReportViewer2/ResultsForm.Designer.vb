@@ -151,12 +151,12 @@ Partial Class ResultsForm
         '
         Me.CrystalButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.BackColorOver = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton2.Caption = "刷新"
-        Me.CrystalButton2.HoverAlpha = 192
-        Me.CrystalButton2.NormalAlpha = 255
-        Me.CrystalButton2.PressedAlpha = 255
-        Me.CrystalButton2.CaptionColor = System.Drawing.Color.Black
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = "刷新"
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(10, 9)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -178,12 +178,12 @@ Partial Class ResultsForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.BackColorOver = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton1.Caption = "统计计算"
-        Me.CrystalButton1.HoverAlpha = 192
-        Me.CrystalButton1.NormalAlpha = 255
-        Me.CrystalButton1.PressedAlpha = 255
-        Me.CrystalButton1.CaptionColor = System.Drawing.Color.Black
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = "统计计算"
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(554, 9)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

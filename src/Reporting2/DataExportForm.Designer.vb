@@ -167,12 +167,12 @@ Partial Class DataExportForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = "展开>>"
-        Me.CrystalButton1.OffsetA = 192
-        Me.CrystalButton1.OffsetB = 255
-        Me.CrystalButton1.AlphaValue = 255
-        Me.CrystalButton1.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(494, 9)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

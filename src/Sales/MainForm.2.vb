@@ -691,12 +691,12 @@ Partial Friend Class MainForm
         '
         Me.CrystalButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.AccentColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = Localization.ResourceStrings.GetString(50224)
-        Me.CrystalButton2.FirstValue = 192
-        Me.CrystalButton2.SecondValue = 255
-        Me.CrystalButton2.ThirdValue = 255
-        Me.CrystalButton2.BorderColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         ' CrystalButton2 spans x 376 to 408, inside MyTextBox1's span of 1 to 409. Because it is
         ' added to MyPanel8 earlier, it stays in front of the text box. Both are tied to the right
@@ -712,12 +712,12 @@ Partial Friend Class MainForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.AccentColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = Localization.ResourceStrings.GetString(80504)
-        Me.CrystalButton1.FirstValue = 192
-        Me.CrystalButton1.SecondValue = 255
-        Me.CrystalButton1.ThirdValue = 255
-        Me.CrystalButton1.BorderColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(417, 13)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

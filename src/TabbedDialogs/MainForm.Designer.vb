@@ -36,7 +36,7 @@ Partial Class MainForm
         Me.TabControl1.BorderColor = System.Drawing.Color.Transparent
         Me.TabControl1.HoverColor = System.Drawing.Color.FromArgb(CType(CType(34, Byte), Integer), CType(CType(147, Byte), Integer), CType(CType(26, Byte), Integer))
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl1.ShowTabs = False
+        Me.TabControl1.ShowCloseButton = False
         Me.TabControl1.Multiline = False
         Me.TabControl1.AllowDrag = False
         Me.TabControl1.Location = New System.Drawing.Point(0, 30)
@@ -55,7 +55,7 @@ Partial Class MainForm
         Me.TabControl1.ItemHeight = 22
         Me.TabControl1.ItemSize = New System.Drawing.Size(0, 0)
         Me.TabControl1.TabIndex = 10
-        Me.TabControl1.RowCount = 105
+        Me.TabControl1.TabWidth = 105
         Me.TabControl1.TabPadding = 220
         Me.TabControl1.TabMargin = -2
         Me.TabControl1.Spacing = 15

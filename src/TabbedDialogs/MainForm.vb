@@ -14,7 +14,7 @@ Partial Class MainForm
     Public _toolbarStateResult As Object
     Public _isLocked As Boolean
 
-    Private Sub TabControl1_TabSelected(ByVal sender As Object, ByVal e As i.TabControlHost.TabShape) Handles TabControl1.TabSelected
+    Private Sub TabControl1_TabSelected(ByVal sender As Object, ByVal e As i.TabControlHost.TabShape) Handles TabControl1.CreateTabShape
         ' Eight points give a slanted left side rising from y=19 in three steps, a flat top, then
         ' the mirrored right side. With a width of 100 the top runs from x=13 to x=87.
         Array.Resize(e.Points, 8)
@@ -38,23 +38,23 @@ Partial Class MainForm
         ' tab.
         If Not _isLocked Then
             _toolbarState = New dv.MainForm()
-            _toolbarStateResult = TabControl1.HeaderControl.CreateTabPage(_toolbarState)
+            _toolbarStateResult = TabControl1.TabHost.AddPage(_toolbarState)
             _isLocked = True
         End If
         Me.Refresh()
         If Not _isClosing Then
             _imageList = New du.ImageList2()
-            _imageListResult = TabControl1.HeaderControl.CreateTabPage(_imageList)
+            _imageListResult = TabControl1.TabHost.AddPage(_imageList)
             _isClosing = True
         End If
         If Not _flagged Then
             _fontSettings = New ExportTools.ExportForm()
-            _fontSettingsResult = TabControl1.HeaderControl.CreateTabPage(_fontSettings)
+            _fontSettingsResult = TabControl1.TabHost.AddPage(_fontSettings)
             _flagged = True
         End If
         If Not _wasLoaded Then
             _pageHandler = New dw.ColorScheme()
-            _pageHandlerResult = TabControl1.HeaderControl.CreateTabPage(_pageHandler)
+            _pageHandlerResult = TabControl1.TabHost.AddPage(_pageHandler)
             _wasLoaded = True
         End If
         ' The designer starts the form at opacity 0, so it stays invisible until all four tab

@@ -550,12 +550,12 @@ Partial Class MainForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.TagLabelColor = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton3.TagLabelText = Localization.ResourceStrings.GetString(71756)
-        Me.CrystalButton3.TagLabelX = 192
-        Me.CrystalButton3.TagLabelY = 255
-        Me.CrystalButton3.TagLabelWidth = 255
-        Me.CrystalButton3.TagLabelBorderColor = System.Drawing.Color.Black
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.ButtonText = Localization.ResourceStrings.GetString(71756)
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(664, 157)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -566,12 +566,12 @@ Partial Class MainForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.TagLabelColor = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton1.TagLabelText = Localization.ResourceStrings.GetString(71098)
-        Me.CrystalButton1.TagLabelX = 192
-        Me.CrystalButton1.TagLabelY = 255
-        Me.CrystalButton1.TagLabelWidth = 255
-        Me.CrystalButton1.TagLabelBorderColor = System.Drawing.Color.Black
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = Localization.ResourceStrings.GetString(71098)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(664, 75)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -582,12 +582,12 @@ Partial Class MainForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.TagLabelColor = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton2.TagLabelText = Localization.ResourceStrings.GetString(50224)
-        Me.CrystalButton2.TagLabelX = 192
-        Me.CrystalButton2.TagLabelY = 255
-        Me.CrystalButton2.TagLabelWidth = 255
-        Me.CrystalButton2.TagLabelBorderColor = System.Drawing.Color.Black
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = Localization.ResourceStrings.GetString(50224)
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(775, 11)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -27,7 +27,7 @@ Partial Class QuickLoginForm
         Me.BsProgressBar1 = New Global.Controls.AnimationControl()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.CrystalButton1 = New fb.StyledButton()
+        Me.CrystalButton1 = New Handlers.StyledButton()
         Me.MyTextBox1 = New InputControls.CustomTextBox()
         Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
         Me.Label4 = New System.Windows.Forms.Label()
@@ -266,7 +266,7 @@ Partial Class QuickLoginForm
     Friend WithEvents BsProgressBar1 As Global.Controls.AnimationControl
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents CrystalButton1 As fb.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
     Friend WithEvents MyTextBox1 As InputControls.CustomTextBox
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents Label4 As System.Windows.Forms.Label

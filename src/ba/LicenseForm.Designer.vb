@@ -125,12 +125,12 @@ Partial Class LicenseForm
         '
         'CommandLink1
         '
-        Me.CommandLink1.agqz = True
+        Me.CommandLink1.IconEnabled = True
         Me.CommandLink1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.CommandLink1.agra = ""
+        Me.CommandLink1.CommandText = ""
         Me.CommandLink1.Font = New System.Drawing.Font(ResourceStrings.agff(3402), 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.agqy = ResourceStrings.agff(19794)
-        Me.CommandLink1.agrb = AppResources.ImageResources.GetImage061()
+        Me.CommandLink1.NoteText = ResourceStrings.agff(19794)
+        Me.CommandLink1.IconImage = AppResources.ImageResources.GetImage061()
         Me.CommandLink1.Location = New System.Drawing.Point(248, 173)
         Me.CommandLink1.Name = ResourceStrings.agff(12448)
         Me.CommandLink1.Size = New System.Drawing.Size(160, 29)
@@ -138,12 +138,12 @@ Partial Class LicenseForm
         '
         'CommandLink2
         '
-        Me.CommandLink2.agqz = True
+        Me.CommandLink2.IconEnabled = True
         Me.CommandLink2.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.CommandLink2.agra = ""
+        Me.CommandLink2.CommandText = ""
         Me.CommandLink2.Font = New System.Drawing.Font(ResourceStrings.agff(3402), 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink2.agqy = ResourceStrings.agff(19808)
-        Me.CommandLink2.agrb = AppResources.ImageResources.GetImage044()
+        Me.CommandLink2.NoteText = ResourceStrings.agff(19808)
+        Me.CommandLink2.IconImage = AppResources.ImageResources.GetImage044()
         Me.CommandLink2.Location = New System.Drawing.Point(121, 243)
         Me.CommandLink2.Name = ResourceStrings.agff(12484)
         Me.CommandLink2.Size = New System.Drawing.Size(121, 39)
@@ -159,18 +159,18 @@ Partial Class LicenseForm
         '
         'LoadingCircle1
         '
-        Me.LoadingCircle1.agox = False
+        Me.LoadingCircle1.Active = False
         Me.LoadingCircle1.BackColor = System.Drawing.Color.Transparent
-        Me.LoadingCircle1.agot = System.Drawing.Color.DarkGray
-        Me.LoadingCircle1.agov = 5
+        Me.LoadingCircle1.Color = System.Drawing.Color.DarkGray
+        Me.LoadingCircle1.InnerCircleRadius = 5
         Me.LoadingCircle1.Location = New System.Drawing.Point(414, 173)
         Me.LoadingCircle1.Name = ResourceStrings.agff(19818)
-        Me.LoadingCircle1.agow = 12
-        Me.LoadingCircle1.agou = 11
-        Me.LoadingCircle1.agoz = 100
+        Me.LoadingCircle1.NumberSpoke = 12
+        Me.LoadingCircle1.OuterCircleRadius = 11
+        Me.LoadingCircle1.RotationSpeed = 100
         Me.LoadingCircle1.Size = New System.Drawing.Size(56, 29)
-        Me.LoadingCircle1.agoy = 2
-        Me.LoadingCircle1.agpa = eu.LoadingCircle.CircleStyle.Default
+        Me.LoadingCircle1.SpokeThickness = 2
+        Me.LoadingCircle1.StylePreset = eu.LoadingCircle.CircleStyle.Default
         Me.LoadingCircle1.TabIndex = 96
         Me.LoadingCircle1.Text = ResourceStrings.agff(19818)
         Me.LoadingCircle1.Visible = False

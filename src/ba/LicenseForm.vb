@@ -100,7 +100,7 @@ Friend Class LicenseForm
                 BackgroundWorker1.WorkerSupportsCancellation = True
                 If Not BackgroundWorker1.IsBusy Then
                     Me.LoadingCircle1.Visible = True
-                    Me.LoadingCircle1.agox = True
+                    Me.LoadingCircle1.Active = True
                     BackgroundWorker1.RunWorkerAsync()
                 End If
             End If
@@ -129,21 +129,21 @@ Friend Class LicenseForm
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         verifyCountdown = verifyCountdown - 1
-        Me.CommandLink1.agqy = ResourceStrings.agff(19980) & verifyCountdown.ToString() & ResourceStrings.agff(15272)
+        Me.CommandLink1.NoteText = ResourceStrings.agff(19980) & verifyCountdown.ToString() & ResourceStrings.agff(15272)
         If verifyCountdown = 0 Then
             Timer1.Enabled = False
             Me.CommandLink1.Enabled = True
-            Me.CommandLink1.agqy = ResourceStrings.agff(19794)
+            Me.CommandLink1.NoteText = ResourceStrings.agff(19794)
         End If
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         submitCountdown = submitCountdown - 1
-        Me.CommandLink2.agqy = ResourceStrings.agff(19996) & submitCountdown.ToString() & ResourceStrings.agff(15272)
+        Me.CommandLink2.NoteText = ResourceStrings.agff(19996) & submitCountdown.ToString() & ResourceStrings.agff(15272)
         If submitCountdown = 0 Then
             Timer2.Enabled = False
             Me.CommandLink2.Enabled = True
-            Me.CommandLink2.agqy = ResourceStrings.agff(19808)
+            Me.CommandLink2.NoteText = ResourceStrings.agff(19808)
         End If
     End Sub
 
@@ -155,7 +155,7 @@ Friend Class LicenseForm
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.LoadingCircle1.Visible = False
-        Me.LoadingCircle1.agox = False
+        Me.LoadingCircle1.Active = False
     End Sub
 End Class
 End Namespace

@@ -130,11 +130,11 @@ Partial Class ReportContext
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.CommandLink1.agqz = True
-        Me.CommandLink1.agra = ho.ResourceStrings.agff(20312)
+        Me.CommandLink1.IconEnabled = True
+        Me.CommandLink1.CommandText = ho.ResourceStrings.agff(20312)
         Me.CommandLink1.Font = New System.Drawing.Font("Microsoft YaHei UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.agqy = "提交"
-        Me.CommandLink1.agrb = Nothing
+        Me.CommandLink1.NoteText = "提交"
+        Me.CommandLink1.IconImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(125, 298)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(181, 39)

@@ -158,7 +158,7 @@ Partial Class ReportContext
                         MyTextBox3.Enabled = False
                         MyTextBox4.Enabled = False
                         MyTextBox5.Enabled = False
-                        CommandLink1.agqy = ho.ResourceStrings.agff(20488)
+                        CommandLink1.NoteText = ho.ResourceStrings.agff(20488)
 
                         BackgroundWorker1.RunWorkerAsync()
                     End If
@@ -207,7 +207,7 @@ Partial Class ReportContext
         MyTextBox3.Enabled = True
         MyTextBox4.Enabled = True
         MyTextBox5.Enabled = True
-        CommandLink1.agqy = "提交"
+        CommandLink1.NoteText = "提交"
         ' Failure messages close the dialog. Any other reply is shown and a new captcha is made,
         ' and reply 20564 also closes.
         If r = ho.ResourceStrings.agff(20552) Then

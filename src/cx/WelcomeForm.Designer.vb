@@ -112,12 +112,12 @@ Partial Class WelcomeForm
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.Transparent
-        Me.CommandLink1.agqz = True
-        Me.CommandLink1.agra = ""
+        Me.CommandLink1.IconEnabled = True
+        Me.CommandLink1.CommandText = ""
         Me.CommandLink1.Font = New System.Drawing.Font("", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink1.agqy = ""
-        Me.CommandLink1.agrb = Nothing
-        Me.CommandLink1.agrc = New System.Drawing.Size(16, 16)
+        Me.CommandLink1.NoteText = ""
+        Me.CommandLink1.IconImage = Nothing
+        Me.CommandLink1.IconSize = New System.Drawing.Size(16, 16)
         Me.CommandLink1.Location = New System.Drawing.Point(398, 245)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(81, 29)

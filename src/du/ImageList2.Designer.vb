@@ -25,7 +25,7 @@ Partial Class ImageList2
     Private Sub InitializeComponent()
         Me.MyPanel3 = New FormControls.HoverTrackingPanel()
         Me.MyPanel5 = New FormControls.HoverTrackingPanel()
-        Me.CrystalButton1 = New fb.StyledButton()
+        Me.CrystalButton1 = New Handlers.StyledButton()
         Me.Splitter1 = New System.Windows.Forms.Splitter()
         Me.MyPanel4 = New FormControls.HoverTrackingPanel()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
@@ -61,12 +61,12 @@ Partial Class ImageList2
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb("เริ่มต้นการสำรองฐานข้อมูล")
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = "เริ่มต้นการสำรองฐานข้อมูล"
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(265, 120)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -153,7 +153,7 @@ Partial Class ImageList2
     End Sub
     Friend WithEvents MyPanel3 As FormControls.HoverTrackingPanel
     Friend WithEvents MyPanel5 As FormControls.HoverTrackingPanel
-    Friend WithEvents CrystalButton1 As fb.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents MyPanel4 As FormControls.HoverTrackingPanel
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox

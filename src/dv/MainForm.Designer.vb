@@ -61,12 +61,12 @@ Partial Class MainForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = "启动界面"
-        Me.CrystalButton1.EndColor = 192
-        Me.CrystalButton1.SecondColor = 255
-        Me.CrystalButton1.StartColor = 255
-        Me.CrystalButton1.TextColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Enabled = False
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(274, 89)

@@ -40,10 +40,10 @@ Partial Class GridDataForm
         Dim DataGridViewCellStyle15 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle16 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Me.MyPanel1 = New FormControls.HoverTrackingPanel
-        Me.CrystalButton3 = New fb.StyledButton
+        Me.CrystalButton3 = New Handlers.StyledButton
         Me.Label2 = New System.Windows.Forms.Label
-        Me.CrystalButton2 = New fb.StyledButton
-        Me.CrystalButton1 = New fb.StyledButton
+        Me.CrystalButton2 = New Handlers.StyledButton
+        Me.CrystalButton1 = New Handlers.StyledButton
         Me.DateTimePicker2 = New System.Windows.Forms.DateTimePicker
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
         Me.Label1 = New System.Windows.Forms.Label
@@ -84,12 +84,12 @@ Partial Class GridDataForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton3.ButtonText = "导出"
-        Me.CrystalButton3.ButtonSpacing = 192
-        Me.CrystalButton3.ButtonMargin = 255
-        Me.CrystalButton3.ButtonOpacity = 255
-        Me.CrystalButton3.FocuColor = System.Drawing.Color.Black
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(127, 12)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -111,12 +111,12 @@ Partial Class GridDataForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = "刷新"
-        Me.CrystalButton2.ButtonSpacing = 192
-        Me.CrystalButton2.ButtonMargin = 255
-        Me.CrystalButton2.ButtonOpacity = 255
-        Me.CrystalButton2.FocuColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(14, 12)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -128,12 +128,12 @@ Partial Class GridDataForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = "刷新"
-        Me.CrystalButton1.ButtonSpacing = 192
-        Me.CrystalButton1.ButtonMargin = 255
-        Me.CrystalButton1.ButtonOpacity = 255
-        Me.CrystalButton1.FocuColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(725, 12)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -462,10 +462,10 @@ Partial Class GridDataForm
 
     End Sub
     Friend WithEvents MyPanel1 As FormControls.HoverTrackingPanel
-    Friend WithEvents CrystalButton3 As fb.StyledButton
+    Friend WithEvents CrystalButton3 As Handlers.StyledButton
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents CrystalButton2 As fb.StyledButton
-    Friend WithEvents CrystalButton1 As fb.StyledButton
+    Friend WithEvents CrystalButton2 As Handlers.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
     Friend WithEvents DateTimePicker2 As System.Windows.Forms.DateTimePicker
     Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label1 As System.Windows.Forms.Label

@@ -342,12 +342,12 @@ Partial Class SplitReportForm
         'CrystalButton3
         '
         Me.CrystalButton3.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton3.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton3.ubb(ResourceStrings.agff(64092))
-        Me.CrystalButton3.uax(192)
-        Me.CrystalButton3.uaz(255)
-        Me.CrystalButton3.ubf(255)
-        Me.CrystalButton3.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton3.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton3.ButtonText = ResourceStrings.agff(64092)
+        Me.CrystalButton3.CoverAlpha = 192
+        Me.CrystalButton3.DownAlpha = 255
+        Me.CrystalButton3.EnterAlpha = 255
+        Me.CrystalButton3.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton3.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton3.Location = New System.Drawing.Point(127, 12)
         Me.CrystalButton3.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -369,12 +369,12 @@ Partial Class SplitReportForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton2.ubb(ResourceStrings.agff(64136))
-        Me.CrystalButton2.uax(192)
-        Me.CrystalButton2.uaz(255)
-        Me.CrystalButton2.ubf(255)
-        Me.CrystalButton2.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = ResourceStrings.agff(64136)
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(14, 12)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -386,12 +386,12 @@ Partial Class SplitReportForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb(ResourceStrings.agff(51106))
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = ResourceStrings.agff(51106)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(ResourceStrings.agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(833, 12)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -40,7 +40,7 @@ Partial Class ReportForm
         Me.Splitter1 = New System.Windows.Forms.Splitter
         Me.RadioButton3 = New System.Windows.Forms.RadioButton
         Me.MyPanel3 = New FormControls.HoverTrackingPanel
-        Me.CrystalButton1 = New fb.StyledButton
+        Me.CrystalButton1 = New Handlers.StyledButton
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
         Me.MyPanel2 = New FormControls.HoverTrackingPanel
         Me.PngButton1 = New App.Ui4.ImageButton
@@ -202,12 +202,12 @@ Partial Class ReportForm
         'CrystalButton1
         '
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb(agff(51106))
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = agff(51106)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(agff(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(494, 9)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -271,7 +271,7 @@ Partial Class ReportForm
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
     Friend WithEvents MyPanel3 As FormControls.HoverTrackingPanel
-    Friend WithEvents CrystalButton1 As fb.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
     Friend WithEvents PngButton1 As App.Ui4.ImageButton

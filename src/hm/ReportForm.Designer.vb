@@ -38,7 +38,7 @@ Partial Class ReportForm
         Me.MyPanel1 = New Global.FormControls.HoverTrackingPanel()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.MyPanel3 = New Global.FormControls.HoverTrackingPanel()
-        Me.CrystalButton1 = New Global.fb.StyledButton()
+        Me.CrystalButton1 = New Global.Handlers.StyledButton()
         Me.MyTextBox1 = New Global.InputControls.CustomTextBox()
         Me.RadioButton3 = New System.Windows.Forms.RadioButton()
         Me.RadioButton2 = New System.Windows.Forms.RadioButton()
@@ -181,12 +181,12 @@ Partial Class ReportForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.uav(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ubb("搜索")
-        Me.CrystalButton1.uax(192)
-        Me.CrystalButton1.uaz(255)
-        Me.CrystalButton1.ubf(255)
-        Me.CrystalButton1.ubd(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = "搜索"
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微軟正黑體", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(786, 9)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -316,7 +316,7 @@ Partial Class ReportForm
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
     Friend WithEvents MyTextBox1 As Global.InputControls.CustomTextBox
-    Friend WithEvents CrystalButton1 As Global.fb.StyledButton
+    Friend WithEvents CrystalButton1 As Global.Handlers.StyledButton
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
 End Class

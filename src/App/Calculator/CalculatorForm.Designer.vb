@@ -31,8 +31,8 @@ Partial Class CalculatorForm
         Me.MyPanel2 = New FormControls.HoverTrackingPanel()
         Me.MyTextBox9 = New InputControls.CustomTextBox()
         Me.Label10 = New System.Windows.Forms.Label()
-        Me.CrystalButton2 = New fb.StyledButton()
-        Me.CrystalButton1 = New fb.StyledButton()
+        Me.CrystalButton2 = New Handlers.StyledButton()
+        Me.CrystalButton1 = New Handlers.StyledButton()
         Me.MyTextBox8 = New InputControls.CustomTextBox()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.MyTextBox7 = New InputControls.CustomTextBox()
@@ -131,12 +131,12 @@ Partial Class CalculatorForm
         '
         Me.CrystalButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = "关闭"
-        Me.CrystalButton2.GlowAlpha = 192
-        Me.CrystalButton2.ShineAlpha = 255
-        Me.CrystalButton2.ButtonAlpha = 255
-        Me.CrystalButton2.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font("宋体", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(249, 229)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -148,12 +148,12 @@ Partial Class CalculatorForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = "确定"
-        Me.CrystalButton1.GlowAlpha = 192
-        Me.CrystalButton1.ShineAlpha = 255
-        Me.CrystalButton1.ButtonAlpha = 255
-        Me.CrystalButton1.ButtonForeColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("宋体", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(143, 229)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -356,8 +356,8 @@ Partial Class CalculatorForm
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents MyTextBox5 As InputControls.CustomTextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents CrystalButton2 As fb.StyledButton
-    Friend WithEvents CrystalButton1 As fb.StyledButton
+    Friend WithEvents CrystalButton2 As Handlers.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
     Friend WithEvents MyTextBox9 As InputControls.CustomTextBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents PngButton1 As App.Ui4.ImageButton

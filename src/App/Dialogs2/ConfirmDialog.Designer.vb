@@ -67,10 +67,10 @@ Partial Class ConfirmDialog
         '
         'CommandLink2
         '
-        Me.CommandLink2.agra = Localization.ResourceStrings.agff(12508)
+        Me.CommandLink2.CommandText = Localization.ResourceStrings.agff(12508)
         Me.CommandLink2.Font = New System.Drawing.Font(Localization.ResourceStrings.agff(12432), 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink2.agqy = Localization.ResourceStrings.agff(12476)
-        Me.CommandLink2.agrc = New System.Drawing.Size(16, 16)
+        Me.CommandLink2.NoteText = Localization.ResourceStrings.agff(12476)
+        Me.CommandLink2.IconSize = New System.Drawing.Size(16, 16)
         Me.CommandLink2.Location = New System.Drawing.Point(306, 102)
         Me.CommandLink2.Name = Localization.ResourceStrings.agff(12484)
         Me.CommandLink2.Size = New System.Drawing.Size(81, 29)
@@ -78,10 +78,10 @@ Partial Class ConfirmDialog
         '
         'CommandLink1
         '
-        Me.CommandLink1.agra = Localization.ResourceStrings.agff(12484)
+        Me.CommandLink1.CommandText = Localization.ResourceStrings.agff(12484)
         Me.CommandLink1.Font = New System.Drawing.Font(Localization.ResourceStrings.agff(12432), 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink1.agqy = Localization.ResourceStrings.agff(12440)
-        Me.CommandLink1.agrc = New System.Drawing.Size(16, 16)
+        Me.CommandLink1.NoteText = Localization.ResourceStrings.agff(12440)
+        Me.CommandLink1.IconSize = New System.Drawing.Size(16, 16)
         Me.CommandLink1.Location = New System.Drawing.Point(219, 102)
         Me.CommandLink1.Name = Localization.ResourceStrings.agff(12448)
         Me.CommandLink1.Size = New System.Drawing.Size(81, 29)

@@ -47,12 +47,12 @@ Partial Class InputDialog
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ButtonText(ResourceStrings.GetString(80504))
-        Me.CrystalButton1.Radius(192)
-        Me.CrystalButton1.BorderSize(255)
-        Me.CrystalButton1.Thickness(255)
-        Me.CrystalButton1.ButtonForeColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = ResourceStrings.GetString(80504)
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(147, 232)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)

@@ -51,12 +51,12 @@ Partial Class MainForm
         'CrystalButton2
         '
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonColor = System.Drawing.Color.MediumAquamarine
-        Me.CrystalButton2.TextShow = Global.Localization.ResourceStrings.GetString(37726)
-        Me.CrystalButton2.Radius = 192
-        Me.CrystalButton2.Opacity = 255
-        Me.CrystalButton2.Side = 255
-        Me.CrystalButton2.TextColor = System.Drawing.Color.Black
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = Global.Localization.ResourceStrings.GetString(37726)
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(Global.Localization.ResourceStrings.GetString(12432), 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(304, 37)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)

@@ -296,7 +296,7 @@ Namespace App.Forms3
         End Sub
 
         Friend Shared Sub SetCrystalButton2(ByVal target As Object, ByVal value As Object)
-            DirectCast(target, MainForm).CrystalButton2 = DirectCast(value, fb.StyledButton)
+            DirectCast(target, MainForm).CrystalButton2 = DirectCast(value, Handlers.StyledButton)
         End Sub
 
         Friend Shared Sub SetMyTextBox3(ByVal target As Object, ByVal value As Object)

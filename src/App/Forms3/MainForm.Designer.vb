@@ -29,7 +29,7 @@ Partial Friend Class MainForm
     Friend WithEvents _splitter As System.Windows.Forms.Splitter
     Friend WithEvents _rightPanel As FormControls.HoverTrackingPanel
     Friend WithEvents _dataGrid As System.Windows.Forms.DataGridView
-    Friend WithEvents _crystalButton As fb.StyledButton
+    Friend WithEvents _crystalButton As Handlers.StyledButton
     Friend WithEvents _searchTextBox As InputControls.CustomTextBox
     Friend WithEvents _secondWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents _separator As System.Windows.Forms.ToolStripSeparator

@@ -68,7 +68,7 @@ Namespace App.Forms4
         Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
         Friend WithEvents _naviBar As BS.NavigationBar.NaviBar
         Friend WithEvents _contentSplitter As Global.Splitters.ThreeDSplitter
-        Friend WithEvents _tabControl As Global.TabControls.TabControlHost
+        Friend WithEvents _tabControl As i.TabControlHost
         Friend WithEvents _refreshTimer As System.Windows.Forms.Timer
         Friend WithEvents _statusLabel As System.Windows.Forms.ToolStripStatusLabel
         Friend WithEvents _naviBand As BS.NavigationBar.NaviBand
@@ -147,8 +147,8 @@ Namespace App.Forms4
                 IsInitialized = True
             Else
                 ' On later loads SessionInfo is reused, so what ShowFormInHost returned on the
-                ' first load must be a Billing.BillingData, or this cast throws.
-                SetHostBillingData(GetBillingPanelValue(GetTabControl(Me)), CType(SessionInfo, Global.Billing.BillingData))
+                ' first load must be a k.BillingData, or this cast throws.
+                SetHostBillingData(GetBillingPanelValue(GetTabControl(Me)), CType(SessionInfo, k.BillingData))
             End If
             SetTimerEnabled(GetDesignerControl(Me), True)
             ' This fills the label before the first tick, so it is not blank during the first
@@ -165,7 +165,7 @@ Namespace App.Forms4
             InitializeComponent()
         End Sub
 
-        Private Sub ResizeTabArrow(sender As Object, e As Global.TabControls.TabControlHost.TabShape)
+        Private Sub ResizeTabArrow(sender As Object, e As i.TabControlHost.TabShape)
             ' The shape needs at least three points. For a count of 20, point 1 becomes (18, 2)
             ' and point 2 becomes (22, 0).
             DirectCast(GetBillingItemName(e), Point())(1) = New Point(GetBillingItemCount(e) - 2, 2)

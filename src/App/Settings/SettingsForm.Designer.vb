@@ -31,8 +31,8 @@ Partial Class SettingsForm
         Me.Label1 = New System.Windows.Forms.Label()
         Me.RadioButton2 = New System.Windows.Forms.RadioButton()
         Me.RadioButton1 = New System.Windows.Forms.RadioButton()
-        Me.CrystalButton2 = New fb.StyledButton()
-        Me.CrystalButton1 = New fb.StyledButton()
+        Me.CrystalButton2 = New Handlers.StyledButton()
+        Me.CrystalButton1 = New Handlers.StyledButton()
         Me.MyPanel2.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -139,12 +139,12 @@ Partial Class SettingsForm
         '
         Me.CrystalButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.ButtonColor(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton2.ButtonText("取消")
-        Me.CrystalButton2.CornerRadius(192)
-        Me.CrystalButton2.BorderAlpha(255)
-        Me.CrystalButton2.Opacity(255)
-        Me.CrystalButton2.TextColor(System.Drawing.Color.Black)
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.ButtonText = "取消"
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton2.Location = New System.Drawing.Point(200, 192)
         Me.CrystalButton2.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -156,12 +156,12 @@ Partial Class SettingsForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.ButtonColor(System.Drawing.Color.MediumAquamarine)
-        Me.CrystalButton1.ButtonText("添加")
-        Me.CrystalButton1.CornerRadius(192)
-        Me.CrystalButton1.BorderAlpha(255)
-        Me.CrystalButton1.Opacity(255)
-        Me.CrystalButton1.TextColor(System.Drawing.Color.Black)
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.ButtonText = "添加"
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font("微软雅黑", 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(68, 192)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -186,8 +186,8 @@ Partial Class SettingsForm
 
     End Sub
     Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
-    Friend WithEvents CrystalButton1 As fb.StyledButton
-    Friend WithEvents CrystalButton2 As fb.StyledButton
+    Friend WithEvents CrystalButton1 As Handlers.StyledButton
+    Friend WithEvents CrystalButton2 As Handlers.StyledButton
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -43,37 +43,37 @@ Partial Class MainForm
         'TabControl1
         '
         Me.TabControl1.BackColor = System.Drawing.Color.Transparent
-        Me.TabControl1.agmw = System.Drawing.Color.Transparent
-        Me.TabControl1.agmv = System.Drawing.Color.Transparent
-        Me.TabControl1.agmx = System.Drawing.Color.Transparent
-        Me.TabControl1.agmf = System.Drawing.Color.FromArgb(CType(CType(34, Byte), Integer), CType(CType(147, Byte), Integer), CType(CType(26, Byte), Integer))
+        Me.TabControl1.HeaderColor = System.Drawing.Color.Transparent
+        Me.TabControl1.InactiveTabColor = System.Drawing.Color.Transparent
+        Me.TabControl1.BorderColor = System.Drawing.Color.Transparent
+        Me.TabControl1.HoverColor = System.Drawing.Color.FromArgb(CType(CType(34, Byte), Integer), CType(CType(147, Byte), Integer), CType(CType(26, Byte), Integer))
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TabControl1.agmn = False
-        Me.TabControl1.agnd = False
-        Me.TabControl1.agnc = False
+        Me.TabControl1.ShowCloseButton = False
+        Me.TabControl1.Multiline = False
+        Me.TabControl1.AllowDrag = False
         Me.TabControl1.Location = New System.Drawing.Point(0, 0)
-        Me.TabControl1.agna = Nothing
+        Me.TabControl1.Renderer = Nothing
         Me.TabControl1.Name = Localization.ResourceStrings.agff(6948)
         Me.TabControl1.Size = New System.Drawing.Size(601, 348)
-        Me.TabControl1.aglu = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
-        Me.TabControl1.agmb = System.Drawing.Color.White
-        Me.TabControl1.agmd = System.Drawing.Color.White
-        Me.TabControl1.agmc = System.Drawing.Color.White
-        Me.TabControl1.agme = System.Drawing.Color.FromArgb(CType(CType(112, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(112, Byte), Integer))
-        Me.TabControl1.agnb = i.TabControlHost.TabAlignment.Top
-        Me.TabControl1.aglo = Nothing
-        Me.TabControl1.aglq = Nothing
-        Me.TabControl1.aglp = Nothing
-        Me.TabControl1.aglr = False
-        Me.TabControl1.agly = 22
-        Me.TabControl1.agls = New System.Drawing.Size(0, 0)
+        Me.TabControl1.Smoothing = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
+        Me.TabControl1.TextColor = System.Drawing.Color.White
+        Me.TabControl1.DisabledColor = System.Drawing.Color.White
+        Me.TabControl1.ShadowColor = System.Drawing.Color.White
+        Me.TabControl1.FocusColor = System.Drawing.Color.FromArgb(CType(CType(112, Byte), Integer), CType(CType(177, Byte), Integer), CType(CType(112, Byte), Integer))
+        Me.TabControl1.Alignment = i.TabControlHost.TabAlignment.Top
+        Me.TabControl1.TabBackgroundImage = Nothing
+        Me.TabControl1.NormalImage = Nothing
+        Me.TabControl1.HoverImage = Nothing
+        Me.TabControl1.ShowFocus = False
+        Me.TabControl1.ItemHeight = 22
+        Me.TabControl1.ItemSize = New System.Drawing.Size(0, 0)
         Me.TabControl1.TabIndex = 10
-        Me.TabControl1.aglz = 200
-        Me.TabControl1.agmi = 220
-        Me.TabControl1.aglx = -2
-        Me.TabControl1.aglw = 15
-        Me.TabControl1.agma = 1
-        Me.TabControl1.agmo = False
+        Me.TabControl1.TabWidth = 200
+        Me.TabControl1.TabPadding = 220
+        Me.TabControl1.TabMargin = -2
+        Me.TabControl1.Spacing = 15
+        Me.TabControl1.ColumnCount = 1
+        Me.TabControl1.AllowReorder = False
         '
         'PngButton1
         '
