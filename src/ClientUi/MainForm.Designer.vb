@@ -91,15 +91,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong9.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong9.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong9.SetIsActive(False)
-        Me.PngButtonLableLong9.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong9.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong9.SetCaption(Localization.ResourceStrings.GetString(33602))
-        Me.PngButtonLableLong9.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong9.SetAlpha(255)
-        Me.PngButtonLableLong9.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong9.SetHoverImage(Nothing)
-        Me.PngButtonLableLong9.SetPanelImage(Nothing)
+        Me.PngButtonLableLong9.IsActive = False
+        Me.PngButtonLableLong9.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong9.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong9.Caption = Localization.ResourceStrings.GetString(33602)
+        Me.PngButtonLableLong9.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong9.Alpha = 255
+        Me.PngButtonLableLong9.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong9.HoverImage = Nothing
+        Me.PngButtonLableLong9.PanelImage = Nothing
         Me.PngButtonLableLong9.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong9.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong9.Location = New System.Drawing.Point(0, 324)
@@ -122,15 +122,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong8.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong8.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong8.SetIsActive(False)
-        Me.PngButtonLableLong8.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong8.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong8.SetCaption(Localization.ResourceStrings.GetString(28862))
-        Me.PngButtonLableLong8.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong8.SetAlpha(255)
-        Me.PngButtonLableLong8.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong8.SetHoverImage(Nothing)
-        Me.PngButtonLableLong8.SetPanelImage(Nothing)
+        Me.PngButtonLableLong8.IsActive = False
+        Me.PngButtonLableLong8.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong8.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong8.Caption = Localization.ResourceStrings.GetString(28862)
+        Me.PngButtonLableLong8.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong8.Alpha = 255
+        Me.PngButtonLableLong8.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong8.HoverImage = Nothing
+        Me.PngButtonLableLong8.PanelImage = Nothing
         Me.PngButtonLableLong8.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong8.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong8.Location = New System.Drawing.Point(0, 288)
@@ -153,15 +153,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong7.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong7.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong7.SetIsActive(False)
-        Me.PngButtonLableLong7.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong7.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong7.SetCaption(Localization.ResourceStrings.GetString(28876))
-        Me.PngButtonLableLong7.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong7.SetAlpha(255)
-        Me.PngButtonLableLong7.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong7.SetHoverImage(Nothing)
-        Me.PngButtonLableLong7.SetPanelImage(Nothing)
+        Me.PngButtonLableLong7.IsActive = False
+        Me.PngButtonLableLong7.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong7.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong7.Caption = Localization.ResourceStrings.GetString(28876)
+        Me.PngButtonLableLong7.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong7.Alpha = 255
+        Me.PngButtonLableLong7.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong7.HoverImage = Nothing
+        Me.PngButtonLableLong7.PanelImage = Nothing
         Me.PngButtonLableLong7.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong7.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong7.Location = New System.Drawing.Point(0, 252)
@@ -184,15 +184,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong6.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong6.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong6.SetIsActive(False)
-        Me.PngButtonLableLong6.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong6.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong6.SetCaption(Localization.ResourceStrings.GetString(28916))
-        Me.PngButtonLableLong6.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong6.SetAlpha(255)
-        Me.PngButtonLableLong6.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong6.SetHoverImage(Nothing)
-        Me.PngButtonLableLong6.SetPanelImage(Nothing)
+        Me.PngButtonLableLong6.IsActive = False
+        Me.PngButtonLableLong6.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong6.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong6.Caption = Localization.ResourceStrings.GetString(28916)
+        Me.PngButtonLableLong6.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong6.Alpha = 255
+        Me.PngButtonLableLong6.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong6.HoverImage = Nothing
+        Me.PngButtonLableLong6.PanelImage = Nothing
         Me.PngButtonLableLong6.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong6.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong6.Location = New System.Drawing.Point(0, 216)
@@ -215,15 +215,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong5.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong5.SetIsActive(False)
-        Me.PngButtonLableLong5.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong5.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong5.SetCaption(Localization.ResourceStrings.GetString(28904))
-        Me.PngButtonLableLong5.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong5.SetAlpha(255)
-        Me.PngButtonLableLong5.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong5.SetHoverImage(Nothing)
-        Me.PngButtonLableLong5.SetPanelImage(Nothing)
+        Me.PngButtonLableLong5.IsActive = False
+        Me.PngButtonLableLong5.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong5.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong5.Caption = Localization.ResourceStrings.GetString(28904)
+        Me.PngButtonLableLong5.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong5.Alpha = 255
+        Me.PngButtonLableLong5.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong5.HoverImage = Nothing
+        Me.PngButtonLableLong5.PanelImage = Nothing
         Me.PngButtonLableLong5.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong5.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong5.Location = New System.Drawing.Point(0, 180)
@@ -246,15 +246,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong4.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong4.SetIsActive(False)
-        Me.PngButtonLableLong4.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong4.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong4.SetCaption(Localization.ResourceStrings.GetString(28928))
-        Me.PngButtonLableLong4.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong4.SetAlpha(255)
-        Me.PngButtonLableLong4.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong4.SetHoverImage(Nothing)
-        Me.PngButtonLableLong4.SetPanelImage(Nothing)
+        Me.PngButtonLableLong4.IsActive = False
+        Me.PngButtonLableLong4.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong4.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong4.Caption = Localization.ResourceStrings.GetString(28928)
+        Me.PngButtonLableLong4.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong4.Alpha = 255
+        Me.PngButtonLableLong4.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong4.HoverImage = Nothing
+        Me.PngButtonLableLong4.PanelImage = Nothing
         Me.PngButtonLableLong4.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong4.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong4.Location = New System.Drawing.Point(0, 144)
@@ -277,15 +277,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong10.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong10.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong10.SetIsActive(False)
-        Me.PngButtonLableLong10.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong10.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong10.SetCaption(Localization.ResourceStrings.GetString(35708))
-        Me.PngButtonLableLong10.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong10.SetAlpha(255)
-        Me.PngButtonLableLong10.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong10.SetHoverImage(Nothing)
-        Me.PngButtonLableLong10.SetPanelImage(Nothing)
+        Me.PngButtonLableLong10.IsActive = False
+        Me.PngButtonLableLong10.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong10.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong10.Caption = Localization.ResourceStrings.GetString(35708)
+        Me.PngButtonLableLong10.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong10.Alpha = 255
+        Me.PngButtonLableLong10.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong10.HoverImage = Nothing
+        Me.PngButtonLableLong10.PanelImage = Nothing
         Me.PngButtonLableLong10.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong10.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong10.Location = New System.Drawing.Point(0, 108)
@@ -308,15 +308,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong3.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong3.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong3.SetIsActive(False)
-        Me.PngButtonLableLong3.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong3.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong3.SetCaption(Localization.ResourceStrings.GetString(28940))
-        Me.PngButtonLableLong3.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong3.SetAlpha(255)
-        Me.PngButtonLableLong3.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong3.SetHoverImage(Nothing)
-        Me.PngButtonLableLong3.SetPanelImage(Nothing)
+        Me.PngButtonLableLong3.IsActive = False
+        Me.PngButtonLableLong3.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong3.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong3.Caption = Localization.ResourceStrings.GetString(28940)
+        Me.PngButtonLableLong3.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong3.Alpha = 255
+        Me.PngButtonLableLong3.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong3.HoverImage = Nothing
+        Me.PngButtonLableLong3.PanelImage = Nothing
         Me.PngButtonLableLong3.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong3.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong3.Location = New System.Drawing.Point(0, 72)
@@ -339,15 +339,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong2.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong2.SetIsActive(False)
-        Me.PngButtonLableLong2.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong2.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong2.SetCaption(Localization.ResourceStrings.GetString(28888))
-        Me.PngButtonLableLong2.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong2.SetAlpha(255)
-        Me.PngButtonLableLong2.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong2.SetHoverImage(Nothing)
-        Me.PngButtonLableLong2.SetPanelImage(Nothing)
+        Me.PngButtonLableLong2.IsActive = False
+        Me.PngButtonLableLong2.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong2.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong2.Caption = Localization.ResourceStrings.GetString(28888)
+        Me.PngButtonLableLong2.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong2.Alpha = 255
+        Me.PngButtonLableLong2.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong2.HoverImage = Nothing
+        Me.PngButtonLableLong2.PanelImage = Nothing
         Me.PngButtonLableLong2.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong2.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong2.Location = New System.Drawing.Point(0, 36)
@@ -370,15 +370,15 @@ Partial Class MainForm
         '
         Me.PngButtonLableLong1.BackColor = System.Drawing.Color.Transparent
         Me.PngButtonLableLong1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
-        Me.PngButtonLableLong1.SetIsActive(False)
-        Me.PngButtonLableLong1.SetPressedImage(AppResources.ImageResources.GetImage071())
-        Me.PngButtonLableLong1.SetDisabledImage(AppResources.ImageResources.GetImage070())
-        Me.PngButtonLableLong1.SetCaption(Localization.ResourceStrings.GetString(35870))
-        Me.PngButtonLableLong1.SetNormalImage(AppResources.ImageResources.GetImage069())
-        Me.PngButtonLableLong1.SetAlpha(255)
-        Me.PngButtonLableLong1.SetTextColor(System.Drawing.Color.White)
-        Me.PngButtonLableLong1.SetHoverImage(Nothing)
-        Me.PngButtonLableLong1.SetPanelImage(Nothing)
+        Me.PngButtonLableLong1.IsActive = False
+        Me.PngButtonLableLong1.PressedImage = AppResources.ImageResources.GetImage071()
+        Me.PngButtonLableLong1.DisabledImage = AppResources.ImageResources.GetImage070()
+        Me.PngButtonLableLong1.Caption = Localization.ResourceStrings.GetString(35870)
+        Me.PngButtonLableLong1.NormalImage = AppResources.ImageResources.GetImage069()
+        Me.PngButtonLableLong1.Alpha = 255
+        Me.PngButtonLableLong1.TextColor = System.Drawing.Color.White
+        Me.PngButtonLableLong1.HoverImage = Nothing
+        Me.PngButtonLableLong1.PanelImage = Nothing
         Me.PngButtonLableLong1.Dock = System.Windows.Forms.DockStyle.Top
         Me.PngButtonLableLong1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.PngButtonLableLong1.Location = New System.Drawing.Point(0, 0)

@@ -166,37 +166,37 @@ Partial Class MainForm
     ''' outside 1 to 10 leaves all ten inactive.
     ''' </summary>
     Private Sub SelectButton(ByVal index As Long)
-        Me.PngButtonLableLong1.SetIsActive(False)
-        Me.PngButtonLableLong2.SetIsActive(False)
-        Me.PngButtonLableLong3.SetIsActive(False)
-        Me.PngButtonLableLong4.SetIsActive(False)
-        Me.PngButtonLableLong5.SetIsActive(False)
-        Me.PngButtonLableLong6.SetIsActive(False)
-        Me.PngButtonLableLong7.SetIsActive(False)
-        Me.PngButtonLableLong8.SetIsActive(False)
-        Me.PngButtonLableLong9.SetIsActive(False)
-        Me.PngButtonLableLong10.SetIsActive(False)
+        Me.PngButtonLableLong1.IsActive = False
+        Me.PngButtonLableLong2.IsActive = False
+        Me.PngButtonLableLong3.IsActive = False
+        Me.PngButtonLableLong4.IsActive = False
+        Me.PngButtonLableLong5.IsActive = False
+        Me.PngButtonLableLong6.IsActive = False
+        Me.PngButtonLableLong7.IsActive = False
+        Me.PngButtonLableLong8.IsActive = False
+        Me.PngButtonLableLong9.IsActive = False
+        Me.PngButtonLableLong10.IsActive = False
         Select Case index
             Case 1
-                Me.PngButtonLableLong1.SetIsActive(True)
+                Me.PngButtonLableLong1.IsActive = True
             Case 2
-                Me.PngButtonLableLong2.SetIsActive(True)
+                Me.PngButtonLableLong2.IsActive = True
             Case 3
-                Me.PngButtonLableLong3.SetIsActive(True)
+                Me.PngButtonLableLong3.IsActive = True
             Case 4
-                Me.PngButtonLableLong4.SetIsActive(True)
+                Me.PngButtonLableLong4.IsActive = True
             Case 5
-                Me.PngButtonLableLong5.SetIsActive(True)
+                Me.PngButtonLableLong5.IsActive = True
             Case 6
-                Me.PngButtonLableLong6.SetIsActive(True)
+                Me.PngButtonLableLong6.IsActive = True
             Case 7
-                Me.PngButtonLableLong7.SetIsActive(True)
+                Me.PngButtonLableLong7.IsActive = True
             Case 8
-                Me.PngButtonLableLong8.SetIsActive(True)
+                Me.PngButtonLableLong8.IsActive = True
             Case 9
-                Me.PngButtonLableLong9.SetIsActive(True)
+                Me.PngButtonLableLong9.IsActive = True
             Case 10
-                Me.PngButtonLableLong10.SetIsActive(True)
+                Me.PngButtonLableLong10.IsActive = True
         End Select
     End Sub
 

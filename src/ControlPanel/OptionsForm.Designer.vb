@@ -486,8 +486,8 @@ Partial Class OptionsForm
         MyTextBox8.Location = New Point(253, 82)
         MyTextBox8.MaxLength = 500
         MyTextBox8.Name = Localization.ResourceStrings.GetString(24226)
-        MyTextBox8.ProfileText = ""
-        MyTextBox8.ProfileFlag = True
+        MyTextBox8.HintText = ""
+        MyTextBox8.ShowContextMenu = True
         MyTextBox8.Size = New Size(298, 21)
         MyTextBox8.TabIndex = 15
         '
@@ -523,8 +523,8 @@ Partial Class OptionsForm
         MyTextBox5.Location = New Point(253, 50)
         MyTextBox5.MaxLength = 20
         MyTextBox5.Name = Localization.ResourceStrings.GetString(20340)
-        MyTextBox5.ProfileText = ""
-        MyTextBox5.ProfileFlag = True
+        MyTextBox5.HintText = ""
+        MyTextBox5.ShowContextMenu = True
         MyTextBox5.Size = New Size(114, 21)
         MyTextBox5.TabIndex = 9
         MyTextBox5.UseSystemPasswordChar = True
@@ -543,8 +543,8 @@ Partial Class OptionsForm
         MyTextBox4.Location = New Point(253, 18)
         MyTextBox4.MaxLength = 20
         MyTextBox4.Name = Localization.ResourceStrings.GetString(20254)
-        MyTextBox4.ProfileText = ""
-        MyTextBox4.ProfileFlag = True
+        MyTextBox4.HintText = ""
+        MyTextBox4.ShowContextMenu = True
         MyTextBox4.Size = New Size(114, 21)
         MyTextBox4.TabIndex = 7
         MyTextBox4.UseSystemPasswordChar = True
@@ -563,8 +563,8 @@ Partial Class OptionsForm
         MyTextBox3.Location = New Point(67, 82)
         MyTextBox3.MaxLength = 50
         MyTextBox3.Name = Localization.ResourceStrings.GetString(20164)
-        MyTextBox3.ProfileText = ""
-        MyTextBox3.ProfileFlag = True
+        MyTextBox3.HintText = ""
+        MyTextBox3.ShowContextMenu = True
         MyTextBox3.Size = New Size(114, 21)
         MyTextBox3.TabIndex = 5
         '
@@ -582,8 +582,8 @@ Partial Class OptionsForm
         MyTextBox2.Location = New Point(67, 50)
         MyTextBox2.MaxLength = 20
         MyTextBox2.Name = Localization.ResourceStrings.GetString(13110)
-        MyTextBox2.ProfileText = ""
-        MyTextBox2.ProfileFlag = True
+        MyTextBox2.HintText = ""
+        MyTextBox2.ShowContextMenu = True
         MyTextBox2.Size = New Size(114, 21)
         MyTextBox2.TabIndex = 3
         '
@@ -601,8 +601,8 @@ Partial Class OptionsForm
         MyTextBox1.Location = New Point(67, 18)
         MyTextBox1.MaxLength = 20
         MyTextBox1.Name = Localization.ResourceStrings.GetString(12916)
-        MyTextBox1.ProfileText = ""
-        MyTextBox1.ProfileFlag = True
+        MyTextBox1.HintText = ""
+        MyTextBox1.ShowContextMenu = True
         MyTextBox1.Size = New Size(114, 21)
         MyTextBox1.TabIndex = 1
         '

@@ -6,10 +6,10 @@ Namespace Handlers
     ''' The program's glass ("crystal") button: a rounded body in BaseColor with a light top
     ''' half, drawn at CoverAlpha at rest, EnterAlpha under the mouse and DownAlpha while pressed;
     ''' ButtonText (the control's Text) centred in FocusTextColor. Clicks come as Click and
-    ''' MouseClick, as on any control.
+    ''' MouseClick, as on any control; it is a UserControl, whose Load some screens handle.
     ''' </summary>
     Friend Class StyledButton
-        Inherits Control
+        Inherits UserControl
 
         Private _baseColor As Color = Color.MediumAquamarine
         Private _focusTextColor As Color = Color.Black

@@ -370,7 +370,7 @@ Partial Friend Class MainForm
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(68, 38)
         Me.MyComboBox1.Name = Localization.ResourceStrings.GetString(27760)
-        Me.MyComboBox1.TextValue = ""
+        Me.MyComboBox1.PlaceholderText = ""
         Me.MyComboBox1.Size = New System.Drawing.Size(107, 20)
         Me.MyComboBox1.TabIndex = 55
         '
@@ -388,8 +388,8 @@ Partial Friend Class MainForm
         ' Read-only, so this box displays values and is not an entry field. The same applies to
         ' MyLineTextBox3.
         Me.MyLineTextBox4.ReadOnly = True
-        Me.MyLineTextBox4.TextValue = ""
-        Me.MyLineTextBox4.Flag = True
+        Me.MyLineTextBox4.HintText = ""
+        Me.MyLineTextBox4.ShowContextMenu = True
         Me.MyLineTextBox4.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox4.TabIndex = 53
         '
@@ -455,8 +455,8 @@ Partial Friend Class MainForm
         Me.MyLineTextBox3.MaxLength = 20
         Me.MyLineTextBox3.Name = Localization.ResourceStrings.GetString(50292)
         Me.MyLineTextBox3.ReadOnly = True
-        Me.MyLineTextBox3.TextValue = ""
-        Me.MyLineTextBox3.Flag = True
+        Me.MyLineTextBox3.HintText = ""
+        Me.MyLineTextBox3.ShowContextMenu = True
         Me.MyLineTextBox3.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox3.TabIndex = 6
         '
@@ -500,8 +500,8 @@ Partial Friend Class MainForm
         ' This field takes up to 200 typed characters, against 20 for MyLineTextBox1, 3 and 4.
         Me.MyLineTextBox2.MaxLength = 200
         Me.MyLineTextBox2.Name = Localization.ResourceStrings.GetString(50334)
-        Me.MyLineTextBox2.TextValue = ""
-        Me.MyLineTextBox2.Flag = True
+        Me.MyLineTextBox2.HintText = ""
+        Me.MyLineTextBox2.ShowContextMenu = True
         Me.MyLineTextBox2.Size = New System.Drawing.Size(325, 19)
         Me.MyLineTextBox2.TabIndex = 1
         '
@@ -513,8 +513,8 @@ Partial Friend Class MainForm
         Me.MyLineTextBox1.Location = New System.Drawing.Point(252, 39)
         Me.MyLineTextBox1.MaxLength = 20
         Me.MyLineTextBox1.Name = Localization.ResourceStrings.GetString(81026)
-        Me.MyLineTextBox1.TextValue = ""
-        Me.MyLineTextBox1.Flag = True
+        Me.MyLineTextBox1.HintText = ""
+        Me.MyLineTextBox1.ShowContextMenu = True
         Me.MyLineTextBox1.Size = New System.Drawing.Size(125, 19)
         ' TabIndex 0 makes MyLineTextBox1 the first tab stop in MyPanel3, with MyLineTextBox2
         ' (TabIndex 1) next.
@@ -734,9 +734,9 @@ Partial Friend Class MainForm
         Me.MyTextBox1.Name = Localization.ResourceStrings.GetString(12916)
         ' Text and TextValue are both set from entry 49358. Change them together so they keep the
         ' same starting value.
-        Me.MyTextBox1.TextValue = Localization.ResourceStrings.GetString(49358)
-        Me.MyTextBox1.EnabledFlag = True
-        Me.MyTextBox1.Flag = True
+        Me.MyTextBox1.HintText = Localization.ResourceStrings.GetString(49358)
+        Me.MyTextBox1.ShowHint = True
+        Me.MyTextBox1.ShowContextMenu = True
         Me.MyTextBox1.Size = New System.Drawing.Size(408, 47)
         Me.MyTextBox1.TabIndex = 0
         Me.MyTextBox1.Text = Localization.ResourceStrings.GetString(49358)

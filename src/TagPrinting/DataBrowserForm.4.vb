@@ -74,8 +74,8 @@ Partial Class DataBrowserForm
         Dim dv2 As New DataView
         Dim ws As Integer, i0 As Integer, i1 As Integer, i2 As Integer
 
-        TreeViewComboBox1.Nodes.Clear()
-        rootNode = TreeViewComboBox1.Nodes.Add("", Localization.ResourceStrings.agff(28356))
+        TreeViewComboBox1.TreeNodes.Clear()
+        rootNode = TreeViewComboBox1.TreeNodes.Add("", Localization.ResourceStrings.agff(28356))
         dt = ResolveIdt(Localization.ResourceStrings.agff(28368))
         Dim classTable As New DataTable
         classTable = ResolveIdt(Localization.ResourceStrings.agff(28512))
@@ -104,8 +104,8 @@ Partial Class DataBrowserForm
         Next
 
         Try
-            TreeViewComboBox1.Nodes.Item(0).Expand()
-            TreeViewComboBox1.Nodes.Item(0).ExpandAll()
+            TreeViewComboBox1.TreeNodes.Item(0).Expand()
+            TreeViewComboBox1.TreeNodes.Item(0).ExpandAll()
         Catch ex As Exception
         End Try
     End Sub

@@ -421,13 +421,13 @@ Partial Class MainForm
         '
         Me.MyProgress1.BackColor = System.Drawing.Color.FromArgb(CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(252, Byte), Integer))
         Me.MyProgress1.BackgroundImage = CType(resources.GetObject(Localization.ResourceStrings.GetString(25018)), System.Drawing.Image)
-        Me.MyProgress1.PrinterScale = 0.0!
-        Me.MyProgress1.PrinterFlag = False
+        Me.MyProgress1.SetPercentage(0.0!)
+        Me.MyProgress1.SetShowPercentage(False)
         Me.MyProgress1.Location = New System.Drawing.Point(241, 82)
         Me.MyProgress1.Name = Localization.ResourceStrings.GetString(25076)
-        Me.MyProgress1.PrinterOffset = 0L
-        Me.MyProgress1.PrinterName = Localization.ResourceStrings.GetString(25102)
-        Me.MyProgress1.PrinterDevice = Nothing
+        Me.MyProgress1.SetTickCount(0L)
+        Me.MyProgress1.SetMessageTitle(Localization.ResourceStrings.GetString(25102))
+        Me.MyProgress1.SetStatusText(Nothing)
         Me.MyProgress1.Size = New System.Drawing.Size(301, 84)
         Me.MyProgress1.TabIndex = 20
         Me.MyProgress1.Visible = False
@@ -601,9 +601,9 @@ Partial Class MainForm
         Me.MyTextBox3.ForeColor = System.Drawing.Color.Silver
         Me.MyTextBox3.Location = New System.Drawing.Point(487, 11)
         Me.MyTextBox3.Name = Localization.ResourceStrings.GetString(20164)
-        Me.MyTextBox3.ViewLabel = Localization.ResourceStrings.GetString(49358)
-        Me.MyTextBox3.ViewShowFlag = True
-        Me.MyTextBox3.ViewLockFlag = True
+        Me.MyTextBox3.HintText = Localization.ResourceStrings.GetString(49358)
+        Me.MyTextBox3.ShowHint = True
+        Me.MyTextBox3.ShowContextMenu = True
         Me.MyTextBox3.Size = New System.Drawing.Size(289, 47)
         Me.MyTextBox3.TabIndex = 106
         Me.MyTextBox3.Text = Localization.ResourceStrings.GetString(49358)
@@ -647,8 +647,8 @@ Partial Class MainForm
         Me.MyComboBox6.Location = New System.Drawing.Point(317, 170)
         Me.MyComboBox6.MaxDropDownItems = 1
         Me.MyComboBox6.Name = Localization.ResourceStrings.GetString(27630)
-        Me.MyComboBox6.EntryLabel = ""
-        Me.MyComboBox6.EntryFlag = True
+        Me.MyComboBox6.PlaceholderText = ""
+        Me.MyComboBox6.ShowContextMenu = True
         Me.MyComboBox6.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox6.TabIndex = 91
         '
@@ -659,8 +659,8 @@ Partial Class MainForm
         Me.MyComboBox5.Location = New System.Drawing.Point(317, 139)
         Me.MyComboBox5.MaxDropDownItems = 1
         Me.MyComboBox5.Name = Localization.ResourceStrings.GetString(27656)
-        Me.MyComboBox5.EntryLabel = ""
-        Me.MyComboBox5.EntryFlag = True
+        Me.MyComboBox5.PlaceholderText = ""
+        Me.MyComboBox5.ShowContextMenu = True
         Me.MyComboBox5.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox5.TabIndex = 90
         '
@@ -671,8 +671,8 @@ Partial Class MainForm
         Me.MyComboBox4.Location = New System.Drawing.Point(317, 111)
         Me.MyComboBox4.MaxDropDownItems = 1
         Me.MyComboBox4.Name = Localization.ResourceStrings.GetString(27682)
-        Me.MyComboBox4.EntryLabel = ""
-        Me.MyComboBox4.EntryFlag = True
+        Me.MyComboBox4.PlaceholderText = ""
+        Me.MyComboBox4.ShowContextMenu = True
         Me.MyComboBox4.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox4.TabIndex = 89
         '
@@ -683,8 +683,8 @@ Partial Class MainForm
         Me.MyComboBox3.Location = New System.Drawing.Point(317, 13)
         Me.MyComboBox3.MaxDropDownItems = 1
         Me.MyComboBox3.Name = Localization.ResourceStrings.GetString(27708)
-        Me.MyComboBox3.EntryLabel = ""
-        Me.MyComboBox3.EntryFlag = True
+        Me.MyComboBox3.PlaceholderText = ""
+        Me.MyComboBox3.ShowContextMenu = True
         Me.MyComboBox3.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox3.TabIndex = 88
         '
@@ -695,8 +695,8 @@ Partial Class MainForm
         Me.MyComboBox2.Location = New System.Drawing.Point(317, 80)
         Me.MyComboBox2.MaxDropDownItems = 1
         Me.MyComboBox2.Name = Localization.ResourceStrings.GetString(27734)
-        Me.MyComboBox2.EntryLabel = ""
-        Me.MyComboBox2.EntryFlag = True
+        Me.MyComboBox2.PlaceholderText = ""
+        Me.MyComboBox2.ShowContextMenu = True
         Me.MyComboBox2.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox2.TabIndex = 87
         '
@@ -709,18 +709,18 @@ Partial Class MainForm
         Me.MyComboBox9.Location = New System.Drawing.Point(317, 47)
         Me.MyComboBox9.MaxDropDownItems = 1
         Me.MyComboBox9.Name = Localization.ResourceStrings.GetString(71108)
-        Me.MyComboBox9.EntryLabel = ""
-        Me.MyComboBox9.EntryFlag = True
+        Me.MyComboBox9.PlaceholderText = ""
+        Me.MyComboBox9.ShowContextMenu = True
         Me.MyComboBox9.Size = New System.Drawing.Size(110, 20)
         Me.MyComboBox9.TabIndex = 85
         '
         'TreeViewComboBox1
         '
-        Me.TreeViewComboBox1.TreeFlag = False
-        Me.TreeViewComboBox1.TreeImageList = Nothing
+        Me.TreeViewComboBox1.IsLocked = False
+        Me.TreeViewComboBox1.ImageList = Nothing
         Me.TreeViewComboBox1.Location = New System.Drawing.Point(317, 47)
         Me.TreeViewComboBox1.Name = Localization.ResourceStrings.GetString(27786)
-        Me.TreeViewComboBox1.TreeRootNode = Nothing
+        Me.TreeViewComboBox1.SelectedNode = Nothing
         Me.TreeViewComboBox1.Size = New System.Drawing.Size(110, 22)
         Me.TreeViewComboBox1.TabIndex = 86
         '
@@ -729,12 +729,12 @@ Partial Class MainForm
         Me.MyTextBox16.Location = New System.Drawing.Point(535, 173)
         Me.MyTextBox16.MaxLength = 50
         Me.MyTextBox16.Name = Localization.ResourceStrings.GetString(27906)
-        Me.MyTextBox16.ViewLabel = ""
-        Me.MyTextBox16.ViewLockFlag = True
+        Me.MyTextBox16.HintText = ""
+        Me.MyTextBox16.ShowContextMenu = True
         Me.MyTextBox16.Size = New System.Drawing.Size(104, 21)
         Me.MyTextBox16.TabIndex = 81
         Me.MyTextBox16.Text = Localization.ResourceStrings.GetString(7612)
-        Me.MyTextBox16.ViewMode = InputControls.CustomTextBox.TextDataType.Int
+        Me.MyTextBox16.DataType = InputControls.CustomTextBox.TextDataType.Int
         '
         'Label16
         '
@@ -750,12 +750,12 @@ Partial Class MainForm
         Me.MyTextBox15.Location = New System.Drawing.Point(535, 142)
         Me.MyTextBox15.MaxLength = 50
         Me.MyTextBox15.Name = Localization.ResourceStrings.GetString(27962)
-        Me.MyTextBox15.ViewLabel = ""
-        Me.MyTextBox15.ViewLockFlag = True
+        Me.MyTextBox15.HintText = ""
+        Me.MyTextBox15.ShowContextMenu = True
         Me.MyTextBox15.Size = New System.Drawing.Size(104, 21)
         Me.MyTextBox15.TabIndex = 79
         Me.MyTextBox15.Text = Localization.ResourceStrings.GetString(4224)
-        Me.MyTextBox15.ViewMode = InputControls.CustomTextBox.TextDataType.Float
+        Me.MyTextBox15.DataType = InputControls.CustomTextBox.TextDataType.Float
         '
         'Label15
         '
@@ -771,12 +771,12 @@ Partial Class MainForm
         Me.MyTextBox14.Location = New System.Drawing.Point(535, 109)
         Me.MyTextBox14.MaxLength = 50
         Me.MyTextBox14.Name = Localization.ResourceStrings.GetString(28018)
-        Me.MyTextBox14.ViewLabel = ""
-        Me.MyTextBox14.ViewLockFlag = True
+        Me.MyTextBox14.HintText = ""
+        Me.MyTextBox14.ShowContextMenu = True
         Me.MyTextBox14.Size = New System.Drawing.Size(104, 21)
         Me.MyTextBox14.TabIndex = 77
         Me.MyTextBox14.Text = Localization.ResourceStrings.GetString(4224)
-        Me.MyTextBox14.ViewMode = InputControls.CustomTextBox.TextDataType.Int
+        Me.MyTextBox14.DataType = InputControls.CustomTextBox.TextDataType.Int
         '
         'Label14
         '
@@ -792,12 +792,12 @@ Partial Class MainForm
         Me.MyTextBox13.Location = New System.Drawing.Point(535, 75)
         Me.MyTextBox13.MaxLength = 50
         Me.MyTextBox13.Name = Localization.ResourceStrings.GetString(28074)
-        Me.MyTextBox13.ViewLabel = ""
-        Me.MyTextBox13.ViewLockFlag = True
+        Me.MyTextBox13.HintText = ""
+        Me.MyTextBox13.ShowContextMenu = True
         Me.MyTextBox13.Size = New System.Drawing.Size(104, 21)
         Me.MyTextBox13.TabIndex = 75
         Me.MyTextBox13.Text = Localization.ResourceStrings.GetString(7612)
-        Me.MyTextBox13.ViewMode = InputControls.CustomTextBox.TextDataType.Int
+        Me.MyTextBox13.DataType = InputControls.CustomTextBox.TextDataType.Int
         '
         'Label13
         '
@@ -868,8 +868,8 @@ Partial Class MainForm
         Me.MyTextBox4.MaxLength = 50
         Me.MyTextBox4.Name = Localization.ResourceStrings.GetString(20254)
         Me.MyTextBox4.ReadOnly = True
-        Me.MyTextBox4.ViewLabel = ""
-        Me.MyTextBox4.ViewLockFlag = True
+        Me.MyTextBox4.HintText = ""
+        Me.MyTextBox4.ShowContextMenu = True
         Me.MyTextBox4.Size = New System.Drawing.Size(162, 21)
         Me.MyTextBox4.TabIndex = 64
         '
@@ -887,8 +887,8 @@ Partial Class MainForm
         Me.MyTextBox2.Location = New System.Drawing.Point(69, 47)
         Me.MyTextBox2.MaxLength = 50
         Me.MyTextBox2.Name = Localization.ResourceStrings.GetString(13110)
-        Me.MyTextBox2.ViewLabel = ""
-        Me.MyTextBox2.ViewLockFlag = True
+        Me.MyTextBox2.HintText = ""
+        Me.MyTextBox2.ShowContextMenu = True
         Me.MyTextBox2.Size = New System.Drawing.Size(162, 21)
         Me.MyTextBox2.TabIndex = 62
         '
@@ -906,8 +906,8 @@ Partial Class MainForm
         Me.MyTextBox1.Location = New System.Drawing.Point(69, 13)
         Me.MyTextBox1.MaxLength = 50
         Me.MyTextBox1.Name = Localization.ResourceStrings.GetString(12916)
-        Me.MyTextBox1.ViewLabel = ""
-        Me.MyTextBox1.ViewLockFlag = True
+        Me.MyTextBox1.HintText = ""
+        Me.MyTextBox1.ShowContextMenu = True
         Me.MyTextBox1.Size = New System.Drawing.Size(102, 21)
         Me.MyTextBox1.TabIndex = 60
         '
@@ -945,9 +945,9 @@ Partial Class MainForm
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(73, 41)
         Me.MyComboBox1.Name = Localization.ResourceStrings.GetString(27760)
-        Me.MyComboBox1.EntryLabel = ""
-        Me.MyComboBox1.EntryFlag = True
-        Me.MyComboBox1.EntryVisibleFlag = True
+        Me.MyComboBox1.PlaceholderText = ""
+        Me.MyComboBox1.ShowContextMenu = True
+        Me.MyComboBox1.ShowQueryList = True
         Me.MyComboBox1.Size = New System.Drawing.Size(179, 20)
         Me.MyComboBox1.TabIndex = 21
         '
@@ -961,8 +961,8 @@ Partial Class MainForm
         Me.MyLineTextBox4.MaxLength = 20
         Me.MyLineTextBox4.Name = Localization.ResourceStrings.GetString(50232)
         Me.MyLineTextBox4.ReadOnly = True
-        Me.MyLineTextBox4.ViewLabel = ""
-        Me.MyLineTextBox4.ViewLockFlag = True
+        Me.MyLineTextBox4.HintText = ""
+        Me.MyLineTextBox4.ShowContextMenu = True
         Me.MyLineTextBox4.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox4.TabIndex = 18
         '
@@ -1006,8 +1006,8 @@ Partial Class MainForm
         Me.MyLineTextBox3.MaxLength = 20
         Me.MyLineTextBox3.Name = Localization.ResourceStrings.GetString(50292)
         Me.MyLineTextBox3.ReadOnly = True
-        Me.MyLineTextBox3.ViewLabel = ""
-        Me.MyLineTextBox3.ViewLockFlag = True
+        Me.MyLineTextBox3.HintText = ""
+        Me.MyLineTextBox3.ShowContextMenu = True
         Me.MyLineTextBox3.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox3.TabIndex = 16
         '
@@ -1038,8 +1038,8 @@ Partial Class MainForm
         Me.MyLineTextBox2.Location = New System.Drawing.Point(349, 40)
         Me.MyLineTextBox2.MaxLength = 200
         Me.MyLineTextBox2.Name = Localization.ResourceStrings.GetString(50334)
-        Me.MyLineTextBox2.ViewLabel = ""
-        Me.MyLineTextBox2.ViewLockFlag = True
+        Me.MyLineTextBox2.HintText = ""
+        Me.MyLineTextBox2.ShowContextMenu = True
         Me.MyLineTextBox2.Size = New System.Drawing.Size(608, 19)
         Me.MyLineTextBox2.TabIndex = 11
         '

@@ -52,8 +52,8 @@ Partial Friend Class MainForm
         Dim levelTwoView As New DataView
         Dim levelThreeView As New DataView
         ' Clearing first keeps a rebuild from adding a second root.
-        TreeViewComboBox1.Nodes.Clear()
-        rootNode = TreeViewComboBox1.Nodes.Add("", Localization.ResourceStrings.GetString(28356))
+        TreeViewComboBox1.TreeNodes.Clear()
+        rootNode = TreeViewComboBox1.TreeNodes.Add("", Localization.ResourceStrings.GetString(28356))
         categoryTable = CType(ConvertValue(Localization.ResourceStrings.GetString(28368)), DataTable)
         Dim allTable As New DataTable
         allTable = CType(ConvertValue(Localization.ResourceStrings.GetString(28512)), DataTable)
@@ -88,8 +88,8 @@ Partial Friend Class MainForm
             Next
         Next
         Try
-            TreeViewComboBox1.Nodes(0).Expand()
-            TreeViewComboBox1.Nodes(0).ExpandAll()
+            TreeViewComboBox1.TreeNodes(0).Expand()
+            TreeViewComboBox1.TreeNodes(0).ExpandAll()
         Catch ex As Exception
         End Try
     End Sub

@@ -226,7 +226,7 @@ Partial Class QuickLoginForm
         Me.ImagedComboBox1.FormattingEnabled = True
         Me.ImagedComboBox1.Location = New System.Drawing.Point(364, 131)
         Me.ImagedComboBox1.Name = "ImagedComboBox1"
-        Me.ImagedComboBox1.SetOwnerDraw(True)
+        Me.ImagedComboBox1.OwnerDraw = True
         Me.ImagedComboBox1.Size = New System.Drawing.Size(165, 30)
         Me.ImagedComboBox1.TabIndex = 70
         Me.ImagedComboBox1.Visible = False

@@ -136,9 +136,9 @@ Partial Class MainForm
         Me.MtSplitter1.Name = Localization.ResourceStrings.agff(6974)
         Me.MtSplitter1.Size = New System.Drawing.Size(4, 498)
         Me.MtSplitter1.BackColor = System.Drawing.Color.Transparent
-        Me.MtSplitter1.BorderColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
-        Me.MtSplitter1.ForeColor = System.Drawing.SystemColors.ButtonHighlight
-        Me.MtSplitter1.Opacity = 90.0!
+        Me.MtSplitter1.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
+        Me.MtSplitter1.LightColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.MtSplitter1.GradientAngle = 90.0!
         Me.MtSplitter1.TabIndex = 49
         Me.MtSplitter1.TabStop = False
         '
@@ -371,9 +371,9 @@ Partial Class MainForm
         Me.MyTextBox3.Location = New System.Drawing.Point(2, 9)
         Me.MyTextBox3.MaxLength = 50
         Me.MyTextBox3.Name = Localization.ResourceStrings.agff(20164)
-        Me.MyTextBox3.WatermarkText = Localization.ResourceStrings.agff(49358)
-        Me.MyTextBox3.WatermarkEnabled = True
-        Me.MyTextBox3.WatermarkVisible = True
+        Me.MyTextBox3.HintText = Localization.ResourceStrings.agff(49358)
+        Me.MyTextBox3.ShowHint = True
+        Me.MyTextBox3.ShowContextMenu = True
         Me.MyTextBox3.Size = New System.Drawing.Size(270, 31)
         Me.MyTextBox3.TabIndex = 107
         Me.MyTextBox3.Text = Localization.ResourceStrings.agff(49358)
