@@ -56,7 +56,7 @@ Friend Class MainForm
         CallByName(CallByName(DataGridView1.DataSource, ResourceStrings.GetString(25320), CallType.Get), ResourceStrings.GetString(8066), CallType.Method, "")
         RowNum = DataGridView1.RowCount - 1
         Try
-            For i = 0 To DataGridView1.Columns.Count - 1
+            For i As Integer = 0 To DataGridView1.Columns.Count - 1
                 ' Sorting is turned off because a sort could move the filler away from the bottom,
                 ' and this code and the numbering handlers always take the filler to be the last
                 ' row.
@@ -166,7 +166,7 @@ Friend Class MainForm
         ' Same filler-row steps as DGV1_AddBlankRow, applied to the detail grid.
         RowNum = DataGridView2.RowCount - 1
         Try
-            For i = 0 To DataGridView2.Columns.Count - 1
+            For i As Integer = 0 To DataGridView2.Columns.Count - 1
                 DataGridView2.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         Catch ex As Exception

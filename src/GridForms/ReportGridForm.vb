@@ -55,7 +55,7 @@ Namespace GridForms
             Dim RowsCount As Integer = CInt(DataGridView1.RowCount - 1) '获取当前表格行数（总行数）
 
             Try
-                For i = 0 To DataGridView1.Columns.Count - 1
+                For i As Integer = 0 To DataGridView1.Columns.Count - 1
                     DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
                 Next
             Catch ex As Exception

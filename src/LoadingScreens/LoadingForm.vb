@@ -20,7 +20,7 @@ Class LoadingForm
 
         ' Only archives 30 to 40 days old are removed; older files stay if the program was not run
         ' within that window.
-        For i = 30 To 40
+        For i As Integer = 30 To 40
             Dim datekk As Date = Now.AddDays(-i)
             Dim Datess As String = Application.StartupPath + "\打印存档\" + datekk.Year.ToString + datekk.Month.ToString + datekk.Day.ToString + ".txt"
             Try

@@ -48,7 +48,7 @@ Class ReportForm
         '最后一行
         Dim 最后行 As Integer = Me.DataGridView1.RowCount - 1
         Try
-            For i = 0 To Me.DataGridView1.Columns.Count - 1
+            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
                 '单击列头排序则取消
                 Me.DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
@@ -84,14 +84,14 @@ Class ReportForm
     '创建一行时加载新行的行头数字
     Private Sub DataGridView1_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         ' Stops at Count - 2 so the filler row keeps an empty header.
-        For i = 0 To Me.DataGridView1.Rows.Count - 2
+        For i As Integer = 0 To Me.DataGridView1.Rows.Count - 2
             Me.DataGridView1.Rows(i).HeaderCell.Value = (i + 1).ToString()
         Next
     End Sub
 
     '删除一行时减少行号
     Private Sub DataGridView1_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
-        For i = 0 To Me.DataGridView1.Rows.Count - 2
+        For i As Integer = 0 To Me.DataGridView1.Rows.Count - 2
             Me.DataGridView1.Rows(i).HeaderCell.Value = (i + 1).ToString()
         Next
     End Sub
@@ -110,7 +110,7 @@ Class ReportForm
 
     Private Sub 设置列宽()
         Try
-            For i = 0 To Me.DataGridView1.Columns.Count - 1
+            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
                 ' DataGridView2 holds the totals under the same columns, so widths are copied to
                 ' keep them aligned. If DataGridView1 has more columns than the six made in 添加表头,
                 ' the loop stops at the first missing one.
@@ -134,7 +134,7 @@ Class ReportForm
         Me.DataGridView2.Columns.Add(CStr(3), "")
         Me.DataGridView2.Columns.Add(CStr(4), "")
         Me.DataGridView2.Columns.Add(CStr(5), "")
-        For i = 0 To Me.DataGridView2.Columns.Count - 1
+        For i As Integer = 0 To Me.DataGridView2.Columns.Count - 1
             Me.DataGridView2.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
         Next
         Me.DataGridView2.TopLeftHeaderCell.Value = ho.ResourceStrings.GetString(49778)
@@ -162,7 +162,7 @@ Class ReportForm
     Private Function 计算数量合计() As Double
         Dim 合计 As Double = 0
         ' Skips the last row, which is the filler and holds no goods.
-        For i = 0 To Me.DataGridView1.RowCount - 2
+        For i As Integer = 0 To Me.DataGridView1.RowCount - 2
             Dim 行 As New Clock.TimestampCache
             行 = 读取行数据(i)
             合计 += 行.Quantity
@@ -172,7 +172,7 @@ Class ReportForm
 
     Private Function 计算重量合计() As Double
         Dim 合计 As Double = 0
-        For i = 0 To Me.DataGridView1.RowCount - 2
+        For i As Integer = 0 To Me.DataGridView1.RowCount - 2
             Dim 行 As New Clock.TimestampCache
             行 = 读取行数据(i)
             合计 += 行.Weight
@@ -212,7 +212,7 @@ Class ReportForm
             ' The blank first item allows an empty choice, which ToolStripButton2 rejects before
             ' saving.
             MyComboBox1.Items.Add("")
-            For i = 0 To 数据集对象.Length - 1
+            For i As Integer = 0 To 数据集对象.Length - 1
                 MyComboBox1.Items.Add(数据集对象(i))
             Next
         End If

@@ -102,7 +102,7 @@ Partial Friend Class DataExportForm
         Dim c As New DataGridViewTextBoxColumn
         ' Count - 2 leaves the last row without a number.
         Dim s As Integer = DataGridView1.Rows.Count - 2
-        For i = 0 To s
+        For i As Integer = 0 To s
             Dim YY As Integer
             YY = i + 1
             DataGridView1.Rows(i).HeaderCell.Value = YY.ToString
@@ -112,7 +112,7 @@ Partial Friend Class DataExportForm
     Private Sub DataGridView1_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         Dim c As New DataGridViewTextBoxColumn
         Dim s As Integer = DataGridView1.Rows.Count - 2
-        For i = 0 To s
+        For i As Integer = 0 To s
             Dim YY As Integer
             YY = i + 1
             DataGridView1.Rows(i).HeaderCell.Value = YY.ToString

@@ -5,13 +5,13 @@ Partial Friend Class MainForm
     Private Sub HandleRowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
         ' The last row is left unnumbered. With 5 rows, rows 0 to 3 get 1 to 4. With 0 or 1 rows
         ' the loop does not run.
-        For i = 0 To DataGridView1.Rows.Count - 2
+        For i As Integer = 0 To DataGridView1.Rows.Count - 2
             DataGridView1.Rows(i).HeaderCell.Value = (i + 1).ToString
         Next
     End Sub
 
     Private Sub HandleRowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
-        For i = 0 To DataGridView1.Rows.Count - 2
+        For i As Integer = 0 To DataGridView1.Rows.Count - 2
             DataGridView1.Rows(i).HeaderCell.Value = (i + 1).ToString
         Next
     End Sub
@@ -32,7 +32,7 @@ Partial Friend Class MainForm
         ' column's width is derived from.
         Dim minWidth As Double = 0.0
         Try
-            For i = 0 To DataGridView1.Columns.Count - 1
+            For i As Integer = 0 To DataGridView1.Columns.Count - 1
                 If DataGridView1.Columns(i).Visible Then
                     If Not i = DataGridView1.Columns.Count - 1 Then
                         minWidth += DataGridView1.Columns(i).Width

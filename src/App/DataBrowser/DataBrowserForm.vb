@@ -279,7 +279,7 @@ Partial Class DataBrowserForm
         Try
             ' Sorting stays off so the filler row stays last, which the numbering, selection and
             ' sizing code rely on.
-            For i = 0 To Me.DataGridView1.Columns.Count - 1
+            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
                 Me.DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         Catch ex As Exception

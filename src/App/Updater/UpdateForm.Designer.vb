@@ -117,12 +117,12 @@ Partial Friend Class UpdateForm
         '
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        Me.PngButton1.DownImage(Nothing)
-        Me.PngButton1.Caption("")
-        Me.PngButton1.EnterImage(Nothing)
-        Me.PngButton1.Opacity(255)
-        Me.PngButton1.TintColor(System.Drawing.Color.White)
-        Me.PngButton1.LeaveImage(Nothing)
+        Me.PngButton1.DownImage = Nothing
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = Nothing
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = Nothing
         Me.PngButton1.Location = New System.Drawing.Point(386, 0)
         Me.PngButton1.Name = ResourceStrings.GetString(12266)
         Me.PngButton1.Size = New System.Drawing.Size(43, 23)
