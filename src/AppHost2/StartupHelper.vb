@@ -22,6 +22,12 @@ Namespace AppHost2
         End Sub
         Sub RegisterInstance(ByVal instance As Object)
         End Sub
+        Sub icn(ByVal instance As Object)
+        End Sub
+        Sub acyw(ByVal instance As Object)
+        End Sub
+        Sub InitializeGateway(ByVal instance As Object)
+        End Sub
         Sub RegisterForm(ByVal instance As Object)
         End Sub
         Sub PrepareInstance(ByVal instance As Object)

@@ -197,8 +197,8 @@ Friend Class QuickLoginForm
                 ShowTip("手机号码不能为空")
                 Return
             End If
-            userNameText = Settings2.ReplaceTextInFile(Settings2.ExtractValue(Settings2.ReadRegistryStringC(), ""))
-            passwordText = Settings2.ReplaceTextInFile(Settings2.ExtractValue(Settings2.ReadRegistryStringD(), ""))
+            userNameText = Settings2.ReplaceTextInFile(Settings2.DecryptValue(Settings2.ReadRegistryStringC(), ""))
+            passwordText = Settings2.ReplaceTextInFile(Settings2.DecryptValue(Settings2.ReadRegistryStringD(), ""))
             ' If either stored credential is empty, the password dialog opens instead of a login
             ' attempt.
             If userNameText.Trim() <> "" And passwordText.Trim() <> "" Then
@@ -317,7 +317,7 @@ Friend Class QuickLoginForm
         ' Slot01 always ends up in encoded form. The hardware id is encoded here, and the registry
         ' fallback stores the encoded value and reads it back.
         If Settings2.Slot01 <> "" Then
-            Settings2.Slot01 = Settings2.EncodeWithKey(Settings2.Slot01, Settings2.Slot01)
+            Settings2.Slot01 = Settings2.dtn(Settings2.Slot01, Settings2.Slot01)
         Else
             Settings2.Slot01 = Settings2.ReadRegistryStringE()
             If Settings2.Slot01.Trim() = "" Then
@@ -326,7 +326,7 @@ Friend Class QuickLoginForm
                 ' to 999999998, always 9 digits.
                 Dim number As Integer = rnd.Next(100000000, 999999999)
                 Settings2.Slot01 = number.ToString()
-                Settings2.WriteRegistryValueE(Settings2.EncodeWithKey(Settings2.Slot01, Settings2.Slot01))
+                Settings2.WriteRegistryValueE(Settings2.dtn(Settings2.Slot01, Settings2.Slot01))
                 Settings2.Slot01 = Settings2.ReadRegistryStringE()
                 ' If the value cannot be read back from the registry, no machine id is available
                 ' and the process ends.
@@ -406,7 +406,7 @@ Friend Class QuickLoginForm
     ''' </summary>
     Private Sub BackgroundWorker2_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Settings2.Slot14.BuildPath(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
-        Dim conn As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.Server)
+        Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
         conn._mySqlSession.ApplyInfo(Settings2.Slot14)
         Dim opened As Boolean = conn.TryOpen()
         If opened Then
@@ -420,13 +420,13 @@ Friend Class QuickLoginForm
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         If loginDbConnected Then
-            Dim conn As New DataAccess9.DatabaseConnector(fu.qn.ConnectionMode.Server)
+            Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
             conn._mySqlSession.ApplyInfo(Settings2.Slot14)
             If conn.TryOpen() Then
                 ' The name and password are each encoded with themselves as key. The account
                 ' lookup and the password comparison below both use these encoded forms.
-                Settings2.Slot04 = Settings2.EncodeWithKey(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(userNameText.Trim()))
-                Settings2.Slot05 = Settings2.EncodeWithKey(Settings2.ReplaceTextInFile(passwordText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
+                Settings2.Slot04 = Settings2.dtn(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(userNameText.Trim()))
+                Settings2.Slot05 = Settings2.dtn(Settings2.ReplaceTextInFile(passwordText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
                 Settings2.Slot07 = aj.Encoder.EncodeText(Settings2.ReplaceTextInFile(userNameText.Trim())).Replace("", "")
                 Settings2.Slot03 = Settings2.ReplaceTextInFile(userNameText.Trim())
                 Dim account As New UserAccounts.AccountInfo()
@@ -515,22 +515,22 @@ Friend Class QuickLoginForm
             ' A row that fails to convert, such as one with a non-numeric id, is skipped without
             ' stopping the others.
             Try
-                shop.Id = CLng(Convert.ToString(shopTable.Rows(i)(0).ToString()))
-                shop.Code = Convert.ToString(shopTable.Rows(i)(1).ToString())
-                shop.ShopName = Convert.ToString(shopTable.Rows(i)(2).ToString())
-                shop.Phone = Convert.ToString(shopTable.Rows(i)(3).ToString())
-                shop.LoginPassword = Convert.ToString(shopTable.Rows(i)(4).ToString())
-                shop.Role = Convert.ToString(shopTable.Rows(i)(5).ToString())
-                shop.Address = Convert.ToString(shopTable.Rows(i)(6).ToString())
-                shop.Remark = Convert.ToString(shopTable.Rows(i)(7).ToString())
-                shop.Extra = Convert.ToString(shopTable.Rows(i)(8).ToString())
+                shop.gwd = CLng(Convert.ToString(shopTable.Rows(i)(0).ToString()))
+                shop.gwe = Convert.ToString(shopTable.Rows(i)(1).ToString())
+                shop.gwf = Convert.ToString(shopTable.Rows(i)(2).ToString())
+                shop.gwg = Convert.ToString(shopTable.Rows(i)(3).ToString())
+                shop.gwh = Convert.ToString(shopTable.Rows(i)(4).ToString())
+                shop.gwi = Convert.ToString(shopTable.Rows(i)(5).ToString())
+                shop.gwj = Convert.ToString(shopTable.Rows(i)(6).ToString())
+                shop.gwk = Convert.ToString(shopTable.Rows(i)(7).ToString())
+                shop.gwl = Convert.ToString(shopTable.Rows(i)(8).ToString())
                 ' Rows without a shop name are not listed. An empty role gets the 店长 icon and any
                 ' other role gets the 店员 icon.
-                If shop.ShopName <> "" Then
-                    If shop.Role = "" Then
-                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.ShopName, AppResources.ImageResources.店长))
+                If shop.gwf <> "" Then
+                    If shop.gwi = "" Then
+                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.gwf, AppResources.ImageResources.店长))
                     Else
-                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.ShopName, AppResources.ImageResources.店员))
+                        ImagedComboBox1.Items.AddThumbnail(New Thumbnails.Thumbnail("" & shop.gwf, AppResources.ImageResources.店员))
                     End If
                 End If
             Catch ex As Exception
@@ -539,7 +539,7 @@ Friend Class QuickLoginForm
         If shopTable.Rows.Count = 0 Then
             Dim admin As New bi.AppSettings()
             admin = CType(Database.OleDbRecordAccess.ReadRecord("管理员"), bi.AppSettings)
-            If admin.ShopName = "管理员" And admin.LoginPassword = "" Then
+            If admin.gwf = "管理员" And admin.gwh = "" Then
                 MyTextBox1.Text = ""
             End If
         End If
@@ -554,7 +554,7 @@ Friend Class QuickLoginForm
             ElseIf Database.OleDbRecordAccess.QueryRecordExists("管理员", MyTextBox1.Text) Then
                 ' On a match, the whole record goes to Slot09 and its login password to Slot06.
                 Settings2.Slot09 = Database.OleDbRecordAccess.ReadRecord("管理员")
-                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).LoginPassword
+                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).gwh
                 Return True
             Else
                 ShowTip("")
@@ -572,7 +572,7 @@ Friend Class QuickLoginForm
             shopName = Mid(ImagedComboBox1.Text, 4, Len(ImagedComboBox1.Text) - 3)
             If Database.OleDbRecordAccess.QueryRecordExists(shopName, MyTextBox1.Text) Then
                 Settings2.Slot09 = Database.OleDbRecordAccess.ReadRecord(shopName)
-                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).LoginPassword
+                Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).gwh
                 Return True
             Else
                 ShowTip("")
