@@ -91,7 +91,7 @@ Class QueryHelper
 
         ' OleDb ignores parameter names and binds by position, so the array order must follow the
         ' eight placeholders.
-        sql = "Insert Into clkh (khdm,khmc,yj,mj,je,bz,clrq,dz) Values (?,?,?,?,?,?,?,?)"
+        sql = "Insert Into clkh (khmc,clrq,yj,mj,je,khdm,bz,dz) Values (?,?,?,?,?,?,?,?)"
         '定义一个数组
         Dim parameters As OleDb.OleDbParameter() = New OleDb.OleDbParameter() {New OleDb.OleDbParameter("khdm", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("khmc", OleDb.OleDbType.DBTimeStamp), New OleDb.OleDbParameter("yj", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("mj", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("je", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("bz", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("clrq", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("dz", OleDb.OleDbType.VarChar)}
         Dim connection As OleDb.OleDbConnection = AppCore.Settings2.Slot12.GetOleDbConnection()
@@ -127,7 +127,7 @@ Class QueryHelper
         Dim sql As String
 
         ' The ninth placeholder is the Where khmc=? filter.
-        sql = "Update clkh Set khdm=?,khmc=?,yj=?,mj=?,je=?,bz=?,clrq=?,dz=? Where khmc=? "
+        sql = "Update clkh Set khmc=?,clrq=?,yj=?,mj=?,je=?,khdm=?,bz=?,dz=? Where khmc=? "
         '定义一个数组
         Dim parameters As OleDb.OleDbParameter() = New OleDb.OleDbParameter() {New OleDb.OleDbParameter("khdm", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("khmc", OleDb.OleDbType.DBTimeStamp), New OleDb.OleDbParameter("yj", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("mj", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("je", OleDb.OleDbType.Decimal), New OleDb.OleDbParameter("bz", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("clrq", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("dz", OleDb.OleDbType.VarChar)}
         Dim connection As OleDb.OleDbConnection = AppCore.Settings2.Slot12.GetOleDbConnection()

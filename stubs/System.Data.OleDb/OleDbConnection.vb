@@ -13,8 +13,9 @@ Namespace System.Data.OleDb
         End Sub
 
         Private Shared Function FileName(ByVal connectionString As String) As String
-            Dim source As Match = Regex.Match(If(connectionString, ""), "data source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
-            Return If(source.Success, source.Groups(1).Value, connectionString).Trim()
+            Dim text As String = If(connectionString, "")
+            Dim source As Match = Regex.Match(text, "data source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
+            Return If(source.Success, source.Groups(1).Value, text).Trim()
         End Function
 
         Public ReadOnly Property State As ConnectionState
