@@ -370,7 +370,7 @@ Partial Friend Class MainForm
         Me.MyComboBox1.FormattingEnabled = True
         Me.MyComboBox1.Location = New System.Drawing.Point(68, 38)
         Me.MyComboBox1.Name = Localization.ResourceStrings.GetString(27760)
-        Me.MyComboBox1.TextValue = ""
+        Me.MyComboBox1.PlaceholderText = ""
         Me.MyComboBox1.Size = New System.Drawing.Size(107, 20)
         Me.MyComboBox1.TabIndex = 55
         '
@@ -388,8 +388,8 @@ Partial Friend Class MainForm
         ' Read-only, so this box displays values and is not an entry field. The same applies to
         ' MyLineTextBox3.
         Me.MyLineTextBox4.ReadOnly = True
-        Me.MyLineTextBox4.TextValue = ""
-        Me.MyLineTextBox4.Flag = True
+        Me.MyLineTextBox4.HintText = ""
+        Me.MyLineTextBox4.ShowContextMenu = True
         Me.MyLineTextBox4.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox4.TabIndex = 53
         '
@@ -410,15 +410,15 @@ Partial Friend Class MainForm
         'PngButton1
         '
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
-        ' NormalImage below uses the same source as BackgroundImage, so the button looks the same
+        ' LeaveImage below uses the same source as BackgroundImage, so the button looks the same
         ' before and after its image state is applied.
         Me.PngButton1.BackgroundImage = GetSharedAcr()
-        Me.PngButton1.HoverImage = GetSharedAct()
-        Me.PngButton1.TipText = ""
-        Me.PngButton1.PressedImage = GetSharedAcs()
-        Me.PngButton1.AlphaValue = 255
-        Me.PngButton1.OverlayColor = System.Drawing.Color.White
-        Me.PngButton1.NormalImage = GetSharedAcr()
+        Me.PngButton1.DownImage = GetSharedAct()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = GetSharedAcs()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = GetSharedAcr()
         Me.PngButton1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.PngButton1.Location = New System.Drawing.Point(383, 38)
         Me.PngButton1.Name = Localization.ResourceStrings.GetString(12266)
@@ -455,8 +455,8 @@ Partial Friend Class MainForm
         Me.MyLineTextBox3.MaxLength = 20
         Me.MyLineTextBox3.Name = Localization.ResourceStrings.GetString(50292)
         Me.MyLineTextBox3.ReadOnly = True
-        Me.MyLineTextBox3.TextValue = ""
-        Me.MyLineTextBox3.Flag = True
+        Me.MyLineTextBox3.HintText = ""
+        Me.MyLineTextBox3.ShowContextMenu = True
         Me.MyLineTextBox3.Size = New System.Drawing.Size(141, 19)
         Me.MyLineTextBox3.TabIndex = 6
         '
@@ -500,8 +500,8 @@ Partial Friend Class MainForm
         ' This field takes up to 200 typed characters, against 20 for MyLineTextBox1, 3 and 4.
         Me.MyLineTextBox2.MaxLength = 200
         Me.MyLineTextBox2.Name = Localization.ResourceStrings.GetString(50334)
-        Me.MyLineTextBox2.TextValue = ""
-        Me.MyLineTextBox2.Flag = True
+        Me.MyLineTextBox2.HintText = ""
+        Me.MyLineTextBox2.ShowContextMenu = True
         Me.MyLineTextBox2.Size = New System.Drawing.Size(325, 19)
         Me.MyLineTextBox2.TabIndex = 1
         '
@@ -513,8 +513,8 @@ Partial Friend Class MainForm
         Me.MyLineTextBox1.Location = New System.Drawing.Point(252, 39)
         Me.MyLineTextBox1.MaxLength = 20
         Me.MyLineTextBox1.Name = Localization.ResourceStrings.GetString(81026)
-        Me.MyLineTextBox1.TextValue = ""
-        Me.MyLineTextBox1.Flag = True
+        Me.MyLineTextBox1.HintText = ""
+        Me.MyLineTextBox1.ShowContextMenu = True
         Me.MyLineTextBox1.Size = New System.Drawing.Size(125, 19)
         ' TabIndex 0 makes MyLineTextBox1 the first tab stop in MyPanel3, with MyLineTextBox2
         ' (TabIndex 1) next.
@@ -691,12 +691,12 @@ Partial Friend Class MainForm
         '
         Me.CrystalButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton2.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton2.AccentColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton2.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton2.ButtonText = Localization.ResourceStrings.GetString(50224)
-        Me.CrystalButton2.FirstValue = 192
-        Me.CrystalButton2.SecondValue = 255
-        Me.CrystalButton2.ThirdValue = 255
-        Me.CrystalButton2.BorderColor = System.Drawing.Color.Black
+        Me.CrystalButton2.CoverAlpha = 192
+        Me.CrystalButton2.DownAlpha = 255
+        Me.CrystalButton2.EnterAlpha = 255
+        Me.CrystalButton2.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton2.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         ' CrystalButton2 spans x 376 to 408, inside MyTextBox1's span of 1 to 409. Because it is
         ' added to MyPanel8 earlier, it stays in front of the text box. Both are tied to the right
@@ -712,12 +712,12 @@ Partial Friend Class MainForm
         '
         Me.CrystalButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CrystalButton1.BackColor = System.Drawing.Color.Transparent
-        Me.CrystalButton1.AccentColor = System.Drawing.Color.MediumAquamarine
+        Me.CrystalButton1.BaseColor = System.Drawing.Color.MediumAquamarine
         Me.CrystalButton1.ButtonText = Localization.ResourceStrings.GetString(80504)
-        Me.CrystalButton1.FirstValue = 192
-        Me.CrystalButton1.SecondValue = 255
-        Me.CrystalButton1.ThirdValue = 255
-        Me.CrystalButton1.BorderColor = System.Drawing.Color.Black
+        Me.CrystalButton1.CoverAlpha = 192
+        Me.CrystalButton1.DownAlpha = 255
+        Me.CrystalButton1.EnterAlpha = 255
+        Me.CrystalButton1.FocusTextColor = System.Drawing.Color.Black
         Me.CrystalButton1.Font = New System.Drawing.Font(Localization.ResourceStrings.GetString(12432), 15.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.CrystalButton1.Location = New System.Drawing.Point(417, 13)
         Me.CrystalButton1.Margin = New System.Windows.Forms.Padding(5, 6, 5, 6)
@@ -734,9 +734,9 @@ Partial Friend Class MainForm
         Me.MyTextBox1.Name = Localization.ResourceStrings.GetString(12916)
         ' Text and TextValue are both set from entry 49358. Change them together so they keep the
         ' same starting value.
-        Me.MyTextBox1.TextValue = Localization.ResourceStrings.GetString(49358)
-        Me.MyTextBox1.EnabledFlag = True
-        Me.MyTextBox1.Flag = True
+        Me.MyTextBox1.HintText = Localization.ResourceStrings.GetString(49358)
+        Me.MyTextBox1.ShowHint = True
+        Me.MyTextBox1.ShowContextMenu = True
         Me.MyTextBox1.Size = New System.Drawing.Size(408, 47)
         Me.MyTextBox1.TabIndex = 0
         Me.MyTextBox1.Text = Localization.ResourceStrings.GetString(49358)

@@ -40,12 +40,12 @@ Partial Class WelcomeForm
         Me.PngButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.PngButton1.BackColor = System.Drawing.Color.Transparent
         Me.PngButton1.BackgroundImage = AppResources.ImageResources.GetImage078()
-        Me.PngButton1.DownImage(AppResources.ImageResources.GetImage080())
-        Me.PngButton1.Caption("")
-        Me.PngButton1.EnterImage(AppResources.ImageResources.GetImage079())
-        Me.PngButton1.Opacity(255)
-        Me.PngButton1.TintColor(System.Drawing.Color.White)
-        Me.PngButton1.LeaveImage(AppResources.ImageResources.GetImage078())
+        Me.PngButton1.DownImage = AppResources.ImageResources.GetImage080()
+        Me.PngButton1.Caption = ""
+        Me.PngButton1.EnterImage = AppResources.ImageResources.GetImage079()
+        Me.PngButton1.Opacity = 255
+        Me.PngButton1.TintColor = System.Drawing.Color.White
+        Me.PngButton1.LeaveImage = AppResources.ImageResources.GetImage078()
         Me.PngButton1.Location = New System.Drawing.Point(452, 0)
         Me.PngButton1.Name = "PngButton1"
         Me.PngButton1.Size = New System.Drawing.Size(43, 23)
@@ -112,12 +112,12 @@ Partial Class WelcomeForm
         'CommandLink1
         '
         Me.CommandLink1.BackColor = System.Drawing.Color.Transparent
-        Me.CommandLink1.agqz = True
-        Me.CommandLink1.agra = ""
+        Me.CommandLink1.IconEnabled = True
+        Me.CommandLink1.CommandText = ""
         Me.CommandLink1.Font = New System.Drawing.Font("", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.CommandLink1.agqy = ""
-        Me.CommandLink1.agrb = Nothing
-        Me.CommandLink1.agrc = New System.Drawing.Size(16, 16)
+        Me.CommandLink1.NoteText = ""
+        Me.CommandLink1.IconImage = Nothing
+        Me.CommandLink1.IconSize = New System.Drawing.Size(16, 16)
         Me.CommandLink1.Location = New System.Drawing.Point(398, 245)
         Me.CommandLink1.Name = "CommandLink1"
         Me.CommandLink1.Size = New System.Drawing.Size(81, 29)
