@@ -3,17 +3,27 @@ Friend Class ConfirmDialog
     '移动
     Public Declare Function ReleaseCapture Lib "user32.dll" Alias "ReleaseCapture" () As Boolean
     Public Declare Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hwnd As IntPtr, ByVal wMsg As Int32, ByVal wParam As Int32, ByVal lParam As Int32) As Int32
+
+    ''' <summary>
+    ''' Every caller passes the question and the caption that Panel1 draws.
+    ''' </summary>
+    Public Sub New(ByVal message As String, ByVal title As String)
+        InitializeComponent()
+        Label1.Text = message
+        Me.Text = title
+    End Sub
+
     Private Sub ConfirmDialog_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Any close that did not come from the confirm button reports No, so only the confirm
         ' button yields OK.
-        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
-            Me.DialogResult = Windows.Forms.DialogResult.No
+        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.No
         End If
     End Sub
 
     Private Sub Panel1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
         ' Only left-button drags move the window, and not while it is maximized.
-        If e.Button = Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then
+        If e.Button = System.Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then
             MoveForm()
         End If
     End Sub
@@ -89,12 +99,12 @@ Friend Class ConfirmDialog
 
     Private Sub CommandLink1_Click_1(sender As System.Object, e As System.EventArgs) Handles CommandLink1.Click
         ' OK is set before Close so FormClosing keeps it.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub CommandLink2_Click(sender As System.Object, e As System.EventArgs) Handles CommandLink2.Click
-        Me.DialogResult = Windows.Forms.DialogResult.No
+        Me.DialogResult = System.Windows.Forms.DialogResult.No
         Me.Close()
     End Sub
 End Class

@@ -7,6 +7,14 @@ Partial Class InputDialog
 
     Private amount As Double
 
+    ''' <summary>
+    ''' The amount due, shown in the first box.
+    ''' </summary>
+    Public Sub New(ByVal due As Double)
+        InitializeComponent()
+        amount = due
+    End Sub
+
     ''' <summary>窗体加载时显示金额并计算差额</summary>
     Private Sub InputDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

@@ -2,6 +2,15 @@ Namespace App.Settings
 Partial Class SettingsForm
     Dim dsum As Double
     Dim money As Integer
+
+    ''' <summary>
+    ''' The sale total that the whole-order discount applies to.
+    ''' </summary>
+    Public Sub New(ByVal total As Double)
+        InitializeComponent()
+        dsum = total
+    End Sub
+
     Private Sub AddForm_disc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         ' This lets the form see Escape even while a text box has focus.
@@ -27,7 +36,7 @@ Partial Class SettingsForm
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Close()
             Else
-                Dim msgnew As Dialogs.TitleDragForm = New Dialogs.TitleDragForm("请正确填写折扣率！", "")
+                Dim msgnew As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm("请正确填写折扣率！", "")
                 msgnew.ShowDialog()
             End If
         Else
@@ -39,7 +48,7 @@ Partial Class SettingsForm
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Close()
             Else
-                Dim msgnew As Dialogs.TitleDragForm = New Dialogs.TitleDragForm("手动编辑的折扣率不能低于0；不能高于1！", "")
+                Dim msgnew As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm("手动编辑的折扣率不能低于0；不能高于1！", "")
                 msgnew.ShowDialog()
             End If
         End If

@@ -15,7 +15,7 @@ Partial Class TitleBarForm
 
     Private Sub 主可拖动窗体类_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
         ' A maximized window is never dragged.
-        If e.Button = Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then Drag()
+        If e.Button = System.Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then Drag()
 
     End Sub
     Private Sub Drag()

@@ -2,7 +2,7 @@
 ' App.Windows.BorderlessForm calls to paint its layered shadow window. Windows DLLs are not here:
 ' device contexts and window styles have no managed equivalent, so those members do nothing and
 ' return empty handles; UpdateLayeredWindow applies the blend's constant alpha as the form's
-' Opacity, the part of it that managed code can do.
+' Opacity, the part of it that managed code can do, and keeps a fully transparent window unshown.
 Namespace App.Interop
     Friend NotInheritable Class NativeMethods
         Public Structure WindowSize
@@ -67,7 +67,17 @@ Namespace App.Interop
             Dim target As Form = TryCast(Control.FromHandle(hwnd), Form)
             If target Is Nothing Then Return False
             target.Opacity = pblend.SourceConstantAlpha / 255
+            RemoveHandler target.VisibleChanged, AddressOf KeepTransparentUnshown
+            AddHandler target.VisibleChanged, AddressOf KeepTransparentUnshown
             Return True
         End Function
+
+        ' A layered window at alpha 0 shows nothing and lets every click through. Where the window
+        ' system shows no transparency (X11 without a compositor) such a window would cover its
+        ' owner, so it stays unshown while its opacity is 0.
+        Private Shared Sub KeepTransparentUnshown(ByVal sender As Object, ByVal e As EventArgs)
+            Dim target As Form = DirectCast(sender, Form)
+            If target.Visible AndAlso target.Opacity = 0 Then target.BeginInvoke(New MethodInvoker(AddressOf target.Hide))
+        End Sub
     End Class
 End Namespace
