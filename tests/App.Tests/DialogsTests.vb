@@ -2,6 +2,10 @@ Imports System.Reflection
 Imports AppCore
 Imports Localization
 
+' Mono's Windows Forms is not safe for forms on several test threads at once (a modal dialog's
+' loop disturbed another class's form), so the test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class DialogsTests
     ' Shows the dialog modally, as its callers do, and answers it once it is on screen.
     Private Shared Function Answer(ByVal dialog As Form, ByVal act As Action) As DialogResult
