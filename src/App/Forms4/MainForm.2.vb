@@ -125,7 +125,7 @@ Namespace App.Forms4
                     ' while the notice is open.
                     SetTimerEnabled(GetDesignerLabel(Me), False)
 
-                    Dim notice As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4160), Localization.ResourceStrings.agff(4188))
+                    Dim notice As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4160), Localization.ResourceStrings.agff(4188))
                     ShowModal(notice)
 
                     EndApplication()
@@ -147,7 +147,7 @@ Namespace App.Forms4
                         ' the browser again.
                         If _hasError Then
 
-                            Dim warning As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4196), Localization.ResourceStrings.agff(4188))
+                            Dim warning As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4196), Localization.ResourceStrings.agff(4188))
                             ShowModal(warning)
 
                             EndApplication()
@@ -292,7 +292,7 @@ Namespace App.Forms4
 
                 ' When permission is refused only the notice is shown and the form is never
                 ' created.
-                Dim notice As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
+                Dim notice As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
                 ShowModal(notice)
 
             End If
