@@ -215,6 +215,19 @@ Class AccountDataAccess
             Return temp
         End Try
     End Function
+    ''' <summary>
+    ''' How many accounts were registered from the machine with this identifier (识别码); 0 on any
+    ''' error.
+    ''' </summary>
+    Public Shared Function CountByIdentifier(ByVal shibiema As Object, ByVal conn As Object) As Long
+        Try
+            Dim Comm As New MySql.Data.MySqlClient.MySqlCommand("select count(*) from huiyuanjibenxinxi where 识别码=?shibiema", CType(conn, MySql.Data.MySqlClient.MySqlConnection))
+            Comm.Parameters.AddWithValue("?shibiema", CStr(shibiema))
+            Return CLng(Comm.ExecuteScalar())
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
     Public Shared Function SearchTable(ByVal shaixuanshuliebiao As Object, ByVal cx As Object, ByVal t As Object) As DataTable
         Dim strSql As String
         Dim dt As DataTable

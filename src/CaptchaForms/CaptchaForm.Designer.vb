@@ -112,7 +112,7 @@ Partial Class CaptchaForm
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(88, 25)
         Me.Label4.TabIndex = 105
-        Me.Label4.Text = "验证密码"
+        Me.Label4.Text = "确认密码"
         '
         'Label3
         '
@@ -123,7 +123,7 @@ Partial Class CaptchaForm
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(69, 25)
         Me.Label3.TabIndex = 104
-        Me.Label3.Text = "确认密码"
+        Me.Label3.Text = "新密码"
         '
         'Label1
         '
@@ -134,7 +134,7 @@ Partial Class CaptchaForm
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(69, 25)
         Me.Label1.TabIndex = 108
-        Me.Label1.Text = "验证码"
+        Me.Label1.Text = "旧密码"
         '
         'Label2
         '
@@ -153,7 +153,7 @@ Partial Class CaptchaForm
         Me.CommandLink1.IconEnabled = True
         Me.CommandLink1.CommandText = ""
         Me.CommandLink1.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CommandLink1.NoteText = "点击刷新验证码"
+        Me.CommandLink1.NoteText = "提交"
         Me.CommandLink1.IconImage = Nothing
         Me.CommandLink1.Location = New System.Drawing.Point(121, 278)
         Me.CommandLink1.Name = "CommandLink1"
@@ -181,7 +181,7 @@ Partial Class CaptchaForm
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(58, 22)
         Me.Label6.TabIndex = 112
-        Me.Label6.Text = "手机号码"
+        Me.Label6.Text = "验证码"
         '
         'MyTextBox5
         '

@@ -10,6 +10,11 @@ Partial Class CaptchaForm
     ''' Shared, so every open instance of this form reads and overwrites the same current code.
     ''' </summary>
     Public Shared CaptchaText As Object = ""
+    ''' <summary>
+    ''' The captcha's characters, comma-separated; the login and the registration forms draw from
+    ''' this list too.
+    ''' </summary>
+    Friend Const CaptchaChars As String = "A,B,C,D,E,F,G,H,I,K,J,L,M,N,O,P,Q,R,S,T,U,V,W,X,Y,Z,1,2,3,4,5,6,7,8,9,0,a,b,c,d,e,f,g,h,i,j,k,l,m,n,o,p,q,r,s,t,u,v,w,x,y,z,&,(,*,!,$,_,-,=,+,[,?,/,^"
     Private Sub ResetPassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         CaptchaText = GenrateValidateCode(4)
@@ -21,7 +26,7 @@ Partial Class CaptchaForm
     ''' 0 is never chosen.
     ''' </summary>
     Private Function GenrateValidateCode(ByVal len As Int32) As String
-        Dim str As String = "A,B,C,D,E,F,G,H,I,K,J,L,M,N,O,P,Q,R,S,T,U,V,W,X,Y,Z,1,2,3,4,5,6,7,8,9,0,a,b,c,d,e,f,g,h,i,j,k,l,m,n,o,p,q,r,s,t,u,v,w,x,y,z,&,(,*,!,$,_,-,=,+,[,?,/,^"
+        Dim str As String = CaptchaChars
         Dim shuzu() As String = str.Split(","c)
         Dim ValidateCode As String = ""
         Dim yychar As Int32 = -1

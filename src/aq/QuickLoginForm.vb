@@ -14,7 +14,7 @@ Friend Class QuickLoginForm
     Dim passWord As Object
     Dim resultoks As Object
     Dim machineIdPtr As IntPtr
-    Dim connector As DataAccess9.DatabaseConnector
+    Dim connector As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
     Dim serverDbConnected As Boolean
     Dim shopTable As DataTable
     Dim userNameText As String
@@ -23,7 +23,6 @@ Friend Class QuickLoginForm
     ''' Shared, so every instance of the form reads and replaces the same captcha.
     ''' </summary>
     Public Shared CaptchaCode As String = ""
-    Private Declare Function HearID32 Lib "QueryInformation32.dll" () As IntPtr
 
     Private Sub QuickLoginForm_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         HiddenBorderStyle = FormBorderStyle.FixedSingle
@@ -113,7 +112,7 @@ Friend Class QuickLoginForm
     End Sub
 
     Private Function CreateCaptcha(ByVal length As Integer) As String
-        Dim allChars As String = ""
+        Dim allChars As String = CaptchaForms.CaptchaForm.CaptchaChars
         Dim chars() As String = allChars.Split(","c)
         Dim code As String = ""
         Dim lastIndex As Integer = -1
@@ -427,7 +426,7 @@ Friend Class QuickLoginForm
                 ' lookup and the password comparison below both use these encoded forms.
                 Settings2.Slot04 = Settings2.dtn(Settings2.ReplaceTextInFile(userNameText.Trim()), Settings2.ReplaceTextInFile(userNameText.Trim()))
                 Settings2.Slot05 = Settings2.dtn(Settings2.ReplaceTextInFile(passwordText.Trim()), Settings2.ReplaceTextInFile(passwordText.Trim()))
-                Settings2.Slot07 = aj.Encoder.EncodeText(Settings2.ReplaceTextInFile(userNameText.Trim())).Replace("", "")
+                Settings2.Slot07 = Replace(aj.Encoder.EncodeText(Settings2.ReplaceTextInFile(userNameText.Trim())), Localization.ResourceStrings.agff(13752), "")
                 Settings2.Slot03 = Settings2.ReplaceTextInFile(userNameText.Trim())
                 Dim account As New UserAccounts.AccountInfo()
                 account = CType(AccountData2.AccountRepository.MapRowToAccount(Settings2.Slot04, conn.GetMySqlConnection()), UserAccounts.AccountInfo)
@@ -566,10 +565,9 @@ Friend Class QuickLoginForm
                 Return False
             End If
             Dim shopName As String = ""
-            ' Drops the first three characters of the selected entry and uses the rest as the shop
-            ' name. For example, a 7-character entry yields characters 4 to 7. The administrator
-            ' entry is matched whole in the branch above and never reaches this line.
-            shopName = Mid(ImagedComboBox1.Text, 4, Len(ImagedComboBox1.Text) - 3)
+            ' A shop entry is listed as its shop name, so the whole text is the name. The
+            ' administrator entry is matched in the branch above and never reaches this line.
+            shopName = ImagedComboBox1.Text
             If Database.OleDbRecordAccess.QueryRecordExists(shopName, MyTextBox1.Text) Then
                 Settings2.Slot09 = Database.OleDbRecordAccess.ReadRecord(shopName)
                 Settings2.Slot06 = CType(Settings2.Slot09, bi.AppSettings).gwh

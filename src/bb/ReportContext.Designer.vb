@@ -103,7 +103,7 @@ Partial Class ReportContext
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(50, 25)
         Me.Label1.TabIndex = 91
-        Me.Label1.Text = "旧密码"
+        Me.Label1.Text = "手机号码"
         '
         'Label3
         '

@@ -12,6 +12,17 @@ Partial Class ReportContext
     Dim num As String
     Dim tel As String
     Dim ownerForm As Form
+
+    ''' <summary>
+    ''' Step 2 of the registration, opened by step 1 (ba.LicenseForm) with the phone number, the
+    ''' hash of the SMS code and step 1 itself, which Load hides.
+    ''' </summary>
+    Public Sub New(ByVal phone As String, ByVal codeHash As String, ByVal owner As Form)
+        InitializeComponent()
+        num = phone
+        tel = codeHash
+        ownerForm = owner
+    End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
 
@@ -35,7 +46,7 @@ Partial Class ReportContext
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function yzm(ByVal codeNum As Integer) As String
-        Dim str As String = ho.ResourceStrings.agff(13326)
+        Dim str As String = CaptchaForms.CaptchaForm.CaptchaChars
         Dim arrstr() As String = str.Split(New Char() {","c})
         Dim output As String = ""
         Dim temp As Integer = -1
@@ -126,7 +137,7 @@ Partial Class ReportContext
                 conn._mySqlSession.ApplyInfo(AppCore.Settings2.Slot13)
                 If conn.TryOpen() Then
                     Dim count As Long = 0
-                    count = AccountData.AccountDataAccess.GetFirstInt(AppCore.Settings2.Slot01, conn.GetMySqlConnection())
+                    count = AccountData.AccountDataAccess.CountByIdentifier(AppCore.Settings2.Slot01, conn.GetMySqlConnection())
                     ' The add is refused once the count for Slot01 reaches 3.
                     If count >= 3 Then
                         Dim msg As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(20444), "错误")

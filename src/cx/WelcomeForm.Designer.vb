@@ -141,6 +141,7 @@ Partial Class WelcomeForm
         Me.BackColor = System.Drawing.Color.FromArgb(252, 252, 252)
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ClientSize = New System.Drawing.Size(495, 291)
+        Me.Controls.Add(Me.PngButton1)
         Me.Controls.Add(Me.LinkLabel1)
         Me.Controls.Add(Me.CommandLink1)
         Me.Controls.Add(Me.Label2)
@@ -161,6 +162,7 @@ Partial Class WelcomeForm
         Me.Controls.SetChildIndex(Me.Label2, 0)
         Me.Controls.SetChildIndex(Me.CommandLink1, 0)
         Me.Controls.SetChildIndex(Me.LinkLabel1, 0)
+        Me.Controls.SetChildIndex(Me.PngButton1, 0)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -62,6 +62,9 @@ Namespace i
         Public Property Spacing As Integer
         Public Property ColumnCount As Integer = 1
         Public Property AllowReorder As Boolean
+        Public Property ImageSize As Size
+        Public Property Wrap As Boolean
+        Public Property MaxWidth As Integer
 
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor, True)

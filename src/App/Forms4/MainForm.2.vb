@@ -4,7 +4,7 @@ Namespace App.Forms4
     Partial Friend Class MainForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
             ' When _isCompleted is set, this checks expiry at once and arms the timer. Otherwise
             ' the status worker runs instead.
@@ -57,7 +57,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer2.Tick
 
             Try
 
@@ -80,7 +80,7 @@ Namespace App.Forms4
         ''' Runs on the worker thread, so it only fills fields; OnDataLoaded reads them back on the
         ''' UI thread once the worker completes.
         ''' </summary>
-        Private Sub LoadDataInBackground(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Private Sub LoadDataInBackground(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
 
             ' The server-time result decides everything after it. When it is False the three
             ' queries below are skipped, so _cacheStore and _sessionState keep whatever they held
@@ -103,7 +103,7 @@ Namespace App.Forms4
         ''' Completion handler for LoadDataInBackground. When the sync failed it hands over to the
         ''' status worker; otherwise it checks the terminal code and then the expiry date.
         ''' </summary>
-        Private Sub OnDataLoaded(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub OnDataLoaded(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
 
             If Not _isAlertShown Then
 
@@ -125,7 +125,7 @@ Namespace App.Forms4
                     ' while the notice is open.
                     SetTimerEnabled(GetDesignerLabel(Me), False)
 
-                    Dim notice As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4160), Localization.ResourceStrings.agff(4188))
+                    Dim notice As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4160), Localization.ResourceStrings.agff(4188))
                     ShowModal(notice)
 
                     EndApplication()
@@ -147,7 +147,7 @@ Namespace App.Forms4
                         ' the browser again.
                         If _hasError Then
 
-                            Dim warning As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4196), Localization.ResourceStrings.agff(4188))
+                            Dim warning As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4196), Localization.ResourceStrings.agff(4188))
                             ShowModal(warning)
 
                             EndApplication()
@@ -167,28 +167,28 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnOpenTemplateClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnOpenTemplateClick(ByVal sender As Object, ByVal e As EventArgs) Handles 关于ToolStripMenuItem.Click
 
             Dim welcome As New cx.WelcomeForm()
             ShowModal(welcome)
 
         End Sub
 
-        Private Sub OnOpenReportClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnOpenReportClick(ByVal sender As Object, ByVal e As EventArgs) Handles 购买续费ToolStripMenuItem.Click
 
             Dim browser As New ShopBrowser.ShopBrowserForm()
             ShowModal(browser)
 
         End Sub
 
-        Private Sub OnEditLayoutClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnEditLayoutClick(ByVal sender As Object, ByVal e As EventArgs) Handles 修改密码ToolStripMenuItem.Click
 
             Dim captcha As New CaptchaForms.CaptchaForm()
             ShowModal(captcha)
 
         End Sub
 
-        Private Sub OnAddFormatClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnAddFormatClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
 
             ' The entry is logged before the dialog opens, so it is written even if the dialog
             ' fails.
@@ -199,14 +199,14 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnOpenHeaderClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnOpenHeaderClick(ByVal sender As Object, ByVal e As EventArgs) Handles 更新升级ToolStripMenuItem.Click
 
             Dim updater As New App.Updater.UpdateForm()
             ShowModal(updater)
 
         End Sub
 
-        Private Sub OnOpenFooterClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnOpenFooterClick(ByVal sender As Object, ByVal e As EventArgs) Handles 数据库维护ToolStripMenuItem.Click
 
             Dim dialog As New TabbedDialogs.MainForm()
             ShowModal(dialog)
@@ -217,7 +217,7 @@ Namespace App.Forms4
         ''' Unlike the other bind handlers, this one also rebuilds the template when the previous
         ''' instance has been disposed, so a closed tab gets a fresh form.
         ''' </summary>
-        Private Sub OnBindTemplate(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindTemplate(ByVal sender As Object, ByVal e As EventArgs) Handles 打印模板ToolStripMenuItem.Click
 
             If Cashier Is Nothing Then
 
@@ -245,7 +245,7 @@ Namespace App.Forms4
         ''' The flag is set once, so the form is created only on the first click. Later clicks
         ''' re-show the stored host value and do not build a new form.
         ''' </summary>
-        Private Sub OnBindSource(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindSource(ByVal sender As Object, ByVal e As EventArgs) Handles VIP管理ToolStripMenuItem.Click
 
             If Not IsScaleConnected Then
 
@@ -261,7 +261,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnShowMessage(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnShowMessage(ByVal sender As Object, ByVal e As EventArgs) Handles 基础信息维护ToolStripMenuItem.Click
 
             Dim client As New ClientUi.MainForm("")
             ShowModal(client)
@@ -279,7 +279,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnPrintPreviewClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnPrintPreviewClick(ByVal sender As Object, ByVal e As EventArgs) Handles 本店信息维护ToolStripMenuItem.Click
 
             ' Slot09 must hold a bi.AppSettings, or this CType throws before the permission check
             ' runs.
@@ -292,14 +292,14 @@ Namespace App.Forms4
 
                 ' When permission is refused only the notice is shown and the form is never
                 ' created.
-                Dim notice As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
+                Dim notice As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
                 ShowModal(notice)
 
             End If
 
         End Sub
 
-        Private Sub OnBindItems(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindItems(ByVal sender As Object, ByVal e As EventArgs) Handles 商品信息维护ToolStripMenuItem.Click
 
             If Not IsCustomerDisplayOn Then
 
@@ -315,7 +315,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindReport(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindReport(ByVal sender As Object, ByVal e As EventArgs) Handles 采购进货ToolStripMenuItem.Click
 
             If Not CustomerBound Then
 
@@ -331,7 +331,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindPrinter(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindPrinter(ByVal sender As Object, ByVal e As EventArgs) Handles 采购退货ToolStripMenuItem.Click
 
             If Not IsPaymentEnabled Then
 
@@ -347,7 +347,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindLayout(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindLayout(ByVal sender As Object, ByVal e As EventArgs) Handles 进货记录ToolStripMenuItem.Click
 
             If Not IsStockLedgerOpen Then
 
@@ -363,7 +363,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindHeader(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindHeader(ByVal sender As Object, ByVal e As EventArgs) Handles 退货记录ToolStripMenuItem.Click
 
             If Not HeaderLoaded Then
 
@@ -379,7 +379,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindFooter(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindFooter(ByVal sender As Object, ByVal e As EventArgs) Handles 前台销售ToolStripMenuItem.Click
 
             If Not FooterLoaded Then
 
@@ -395,11 +395,11 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindOptions(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindOptions(ByVal sender As Object, ByVal e As EventArgs) Handles 销售记录ToolStripMenuItem.Click
 
             If Not IsSupplierListLoaded Then
 
-                Options = New Reporting3.ReportForm()
+                Options = New hm.ReportForm()
                 OptionsBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Options)
                 IsSupplierListLoaded = True
 
@@ -411,7 +411,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindFilter(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindFilter(ByVal sender As Object, ByVal e As EventArgs) Handles 交班管理ToolStripMenuItem.Click
 
             If Not FilterLoaded Then
 
@@ -427,7 +427,7 @@ Namespace App.Forms4
 
         End Sub
 
-        Private Sub OnBindPreview(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnBindPreview(ByVal sender As Object, ByVal e As EventArgs) Handles 库存调整ToolStripMenuItem.Click
 
             If Not IsRolesLoaded Then
 

@@ -20,7 +20,7 @@ Friend Partial Class MainForm
     'Required by the Windows Form Designer
     Private _pendingQueue As Object
 
-    Private Sub HandleInvoiceSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleInvoiceSave(ByVal sender As Object, ByVal e As EventArgs) Handles 库存盘存ToolStripMenuItem.Click
         If Not InvoiceBound Then
             Accounts = New App.Records2.MainForm()
             InvoiceBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Accounts)
@@ -30,7 +30,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleItemSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleItemSave(ByVal sender As Object, ByVal e As EventArgs) Handles 库存查询ToolStripMenuItem.Click
         If Not IsVendorListLoaded Then
             Inventory = New App.Browser.MainForm()
             ItemBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Inventory)
@@ -40,7 +40,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleShipmentSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleShipmentSave(ByVal sender As Object, ByVal e As EventArgs) Handles 销售统计ToolStripMenuItem.Click
         If Not IsReceiptsLoaded Then
             PrintTemplates = New gc.SplitReportForm()
             Receipts = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), PrintTemplates)
@@ -50,7 +50,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleReceiptSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleReceiptSave(ByVal sender As Object, ByVal e As EventArgs) Handles 进货统计ToolStripMenuItem.Click
         If Not IsReportsLoaded Then
             Dashboard = New gb.GridDataForm()
             ReceiptBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Dashboard)
@@ -60,7 +60,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleRefundSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleRefundSave(ByVal sender As Object, ByVal e As EventArgs) Handles 库存统计ToolStripMenuItem.Click
         If Not IsExportsLoaded Then
             Backups = New GridReports.ReportGridForm()
             Exports = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Backups)
@@ -70,7 +70,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleCustomerSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleCustomerSave(ByVal sender As Object, ByVal e As EventArgs) Handles BsImgButton1.Clicked
         If Not CustomerBound Then
             CustomerSource = New TagPrinting3.MainForm()
             CustomerBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), CustomerSource)
@@ -80,7 +80,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleOrderSave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleOrderSave(ByVal sender As Object, ByVal e As EventArgs) Handles BsImgButton2.Clicked
         If Not FooterLoaded Then
             Footer = New Sales.MainForm()
             FooterBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Footer)
@@ -90,7 +90,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleItemLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleItemLoad(ByVal sender As Object, ByVal e As EventArgs) Handles BsImgButton4.Clicked
         If Not IsVendorListLoaded Then
             Inventory = New App.Browser.MainForm()
             ItemBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Inventory)
@@ -100,7 +100,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleReceiptLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleReceiptLoad(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton2.Click
         If Not IsReportsLoaded Then
             Dashboard = New gb.GridDataForm()
             ReceiptBinding = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), Dashboard)
@@ -110,7 +110,7 @@ Friend Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleShipmentLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleShipmentLoad(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton3.Click
         If Not IsReceiptsLoaded Then
             PrintTemplates = New gc.SplitReportForm()
             Receipts = ShowFormInHost(GetBillingPanelValue(GetTabControl(Me)), PrintTemplates)
@@ -159,7 +159,7 @@ Friend Partial Class MainForm
             SetItemVisible(GetStoreInfoMenuItem(Me), False)
         End If
 
-        If CheckPermission(Localization.ResourceStrings.GetString(4304), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
+        If CheckPermission(Localization.ResourceStrings.GetString(4304), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) And CompareStrings(CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi, Localization.ResourceStrings.GetString(3330), False) = 0 Then
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), True)
         Else
             SetItemVisible(GetDatabaseMaintenanceMenuItem(Me), False)

@@ -37,7 +37,7 @@ Namespace App.Forms4
         Public Filter As Object = New Global.ReportViewer.ReportForm()
         Public FilterBinding As Object
         Public FilterLoaded As Boolean
-        Public Options As Object = New Global.Reporting3.ReportForm()
+        Public Options As Object = New Global.hm.ReportForm()
         Public OptionsBinding As Object
         Public IsSupplierListLoaded As Boolean
         Public Inventory As Object = New Global.App.Browser.MainForm()
@@ -45,8 +45,8 @@ Namespace App.Forms4
         Public PreviewBinding As Object
         Public IsRolesLoaded As Boolean
         Public Accounts As Object = New Global.App.Records2.MainForm()
-        Public PrintTemplates As Object = New Global.SplitReports.SplitReportForm()
-        Public Dashboard As Object = New Global.GridViews2.GridDataForm()
+        Public PrintTemplates As Object = New Global.gc.SplitReportForm()
+        Public Dashboard As Object = New Global.gb.GridDataForm()
         Public Backups As Object = New Global.GridReports.ReportGridForm()
         Private _isDirty As Boolean = False
         Private _hasError As Boolean = False
@@ -62,59 +62,6 @@ Namespace App.Forms4
         ''' background sync both use this one instance.
         ''' </summary>
         Private _dbConnection As Object = New Global.DataAccess9.DatabaseConnector(Global.DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
-
-        Friend WithEvents _menuStrip As System.Windows.Forms.MenuStrip
-        Friend WithEvents _toolStrip As System.Windows.Forms.ToolStrip
-        Friend WithEvents _statusStrip As System.Windows.Forms.StatusStrip
-        Friend WithEvents _naviBar As BS.NavigationBar.NaviBar
-        Friend WithEvents _contentSplitter As Global.Splitters.ThreeDSplitter
-        Friend WithEvents _tabControl As i.TabControlHost
-        Friend WithEvents _refreshTimer As System.Windows.Forms.Timer
-        Friend WithEvents _statusLabel As System.Windows.Forms.ToolStripStatusLabel
-        Friend WithEvents _naviBand As BS.NavigationBar.NaviBand
-        Friend WithEvents _settingsMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _helpMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _quickSaleButton As System.Windows.Forms.ToolStripButton
-        Friend WithEvents _flowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-        Friend WithEvents _bsImgButton1 As Global.Buttons.ImageButton
-        Friend WithEvents _bsImgButton2 As Global.Buttons.ImageButton
-        Friend WithEvents _clockLabel As System.Windows.Forms.ToolStripStatusLabel
-        Friend WithEvents _backgroundWorker1 As System.ComponentModel.BackgroundWorker
-        Friend WithEvents _autoSaveTimer As System.Windows.Forms.Timer
-        Friend WithEvents _backgroundWorker2 As System.ComponentModel.BackgroundWorker
-        Friend WithEvents _aboutMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _buyRenewMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _changePasswordMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _toolTip As System.Windows.Forms.ToolTip
-        Friend WithEvents _updateMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _exitButton As Global.Buttons.ImageButton
-        Friend WithEvents _menuSeparator As System.Windows.Forms.ToolStripSeparator
-        Friend WithEvents _printButton As System.Windows.Forms.ToolStripButton
-        Friend WithEvents _toolbarSeparator As System.Windows.Forms.ToolStripSeparator
-        Friend WithEvents _logoutButton As System.Windows.Forms.ToolStripButton
-        Friend WithEvents _databaseMaintMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _printTemplateMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _purchaseMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _salesMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _inventoryMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _dataStatsMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _salesStatsMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _purchaseStatsMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _vipMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _basicInfoMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _storeInfoMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _productInfoMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _purchaseInMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _purchaseRecordMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _purchaseReturnMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _returnRecordMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _frontSalesMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _salesRecordMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _shiftManagementMenuItem As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _stockAdjustMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _stockCountMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _stockQueryMenu As System.Windows.Forms.ToolStripMenuItem
-        Friend WithEvents _stockStatisticsMenuItem As System.Windows.Forms.ToolStripMenuItem
 
         Public Sub New()
             StartApplication()
@@ -165,7 +112,7 @@ Namespace App.Forms4
             InitializeComponent()
         End Sub
 
-        Private Sub ResizeTabArrow(sender As Object, e As i.TabControlHost.TabShape)
+        Private Sub ResizeTabArrow(sender As Object, e As i.TabControlHost.TabShape) Handles TabControl1.CreateTabShape
             ' The shape needs at least three points. For a count of 20, point 1 becomes (18, 2)
             ' and point 2 becomes (22, 0).
             DirectCast(GetBillingItemName(e), Point())(1) = New Point(GetBillingItemCount(e) - 2, 2)
@@ -173,7 +120,7 @@ Namespace App.Forms4
         End Sub
 
         '============================底部登录登出时间统计================================================
-        Private Sub UpdateClock(sender As Object, e As EventArgs)
+        Private Sub UpdateClock(sender As Object, e As EventArgs) Handles Timer1.Tick
             ' Each tick adds one second whatever the timer's interval is, so the shown time stays
             ' right only while ticks arrive once a second; the background sync can overwrite the
             ' base value.
@@ -204,7 +151,7 @@ Namespace App.Forms4
             End Try
         End Function
 
-        Private Sub RunBackgroundSync(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        Private Sub RunBackgroundSync(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
             Try
                 ' The server time and account data are fetched only when this check passes;
                 ' otherwise _sessionState keeps the AccountInfo it was created with.

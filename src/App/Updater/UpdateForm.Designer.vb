@@ -57,6 +57,7 @@ Partial Friend Class UpdateForm
         Me.MyPanel3.Controls.Add(Me.MyPanel4)
         Me.MyPanel3.Controls.Add(Me.ProgressBar1)
         Me.MyPanel3.Controls.Add(Me.Label1)
+        Me.MyPanel3.Controls.Add(Me.PngButton1)
         Me.MyPanel3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MyPanel3.Location = New System.Drawing.Point(0, 0)
         Me.MyPanel3.Name = ResourceStrings.GetString(27450)

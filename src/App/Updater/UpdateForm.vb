@@ -18,7 +18,6 @@ Partial Class UpdateForm
     Dim trimageData(100) As DataChunk
     Dim trimgcount As Long = 0
     Dim trup As PackageInfo
-    Private trdata As New UPDataStructure.ImportData()
     Private trshuju As StartupState
 
     Friend Structure PackageInfo
@@ -203,7 +202,7 @@ Partial Class UpdateForm
         Catch ex As ApplicationException
             result = False
         End Try
-        GC.Collect()
+        System.GC.Collect()
         Return result
     End Function
 

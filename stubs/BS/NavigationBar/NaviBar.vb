@@ -10,6 +10,7 @@ Namespace BS.NavigationBar
 
     Friend Class NaviBar
         Inherits Panel
+        Implements ISupportInitialize
 
         Private _activeBand As NaviBand
         Private ReadOnly _caption As New Label()
@@ -22,6 +23,12 @@ Namespace BS.NavigationBar
             _caption.BackColor = SystemColors.ActiveCaption
             _caption.ForeColor = SystemColors.ActiveCaptionText
             Controls.Add(_caption)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Public Property LayoutStyle As NaviLayoutStyle
