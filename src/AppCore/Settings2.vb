@@ -206,11 +206,15 @@ Namespace AppCore
         End Function
         ''' <summary>
         ''' Reverses EncryptValue. An empty value, which is what a missing registry value reads as,
-        ''' gives "".
+        ''' and text that is not EncryptValue's output for this key give "".
         ''' </summary>
         Public Function DecryptValue(ByVal text As Object, ByVal key As Object) As String
             If CStr(text) = "" Then Return ""
-            Return GetNamedItem(New Global.Crypto.StringCipher(CStr(key)), text)
+            Try
+                Return GetNamedItem(New Global.Crypto.StringCipher(CStr(key)), text)
+            Catch ex As Exception
+                Return ""
+            End Try
         End Function
         ''' <summary>
         ''' Returns the whole text of the file, decoded with Encoding.Default, the system ANSI code

@@ -56,7 +56,7 @@ Partial Friend Class SettingsLoader
 		Return aj.Encoder.EncodeText(expression)
 	End Function
 	Friend Shared Function ReplaceText(ByVal expression1 As Object, ByVal expression2 As Object, ByVal expression3 As Object) As Object
-		Return DirectCast(expression1, String).Replace(DirectCast(expression2, String), DirectCast(expression3, String))
+		Return Replace(DirectCast(expression1, String), DirectCast(expression2, String), DirectCast(expression3, String))
 	End Function
 	
 End Class

@@ -16,6 +16,9 @@ Partial Friend Class ThumbnailComboBox
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
     Public Overloads Property Items() As ThumbnailCollection(Of Thumbnail)
         Get
+            ' Mono makes the controls collection before the combo box's own list exists, so the
+            ' list is joined on first use.
+            If _Items.ItemList Is Nothing Then _Items.ItemList = MyBase.Items
             Return _Items
         End Get
         Set(ByVal value As ThumbnailCollection(Of Thumbnail))

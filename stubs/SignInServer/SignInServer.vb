@@ -22,7 +22,11 @@ Namespace SignInServer
         Public Shared Function Open(ByVal url As String) As ServiceHost
             Dim host As New ServiceHost(New SignInService(), New Uri(url))
             host.AddServiceEndpoint(GetType(m.ICalculatorService), New BasicHttpBinding(), "")
-            host.Open()
+            ' Mono's Open leaves a finished transaction as its thread's ambient one, which would
+            ' stop database connections on that thread; so the host opens on a thread of its own.
+            Dim opener As New Threading.Thread(AddressOf host.Open)
+            opener.Start()
+            opener.Join()
             Return host
         End Function
     End Class

@@ -1,0 +1,67 @@
+Imports System.Reflection
+
+' Drives the program's forms as a user would under Xvfb: pumps their messages, clicks, and
+' answers or stops at the modal windows they open.
+Friend Module ScreenDriver
+    ''' <summary>Thrown at a window that would end the program, to stop the test there.</summary>
+    Friend Class StopHere
+        Inherits Exception
+    End Class
+
+    ''' <summary>
+    ''' While it lives, each window of type T that opens is handed to answer (which closes it, or
+    ''' throws StopHere) and kept in Seen.
+    ''' </summary>
+    Friend Class Watcher(Of T As Form)
+        Implements IDisposable
+        Friend ReadOnly Seen As New List(Of T)
+        Private WithEvents _timer As New Timer With {.Interval = 50, .Enabled = True}
+        Private ReadOnly _answer As Action(Of T)
+
+        Friend Sub New(ByVal answer As Action(Of T))
+            _answer = answer
+        End Sub
+
+        Private Sub Look(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
+            For Each open As T In Application.OpenForms.OfType(Of T)().ToList()
+                If open.Visible AndAlso Not Seen.Contains(open) Then
+                    Seen.Add(open)
+                    _answer(open)
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    Friend Sub Pump(ByVal milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    Friend Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        While Not done() AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return done()
+    End Function
+
+    Friend Sub Click(ByVal target As Control)
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    Friend Function NewOperator(ByVal role As String, ByVal rights As String) As bi.AppSettings
+        Dim row As New bi.AppSettings()
+        row.gwf = "操作员"
+        row.gwi = role
+        row.gwk = rights
+        Return row
+    End Function
+End Module
