@@ -8,7 +8,7 @@ Friend Class LicenseForm
     Private verifyCountdown As Long
     Private submitCountdown As Long
     Private accountKey As Object
-    Private accountText As Object
+    Private accountText As Object = ""
 
     Private Sub LicenseForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = FormBorderStyle.FixedSingle

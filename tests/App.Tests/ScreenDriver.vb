@@ -53,8 +53,11 @@ Friend Module ScreenDriver
         Return done()
     End Function
 
+    ''' <summary>A left click: Click, then MouseClick, as a mouse press and release raise them.</summary>
     Friend Sub Click(ByVal target As Control)
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        GetType(Control).GetMethod("OnClick", flags).Invoke(target, New Object() {EventArgs.Empty})
+        GetType(Control).GetMethod("OnMouseClick", flags).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
     Friend Function NewOperator(ByVal role As String, ByVal rights As String) As bi.AppSettings
