@@ -13,6 +13,7 @@ Public Class LoginTests
                     ' The local database's name is hidden, so the sequence ends at its refusal,
                     ' whose OK would end the program: the test stops there.
                     Assert.True(PumpUntil(Function() refusals.Seen.Count > 0, 60000))
+                    CloseUnwound(refusals.Seen(0))
                     Assert.NotEqual("", Settings2.Slot01)
                     Assert.Equal(SignInServer.SignInService.Refusal, Settings2.Slot08)
                     Assert.False(login.ImagedComboBox1.Visible)

@@ -36,6 +36,21 @@ Friend Module ScreenDriver
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Closes a modal window whose loop StopHere unwound. Closing it posts the end of a modal
+    ''' loop that no longer runs, so one short modal loop spends it here rather than the next
+    ''' window's.
+    ''' </summary>
+    Friend Sub CloseUnwound(ByVal dialog As Form)
+        dialog.Dispose()
+        Using spend As New Form()
+            Using fallback As New Timer With {.Interval = 500, .Enabled = True}
+                AddHandler fallback.Tick, Sub() spend.Close()
+                spend.ShowDialog()
+            End Using
+        End Using
+    End Sub
+
     Friend Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)
         While Now < until
