@@ -46,7 +46,7 @@ Partial Friend Class MainForm
         NormalizeEntry = tmp_Result
     End Function
 
-    Private Sub OnTreeViewAfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub OnTreeViewAfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim tmp_Level As Integer
         Dim tmp_InRange As Boolean
 
@@ -70,7 +70,7 @@ Partial Friend Class MainForm
             _filterText = ResourceStrings.agff(49570) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
         ElseIf RadioButton4.Checked Then
             _filterText = ResourceStrings.agff(49610) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
-        ElseIf RadioButton4.Checked Then
+        ElseIf RadioButton5.Checked Then
             _filterText = ResourceStrings.agff(49650) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
         End If
 
@@ -140,12 +140,12 @@ Partial Friend Class MainForm
         DataGridView1.DataSource = table
     End Sub
 
-    Private Sub OnWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Invoke(New EventHandler(AddressOf OnDataTableChanged), New Object() {_filterText})
+    Private Sub OnWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(_filterText)})
         _viewState = _filterText
     End Sub
 
-    Private Sub OnWorkerRunCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnWorkerRunCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Dim tmp_HasRows As Boolean
         Dim i As Integer
 
@@ -172,11 +172,11 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub MarkBusy(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MarkBusy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox3.GotFocus
         _isBusy = True
     End Sub
 
-    Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox3.KeyPress
         Dim tmp_IsEnter As Boolean
         Dim tmp_Allowed As Boolean
         Dim tmp_Dialog As Dialogs.TitleDragForm
@@ -199,7 +199,7 @@ Partial Friend Class MainForm
                 _filterText = ResourceStrings.agff(49570) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
             ElseIf RadioButton4.Checked Then
                 _filterText = ResourceStrings.agff(49610) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
-            ElseIf RadioButton4.Checked Then
+            ElseIf RadioButton5.Checked Then
                 _filterText = ResourceStrings.agff(49732) & MyTextBox3.Text & ResourceStrings.agff(49530) & CStr(_searchText) & ResourceStrings.agff(21040)
             End If
 
@@ -211,7 +211,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub MarkIdle(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MarkIdle(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox3.LostFocus
         _isBusy = False
     End Sub
 

@@ -2,7 +2,7 @@ Namespace App.Browser
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleRowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub HandleRowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         ' The last row is left unnumbered. With 5 rows, rows 0 to 3 get 1 to 4. With 0 or 1 rows
         ' the loop does not run.
         For i As Integer = 0 To DataGridView1.Rows.Count - 2
@@ -10,13 +10,13 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub HandleRowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub HandleRowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         For i As Integer = 0 To DataGridView1.Rows.Count - 2
             DataGridView1.Rows(i).HeaderCell.Value = (i + 1).ToString
         Next
     End Sub
 
-    Private Sub HandleLoadData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleLoadData(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         Try
             ' SelectedRows(0) throws when nothing is selected. The empty Catch makes that a no-op,
             ' so only a selected last row clears the selection.
@@ -27,7 +27,7 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub HandleColumnChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub HandleColumnChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnWidthChanged
         ' This running total holds the widths of visible columns before the last, which the last
         ' column's width is derived from.
         Dim minWidth As Double = 0.0
@@ -77,7 +77,7 @@ Partial Friend Class MainForm
         End With
     End Sub
 
-    Private Sub HandleDataChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleDataChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Resize
         Dim i As Integer
         Try
             ' A missing column in DataGridView2 throws, which ends the copy at that index.
@@ -88,7 +88,7 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub HandleSave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         If ExecuteKkOperation(ho.ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             BackgroundWorker1.WorkerReportsProgress = True
             BackgroundWorker1.WorkerSupportsCancellation = True
@@ -103,10 +103,10 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandleRefresh(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         If ExecuteKkOperation(ho.ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             ' The completion notice shows only when the export reports success.
-            If aa.DataExporter.ExportGridToFile(DataGridView1, ho.ResourceStrings.agff(49786)) Then
+            If DataExport.DataExporter.ExportGridToFile(DataGridView1, ho.ResourceStrings.agff(49786)) Then
                 Dim frmDone As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(25346), ho.ResourceStrings.agff(4188))
                 frmDone.ShowDialog()
             End If
@@ -116,7 +116,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandleCellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleCellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseClick
         Dim row As dd.AppState
         Try
             Dim rowIndex As Long = -1
@@ -143,7 +143,7 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub HandleSaveAs(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSaveAs(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         If ExecuteKkOperation(ho.ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             ' _pendingRow is Nothing until a row has been clicked, and it is passed as is.
             Dim frmPrint As New BarcodePrinting.BarcodePrintForm(CType(_pendingRow, dd.AppState))
@@ -154,7 +154,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandlePrint(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandlePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles TagPrintMenuItem.Click
         If ExecuteKkOperation(ho.ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             Dim frmPrint As New BarcodePrinting.BarcodePrintForm(CType(_pendingRow, dd.AppState))
             frmPrint.ShowDialog()
@@ -164,8 +164,39 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         CType(GetBsForm(GetSharedDataSecondary()), App.Forms4.MainForm).IsVendorListLoaded = False
     End Sub
+
+    Friend Shared Function ExecuteKkOperation(ByVal code As String, ByVal rights As Object, ByVal role As Object) As Boolean
+        Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
+    End Function
+
+    Friend Shared Function MapObjectValue(ByVal sql As Object) As Object
+        Return DataAccess2.DataAccessHelper.LoadTable(sql)
+    End Function
+
+    Friend Shared Function GetSharedDataSecondary() As Object
+        Return d.AppContext.Current
+    End Function
+
+    Friend Shared Function GetBsForm(ByVal target As Object) As Object
+        Return DirectCast(target, d.AppContext.HostForm).BSForm
+    End Function
+
+    ''' <summary>
+    ''' The toolbar pictures, named as in App.Forms3.MainForm (AcX is the image resource at X's place).
+    ''' </summary>
+    Friend Shared Function GetAcoProvider() As System.Drawing.Image
+        Return AppResources.ImageResources.GetImage012()
+    End Function
+
+    Friend Shared Function GetProviderAcg() As System.Drawing.Image
+        Return AppResources.ImageResources.GetImage004()
+    End Function
+
+    Friend Shared Function GetProviderAcj() As System.Drawing.Image
+        Return AppResources.ImageResources.GetImage007()
+    End Function
 End Class
 End Namespace

@@ -2,7 +2,7 @@ Namespace App.Browser
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Worker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
@@ -12,7 +12,7 @@ Partial Friend Class MainForm
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 吊牌打印ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TagPrintMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MtSplitter1 As Splitters.ThreeDSplitter
     Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
     Friend WithEvents MyPanel6 As FormControls.HoverTrackingPanel
@@ -32,7 +32,7 @@ Partial Friend Class MainForm
     ''' Sets up columns and the tree first, then starts the background load last. _dataKey must not
     ''' be Nothing, since Trim is called on it.
     ''' </summary>
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitializeColumns()
         PopulateTree(TreeView1)
         MyTextBox3.Focus()
@@ -42,12 +42,12 @@ Partial Friend Class MainForm
         _filterText = NormalizeEntry(_dataKey.Trim())
         ' Both flags are set before RunWorkerAsync. Without them, ReportProgress and CancelAsync
         ' throw InvalidOperationException.
-        Worker.WorkerReportsProgress = True
-        Worker.WorkerSupportsCancellation = True
+        BackgroundWorker1.WorkerReportsProgress = True
+        BackgroundWorker1.WorkerSupportsCancellation = True
         ' RunWorkerAsync throws if a run is already in progress, so a busy worker is left running
         ' and not restarted.
-        If Not Worker.IsBusy Then
-            Worker.RunWorkerAsync()
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
 End Class

@@ -11,13 +11,11 @@ Namespace App.Forms
 Partial Friend Class DataEntryForm
     Inherits Form
 
-    Friend WithEvents MyTextBox3 As SearchComboBox
-
-    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         My.Forms.MainForm.IsScaleConnected = False
     End Sub
 
-    Private Sub HandleRefreshClick(sender As Object, e As EventArgs)
+    Private Sub HandleRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim needsRefresh As Boolean
         SetHostFlagA(GetHostControl(Me), True)
         SetHostFlagB(GetHostControl(Me), True)
@@ -33,9 +31,9 @@ Partial Friend Class DataEntryForm
     ''' and the image button are disabled.
     ''' </summary>
     Private Sub ReadControlValues()
-        SourcePathBox.ReadOnly = True
+        MyTextBox1.ReadOnly = True
         MyTextBox2.ReadOnly = True
-        MyTextBox3.Enabled = False
+        SearchComboBox1.Enabled = False
         MyTextBox4.ReadOnly = True
         MyTextBox5.ReadOnly = True
         MyTextBox6.ReadOnly = True
@@ -50,9 +48,9 @@ Partial Friend Class DataEntryForm
     ''' This is the exact inverse of ReadControlValues and unlocks every input for editing.
     ''' </summary>
     Private Sub WriteControlValues()
-        SourcePathBox.ReadOnly = False
+        MyTextBox1.ReadOnly = False
         MyTextBox2.ReadOnly = False
-        MyTextBox3.Enabled = True
+        SearchComboBox1.Enabled = True
         MyTextBox4.ReadOnly = False
         MyTextBox5.ReadOnly = False
         MyTextBox6.ReadOnly = False
@@ -67,9 +65,9 @@ Partial Friend Class DataEntryForm
         Dim result As SessionState
         Dim settings As SessionState
         settings = New SessionState()
-        settings.Title = SourcePathBox.Text
+        settings.Title = MyTextBox1.Text
         settings.Label = MyTextBox2.Text
-        settings.Note = MyTextBox3.Text
+        settings.Note = SearchComboBox1.Text
         settings.Scale = CDbl(MyTextBox4.Text)
         settings.Caption = MyTextBox5.Text
         settings.Delta = CDbl(MyTextBox6.Text)
@@ -86,9 +84,9 @@ Partial Friend Class DataEntryForm
     End Function
 
     Private Sub ApplySettings(settings As SessionState)
-        SourcePathBox.Text = settings.Title
+        MyTextBox1.Text = settings.Title
         MyTextBox2.Text = settings.Label
-        MyTextBox3.Text = settings.Note
+        SearchComboBox1.Text = settings.Note
         MyTextBox4.Text = CStr(settings.Scale)
         MyTextBox5.Text = settings.Caption
         MyTextBox6.Text = CStr(settings.Delta)
@@ -100,7 +98,7 @@ Partial Friend Class DataEntryForm
         DateTimePicker2.Value = CDate(Format(settings.UpdatedAt, ResourceStrings.GetString(4084)))
     End Sub
 
-    Private Sub HandleExportClick(sender As Object, e As EventArgs)
+    Private Sub HandleExportClick(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         Dim settings As SessionState
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
@@ -134,7 +132,7 @@ Partial Friend Class DataEntryForm
 
         processed = ProcessSourcePath(settings.Title)
         If processed Then
-            ' This is the same host update as the refresh button: set both flags, then refresh
+            ' This is the same grid reload as Load: set both flags, then refresh
             ' only when the host state reads False.
             SetHostFlagA(GetHostControl(Me), True)
             SetHostFlagB(GetHostControl(Me), True)
@@ -154,7 +152,7 @@ Partial Friend Class DataEntryForm
         End If
     End Sub
 
-    Private Sub HandleFormShown(sender As Object, e As EventArgs)
+    Private Sub HandleFormShown(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Dim settings As SessionState
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
@@ -165,18 +163,18 @@ Partial Friend Class DataEntryForm
             settings = New SessionState()
             settings = BuildSettings()
             hasTitle = settings.Title <> ""
-            ' When the title is empty, the controls keep the state the Load handler left them in.
+            ' When the title is empty, the controls keep the state they are in.
             If hasTitle Then
-                ' Shown runs after Load, so this overrides the True set there.
+                ' Saving then updates the shown record instead of adding one.
                 _hasChanges = False
                 WriteControlValues()
-                ' Edit mode enables only Button1 and Button3. View mode in HandleRowChanged
+                ' Edit mode enables only cancel and save. View mode in HandleRowChanged
                 ' enables the other three items instead.
-                ToolStripLabel1.Enabled = False
-                ToolStripLabel2.Enabled = False
+                ToolStripButton1.Enabled = False
                 ToolStripButton2.Enabled = False
-                ToolStripButton1.Enabled = True
-                ToolStripButton3.Enabled = True
+                ToolStripButton3.Enabled = False
+                ToolStripButton4.Enabled = True
+                ToolStripButton5.Enabled = True
             End If
         Else
             deniedDialog = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -184,20 +182,20 @@ Partial Friend Class DataEntryForm
         End If
     End Sub
 
-    Private Sub HandleRowChanged(sender As Object, e As EventArgs)
+    Private Sub HandleRowChanged(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
 
         allowed = CheckPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
-            ' Row changes switch to view mode: fields are locked and then refilled from the cached
+            ' Cancel switches to view mode: fields are locked and then refilled from the cached
             ' record.
             ReadControlValues()
-            ToolStripLabel1.Enabled = True
-            ToolStripLabel2.Enabled = True
+            ToolStripButton1.Enabled = True
             ToolStripButton2.Enabled = True
-            ToolStripButton1.Enabled = False
-            ToolStripButton3.Enabled = False
+            ToolStripButton3.Enabled = True
+            ToolStripButton4.Enabled = False
+            ToolStripButton5.Enabled = False
             ApplySettings(CType(_cachedSettings, SessionState))
         Else
             deniedDialog = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -205,7 +203,7 @@ Partial Friend Class DataEntryForm
         End If
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
 
@@ -213,12 +211,12 @@ Partial Friend Class DataEntryForm
         If allowed Then
             _hasChanges = True
             WriteControlValues()
-            ToolStripLabel1.Enabled = False
-            ToolStripLabel2.Enabled = False
+            ToolStripButton1.Enabled = False
             ToolStripButton2.Enabled = False
-            ToolStripButton1.Enabled = True
-            ToolStripButton3.Enabled = True
-            ' The form opens unlocked in edit mode with a blank record.
+            ToolStripButton3.Enabled = False
+            ToolStripButton4.Enabled = True
+            ToolStripButton5.Enabled = True
+            ' New unlocks the inputs with a blank record.
             ApplySettings(New SessionState())
         Else
             deniedDialog = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))

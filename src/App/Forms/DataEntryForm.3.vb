@@ -2,7 +2,7 @@ Namespace App.Forms
     Partial Friend Class DataEntryForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub ApplyEdits(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ApplyEdits(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
             Dim allowed As Boolean
             ' Permission is checked before anything is read or saved, and the same gate guards
             ' export.
@@ -134,11 +134,11 @@ Namespace App.Forms
             SetDataSource(GetMainGrid(Me), table)
         End Sub
 
-        Private Sub RunBackgroundLoad(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-            InvokeOnControl(Me, New EventHandler(AddressOf HandleDataTableEvent), New Object() {LoadTableData()})
+        Private Sub RunBackgroundLoad(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+            InvokeOnControl(Me, New EventHandler(AddressOf BindDataTable), New Object() {LoadTableData()})
         End Sub
 
-        Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
             Dim headerHeight As Integer
             Dim rowHeight As Integer
             Dim lastRowIndex As Integer
@@ -190,7 +190,7 @@ Namespace App.Forms
             End Try
         End Sub
 
-        Private Sub OnGridRowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+        Private Sub OnGridRowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView2.RowsAdded
             Dim lastNumberedRow As Integer
             Dim rowIndex As Integer
             Dim rowNumber As Integer
@@ -206,7 +206,7 @@ Namespace App.Forms
             Next
         End Sub
 
-        Private Sub OnGridRowsRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+        Private Sub OnGridRowsRemoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView2.RowsRemoved
             Dim lastNumberedRow As Integer
             Dim rowIndex As Integer
             Dim rowNumber As Integer
@@ -219,7 +219,7 @@ Namespace App.Forms
             Next
         End Sub
 
-        Private Sub ValidateGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ValidateGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView2.SelectionChanged
             Try
                 ' Selecting the last (filler) row resets the grid. Having no selected row raises
                 ' an error, which is ignored.
@@ -231,7 +231,7 @@ Namespace App.Forms
             End Try
         End Sub
 
-        Private Sub OnGridMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnGridMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView2.MouseClick
             Dim settings As App.Timing.SessionState
             Dim title As String
             Dim hasTitle As Boolean
@@ -262,7 +262,7 @@ Namespace App.Forms
             End Try
         End Sub
 
-        Private Sub UpdateStatusText(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub UpdateStatusText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchComboBox1.TextChanged
             Dim isAdding As Boolean
             Dim holder As App.Models4.StateHolder
             Dim isZero As Boolean
@@ -284,7 +284,7 @@ Namespace App.Forms
             End If
         End Sub
 
-        Private Sub RunNumericScan(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub RunNumericScan(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PngButton1.MouseClick
             Dim candidate As Integer
 
             ' Codes from 800000 to 900000 inclusive are tried in order, and the first unused one
@@ -302,7 +302,7 @@ Namespace App.Forms
             Next
         End Sub
 
-        Private Sub InitializeFormData(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub InitializeFormData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
             Dim allowed As Boolean
             Dim exported As Boolean
 
@@ -322,5 +322,397 @@ Namespace App.Forms
             End If
         End Sub
 
+        Friend Shared Sub SetTextBoxValue(ByVal target As Object, ByVal value As String)
+            DirectCast(target, InputControls.CustomTextBox).HintText = value
+        End Sub
+
+        Friend Shared Sub SetTextBoxFlag(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, InputControls.CustomTextBox).ShowContextMenu = value
+        End Sub
+
+        Friend Shared Sub SetHostLayoutMode(ByVal target As Object, ByVal value As InputControls.CustomTextBox.TextDataType)
+            DirectCast(target, InputControls.CustomTextBox).DataType = value
+        End Sub
+
+        Friend Shared Sub SetFieldCaption(ByVal target As Object, ByVal value As String)
+            DirectCast(target, SelectionControls.SearchComboBox).PlaceholderText = value
+        End Sub
+
+        Friend Shared Sub SetFieldRequired(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, SelectionControls.SearchComboBox).ShowContextMenu = value
+        End Sub
+
+        Friend Shared Sub SetButtonImage(ByVal target As Object, ByVal value As System.Drawing.Image)
+            DirectCast(target, App.Ui4.ImageButton).DownImage = value
+        End Sub
+
+        Friend Shared Sub SetButtonText(ByVal target As Object, ByVal value As String)
+            DirectCast(target, App.Ui4.ImageButton).Caption = value
+        End Sub
+
+        Friend Shared Sub SetButtonAltImage(ByVal target As Object, ByVal value As System.Drawing.Image)
+            DirectCast(target, App.Ui4.ImageButton).EnterImage = value
+        End Sub
+
+        Friend Shared Sub SetButtonState(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, App.Ui4.ImageButton).Opacity = value
+        End Sub
+
+        Friend Shared Sub SetButtonColor(ByVal target As Object, ByVal value As System.Drawing.Color)
+            DirectCast(target, App.Ui4.ImageButton).TintColor = value
+        End Sub
+
+        Friend Shared Sub SetButtonBackImage(ByVal target As Object, ByVal value As System.Drawing.Image)
+            DirectCast(target, App.Ui4.ImageButton).LeaveImage = value
+        End Sub
+
+        Friend Shared Sub SetSettingFloat(ByVal target As Object, ByVal value As Single)
+            DirectCast(target, ProgressUI.ProgressPanel).SetPercentage(value)
+        End Sub
+
+        Friend Shared Sub SetSettingBool(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, ProgressUI.ProgressPanel).SetShowPercentage(value)
+        End Sub
+
+        Friend Shared Sub SetSettingLong(ByVal target As Object, ByVal value As Long)
+            DirectCast(target, ProgressUI.ProgressPanel).SetTickCount(value)
+        End Sub
+
+        Friend Shared Sub SetSettingKey(ByVal target As Object, ByVal value As String)
+            DirectCast(target, ProgressUI.ProgressPanel).SetMessageTitle(value)
+        End Sub
+
+        Friend Shared Sub SetSettingLabel(ByVal target As Object, ByVal value As String)
+            DirectCast(target, ProgressUI.ProgressPanel).SetStatusText(value)
+        End Sub
+
+        ''' <summary>
+        ''' The pictures of the code button (rest, pressed, hover) and of the toolbar; the five record
+        ''' buttons share theirs with the other record screens. The import button's is not known.
+        ''' </summary>
+        Friend Shared Function GetSharedResourceOne() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage015()
+        End Function
+
+        Friend Shared Function GetSharedResourceTwo() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage017()
+        End Function
+
+        Friend Shared Function GetSharedResourceThree() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage016()
+        End Function
+
+        Friend Shared Function GetSharedResourceFour() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage013()
+        End Function
+
+        Friend Shared Function GetSharedResourceFive() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage014()
+        End Function
+
+        Friend Shared Function GetSharedResourceSix() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage010()
+        End Function
+
+        Friend Shared Function GetSharedResourceSeven() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage003()
+        End Function
+
+        Friend Shared Function GetSharedResourceEight() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage001()
+        End Function
+
+        Friend Shared Function GetSharedResourceNine() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage004()
+        End Function
+
+        Friend Shared Function GetSharedResourceTen() As System.Drawing.Image
+            Return Nothing
+        End Function
+
+        ''' <summary>
+        ''' The code names the record buttons new, edit, delete, cancel and save as ToolStripLabel1,
+        ''' ToolStripLabel2, ToolStripButton2, ToolStripButton1 and ToolStripButton3; the designer
+        ''' makes them ToolStripButton1 to 5 in that order.
+        ''' </summary>
+        Friend Shared Function GetToolStripLabel1(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).ToolStripButton1
+        End Function
+
+        Friend Shared Function GetToolStripLabel2(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).ToolStripButton2
+        End Function
+
+        Friend Shared Function GetToolStripButton2(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).ToolStripButton3
+        End Function
+
+        Friend Shared Function GetToolStripButton1(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).ToolStripButton4
+        End Function
+
+        Friend Shared Function GetToolStripButton3(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).ToolStripButton5
+        End Function
+
+        Friend Shared Sub SetToolStripItemEnabled(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.Windows.Forms.ToolStripItem).Enabled = value
+        End Sub
+
+        Friend Shared Function GetSourcePathBox(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).MyTextBox1
+        End Function
+
+        Friend Shared Function GetMyTextBox3(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).SearchComboBox1
+        End Function
+
+        Friend Shared Function GetMyTextBox4(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).MyTextBox4
+        End Function
+
+        Friend Shared Function GetMainGrid(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).DataGridView2
+        End Function
+
+        ''' <summary>
+        ''' The grid's loader, which Load, delete and save restart: GetHostControl and GetEntryControl
+        ''' give it, the two flag setters and ReadOnly/Enabled set its progress and cancel flags, and
+        ''' the state and focus pair read IsBusy and start it.
+        ''' </summary>
+        Friend Shared Function GetHostControl(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).BackgroundWorker1
+        End Function
+
+        Friend Shared Function GetEntryControl(ByVal target As Object) As Object
+            Return DirectCast(target, DataEntryForm).BackgroundWorker1
+        End Function
+
+        Friend Shared Sub SetHostFlagA(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+        End Sub
+
+        Friend Shared Sub SetControlReadOnly(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+        End Sub
+
+        Friend Shared Sub SetHostFlagB(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+        End Sub
+
+        Friend Shared Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+        End Sub
+
+        Friend Shared Function GetHostState(ByVal target As Object) As Boolean
+            Return DirectCast(target, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+
+        Friend Shared Function IsControlFocused(ByVal target As Object) As Boolean
+            Return DirectCast(target, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+
+        Friend Shared Sub RefreshHost(ByVal target As Object)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+
+        Friend Shared Sub FocusControl(ByVal target As Object)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+
+        Friend Shared Function ShowDialogBox(ByVal target As Object) As System.Windows.Forms.DialogResult
+            Return DirectCast(target, System.Windows.Forms.Form).ShowDialog()
+        End Function
+
+        Friend Shared Function GetControlText(ByVal target As Object) As String
+            Return DirectCast(target, System.Windows.Forms.Control).Text
+        End Function
+
+        Friend Shared Sub SetControlText(ByVal target As Object, ByVal value As String)
+            DirectCast(target, System.Windows.Forms.Control).Text = value
+        End Sub
+
+        Friend Shared Function TrimText(ByVal value As Object) As String
+            Return Trim(CStr(value))
+        End Function
+
+        Friend Shared Function ConvertValue(ByVal value As Object) As Object
+            Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+        End Function
+
+        Friend Shared Sub InvokeOnControl(ByVal target As Object, ByVal method As System.Delegate, ByVal args As Object())
+            DirectCast(target, System.Windows.Forms.Control).Invoke(method, args)
+        End Sub
+
+        Friend Shared Sub SetDataSource(ByVal target As Object, ByVal value As Object)
+            DirectCast(target, System.Windows.Forms.DataGridView).DataSource = value
+        End Sub
+
+        Friend Shared Function GetDataSourceObject(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).DataSource
+        End Function
+
+        Friend Shared Sub ResetGrid(ByVal target As Object)
+            DirectCast(target, System.Windows.Forms.DataGridView).ClearSelection()
+        End Sub
+
+        Friend Shared Function GetGridHeight(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.Control).Height
+        End Function
+
+        Friend Shared Function GetGridRowCount(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridView).RowCount
+        End Function
+
+        Friend Shared Function GetColumnHeadersHeight(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridView).ColumnHeadersHeight
+        End Function
+
+        Friend Shared Function GetGridRowTemplate(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).RowTemplate
+        End Function
+
+        Friend Shared Function GetCurrentCell(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).CurrentCell
+        End Function
+
+        Friend Shared Function GetColumns(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).Columns
+        End Function
+
+        Friend Shared Function GetColumnCount(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridViewColumnCollection).Count
+        End Function
+
+        Friend Shared Function GetColumn(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewColumnCollection)(index)
+        End Function
+
+        Friend Shared Sub SetSortMode(ByVal target As Object, ByVal value As System.Windows.Forms.DataGridViewColumnSortMode)
+            DirectCast(target, System.Windows.Forms.DataGridViewColumn).SortMode = value
+        End Sub
+
+        Friend Shared Function GetRows(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).Rows
+        End Function
+
+        Friend Shared Function GetRowCollectionCount(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRowCollection).Count
+        End Function
+
+        Friend Shared Function GetRow(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRowCollection)(index)
+        End Function
+
+        Friend Shared Function GetSelectedRows(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).SelectedRows
+        End Function
+
+        Friend Shared Function GetSelectedRow(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewSelectedRowCollection)(index)
+        End Function
+
+        Friend Shared Function GetRowIndex(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRow).Index
+        End Function
+
+        Friend Shared Function GetRowHeight(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRow).Height
+        End Function
+
+        Friend Shared Sub SetGridRowHeight(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, System.Windows.Forms.DataGridViewRow).Height = value
+        End Sub
+
+        Friend Shared Sub SetRowReadOnly(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.Windows.Forms.DataGridViewRow).ReadOnly = value
+        End Sub
+
+        Friend Shared Function GetHeaderCell(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRow).HeaderCell
+        End Function
+
+        Friend Shared Function GetCells(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRow).Cells
+        End Function
+
+        Friend Shared Function GetCell(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewCellCollection)(index)
+        End Function
+
+        Friend Shared Function GetCellRowIndex(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridViewCell).RowIndex
+        End Function
+
+        Friend Shared Function GetCellValue(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewCell).Value
+        End Function
+
+        Friend Shared Sub SetCellValue(ByVal target As Object, ByVal value As Object)
+            DirectCast(target, System.Windows.Forms.DataGridViewCell).Value = value
+        End Sub
+
+        Friend Shared Function HasPermission(ByVal code As String, ByVal rights As Object, ByVal role As Object) As Boolean
+            Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
+        End Function
+
+        Friend Shared Function CheckPermission(ByVal code As String, ByVal rights As Object, ByVal role As Object) As Boolean
+            Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
+        End Function
+
+        ''' <summary>
+        ''' The members (App.Timing.SessionState) go through App.Data2.DataAccess12: the card number
+        ''' is Title, the second unique key Caption.
+        ''' </summary>
+        Friend Shared Function LoadTableData() As Object
+            Return App.Data2.DataAccess12.LoadTable()
+        End Function
+
+        Friend Shared Function TitleExists(ByVal code As Object) As Boolean
+            Return App.Data2.DataAccess12.CheckRecordExists(code)
+        End Function
+
+        Friend Shared Function RecordCodeExists(ByVal code As Object) As Boolean
+            Return App.Data2.DataAccess12.CheckRecordExists(code)
+        End Function
+
+        Friend Shared Function CaptionExists(ByVal caption As Object) As Boolean
+            Return App.Data2.DataAccess12.HasPendingRecord(caption)
+        End Function
+
+        Friend Shared Function RecordNameExists(ByVal caption As Object) As Boolean
+            Return App.Data2.DataAccess12.HasPendingRecord(caption)
+        End Function
+
+        Friend Shared Function LoadSettings(ByVal code As Object) As Object
+            Return App.Data2.DataAccess12.ReadRecordDetailed(code)
+        End Function
+
+        Friend Shared Function InsertSettings(ByVal record As Object) As Boolean
+            Return App.Data2.DataAccess12.InsertRecord(record)
+        End Function
+
+        Friend Shared Function SaveRecord(ByVal record As Object) As Boolean
+            Return App.Data2.DataAccess12.InsertRecord(record)
+        End Function
+
+        Friend Shared Function UpdateSettings(ByVal record As Object, ByVal code As Object) As Boolean
+            Return App.Data2.DataAccess12.UpdateRecord(record, code)
+        End Function
+
+        Friend Shared Function ProcessSourcePath(ByVal code As Object) As Boolean
+            Return App.Data2.DataAccess12.DeleteRecord(code)
+        End Function
+
+        ''' <summary>
+        ''' The member type named in the combo box (App.Models4.StateHolder), as ce.IconModel keeps it.
+        ''' </summary>
+        Friend Shared Function ParseStateHolder(ByVal title As Object) As Object
+            Return Persistence.OleDbHelpers.ReadRecord(title)
+        End Function
+
+        Friend Shared Function LoadFileIntoGrid(ByVal grid As Object, ByVal path As Object) As Boolean
+            Return DataExport.DataExporter.BindFileToGrid(grid, path)
+        End Function
     End Class
 End Namespace

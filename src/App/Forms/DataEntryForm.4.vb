@@ -8,7 +8,7 @@ Namespace App.Forms
 Partial Friend Class DataEntryForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnOpenFileClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         ' Permission is checked before any file dialog opens.
         Dim 有权限 As Boolean = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
         If Not 有权限 Then
@@ -31,7 +31,7 @@ Partial Friend Class DataEntryForm
                     Me.MyProgress1.BringToFront()
                     Me.MyProgress1.Visible = True
                     Dim 导入数 As Long = 0
-                    For I As Integer = 0 To Me.DataGridView2.RowCount
+                    For I As Integer = 0 To Me.DataGridView2.RowCount - 1
                         ' Lets the progress control repaint and the form respond while rows are
                         ' saved.
                         Application.DoEvents()

@@ -10,7 +10,7 @@ Namespace App.Forms3
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ShowEditDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowEditDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         ' Every handler begins with this same rights check on gwk and gwi and stops before any
         ' other step when it fails.
         Dim allowed As Boolean = EvaluateFlag(agff(4400), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
@@ -20,12 +20,12 @@ Partial Friend Class MainForm
             Exit Sub
         End If
         Dim confirm As New ConfirmDialog(agff(50934) & GetTextBoxText(ReadMyLineTextBox3(Me)), agff(12512))
-        Dim confirmed As Boolean = ShowDialogForm(confirm) = Windows.Forms.DialogResult.OK
+        Dim confirmed As Boolean = ShowDialogForm(confirm) = System.Windows.Forms.DialogResult.OK
         If confirmed Then
             Dim record As New db.FileRecord()
             record = DirectCast(ToDisplayValue(GetTextBoxText(ReadMyLineTextBox3(Me))), db.FileRecord)
             ' An empty nxe is treated as no stored document, and nothing is deleted.
-            Dim isEmpty As Boolean = record.nxe = ""
+            Dim isEmpty As Boolean = record.Code = ""
             If isEmpty Then
                 Dim emptyMessage As New TitleDragForm(agff(50556), agff(4188))
                 ShowDialogForm(emptyMessage)
@@ -33,7 +33,7 @@ Partial Friend Class MainForm
             End If
             ' A header whose nxh equals agff(50956) cannot be deleted. Saving sets nxh to
             ' agff(41220).
-            Dim isLocked As Boolean = record.nxh = agff(50956)
+            Dim isLocked As Boolean = record.Text1 = agff(50956)
             If isLocked Then
                 Dim lockedMessage As New TitleDragForm(agff(50966), agff(4188))
                 ShowDialogForm(lockedMessage)
@@ -53,7 +53,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub ShowConfirmDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowConfirmDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Dim allowed As Boolean = EvaluateFlag(agff(4400), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             Dim denied As New TitleDragForm(agff(4242), agff(4188))
@@ -61,14 +61,14 @@ Partial Friend Class MainForm
             Exit Sub
         End If
         Dim confirm As New ConfirmDialog(agff(50682), agff(12512))
-        Dim confirmed As Boolean = ShowDialogForm(confirm) = Windows.Forms.DialogResult.OK
+        Dim confirmed As Boolean = ShowDialogForm(confirm) = System.Windows.Forms.DialogResult.OK
         If confirmed Then
             Me.ConfigureColumns()
             Me.pxg()
         End If
     End Sub
 
-    Private Sub RefreshCaption(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshCaption(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
         Dim allowed As Boolean = EvaluateFlag(agff(4400), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             Dim denied As New TitleDragForm(agff(4242), agff(4188))
@@ -79,7 +79,7 @@ Partial Friend Class MainForm
         SetTextBoxText(ReadMyLineTextBox4(Me), FormatValue(GetPickerValue(ReadDateTimePicker1(Me)), agff(50408)))
     End Sub
 
-    Private Sub LoadEntryDetails(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadEntryDetails(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         Dim allowed As Boolean = EvaluateFlag(agff(4400), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             Dim denied As New TitleDragForm(agff(4242), agff(4188))
@@ -97,7 +97,7 @@ Partial Friend Class MainForm
         Dim existing As New db.FileRecord()
         existing = DirectCast(ToDisplayValue(GetTextBoxText(ReadMyLineTextBox3(Me))), db.FileRecord)
         ' A locked document also blocks saving, with its own message.
-        Dim isLocked As Boolean = existing.nxh = agff(50956)
+        Dim isLocked As Boolean = existing.Text1 = agff(50956)
         If isLocked Then
             Dim lockedMessage As New TitleDragForm(agff(51014), agff(4188))
             ShowDialogForm(lockedMessage)
@@ -122,13 +122,13 @@ Partial Friend Class MainForm
         SetPickerValue(picker, CDate(GetTextBoxText(ReadMyLineTextBox4(Me)) & agff(7978) & GetNow().Hour.ToString() & agff(50676) & GetNow().Minute.ToString() & agff(50676) & GetNow().Second.ToString()))
         ' The value passes through the agff(4084) format once. Each line below gets the same
         ' value, so header and lines share one timestamp.
-        record.nxd = CDate(FormatValue(GetPickerValue(picker), agff(4084)))
-        record.nxe = GetTextBoxText(ReadMyLineTextBox3(Me))
-        record.nxi = GetTextBoxText(ReadMyLineTextBox2(Me))
-        record.nxj = DirectCast(Settings2.Slot09, bi.AppSettings).gwf
-        record.nxf = totalWeight
-        record.nxg = totalAmount
-        record.nxh = agff(41220)
+        record.RecordDate = CDate(FormatValue(GetPickerValue(picker), agff(4084)))
+        record.Code = GetTextBoxText(ReadMyLineTextBox3(Me))
+        record.Text2 = GetTextBoxText(ReadMyLineTextBox2(Me))
+        record.Text3 = DirectCast(Settings2.Slot09, bi.AppSettings).gwf
+        record.Amount1 = totalWeight
+        record.Amount2 = totalAmount
+        record.Text1 = agff(41220)
         ' The header goes through one of two calls, chosen by what IsValidEntry returns for the
         ' document number.
         Dim exists As Boolean = IsValidEntry(GetTextBoxText(ReadMyLineTextBox3(Me)))
@@ -175,7 +175,7 @@ Partial Friend Class MainForm
         Return entry
     End Function
 
-    Private Sub RefreshRecord(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshRecord(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Dim allowed As Boolean = EvaluateFlag(agff(4400), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             Dim denied As New TitleDragForm(agff(4242), agff(4188))
@@ -186,11 +186,11 @@ Partial Friend Class MainForm
         ShowDialogForm(selector)
         ' Slot22 is read after the selector closes. An empty nxe means nothing was chosen and the
         ' screen is left as it was.
-        Dim hasSelection As Boolean = DirectCast(Settings2.Slot22, db.FileRecord).nxe <> ""
+        Dim hasSelection As Boolean = DirectCast(Settings2.Slot22, db.FileRecord).Code <> ""
         If hasSelection Then
-            SetTextBoxText(ReadMyLineTextBox4(Me), FormatValue(DirectCast(Settings2.Slot22, db.FileRecord).nxd, agff(50408)))
-            SetTextBoxText(ReadMyLineTextBox3(Me), DirectCast(Settings2.Slot22, db.FileRecord).nxe)
-            SetTextBoxText(ReadMyLineTextBox2(Me), DirectCast(Settings2.Slot22, db.FileRecord).nxi)
+            SetTextBoxText(ReadMyLineTextBox4(Me), FormatValue(DirectCast(Settings2.Slot22, db.FileRecord).RecordDate, agff(50408)))
+            SetTextBoxText(ReadMyLineTextBox3(Me), DirectCast(Settings2.Slot22, db.FileRecord).Code)
+            SetTextBoxText(ReadMyLineTextBox2(Me), DirectCast(Settings2.Slot22, db.FileRecord).Text2)
             Me.ConfigureColumns()
             Me.pxg()
             SetWorkerReportsProgress(InvokeFormInitializer(Me), True)
@@ -205,10 +205,10 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub StartBackgroundLoad(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+    Private Sub StartBackgroundLoad(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' DoWork runs off the UI thread, so the load is handed to HandleTableEvent through
         ' InvokeOnControl with the selected document number.
-        InvokeOnControl(Me, New EventHandler(AddressOf HandleTableEvent), New Object() {GetTextValue(DirectCast(Settings2.Slot22, db.FileRecord).nxe)})
+        InvokeOnControl(Me, New EventHandler(AddressOf ImportRows), New Object() {GetTextValue(DirectCast(Settings2.Slot22, db.FileRecord).Code)})
     End Sub
 
     ''' <summary>

@@ -2,7 +2,7 @@ Namespace App.Forms3
     Partial Friend Class MainForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
             Dim allowed As Boolean
             allowed = EvaluateFlag(ho.ResourceStrings.GetString(4400), DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwk, DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
@@ -27,7 +27,7 @@ Namespace App.Forms3
             existing = New db.FileRecord()
             existing = DirectCast(ToDisplayValue(GetTextBoxText(ReadMyLineTextBox3(Me))), db.FileRecord)
             Dim exists As Boolean
-            exists = CompareStrings(existing.Status, ho.ResourceStrings.GetString(50956), False) = 0
+            exists = CompareStrings(existing.Text1, ho.ResourceStrings.GetString(50956), False) = 0
             If exists Then
                 Dim existsDialog As Dialogs.TitleDragForm
                 existsDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51060), ho.ResourceStrings.GetString(4188))
@@ -72,13 +72,13 @@ Namespace App.Forms3
             ' This combines the date typed in the date box with the current hour, minute and
             ' second. The picker only carries the parsed value; it is never shown.
             SetPickerValue(picker, ParseDate(ConcatStrings(New String() {CStr(GetTextBoxText(ReadMyLineTextBox4(Me))), ho.ResourceStrings.GetString(7978), GetNow().Hour.ToString(), ho.ResourceStrings.GetString(50676), GetNow().Minute.ToString(), ho.ResourceStrings.GetString(50676), GetNow().Second.ToString()})))
-            order.OrderDate = ParseDate(FormatValue(GetPickerValue(picker), ho.ResourceStrings.GetString(4084)))
-            order.OrderNumber = GetTextBoxText(ReadMyLineTextBox3(Me))
-            order.CustomerName = GetTextBoxText(ReadMyLineTextBox2(Me))
-            order.OperatorName = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwf
-            order.TotalQuantity = totalQuantity
-            order.TotalAmount = totalAmount
-            order.Status = ho.ResourceStrings.GetString(50956)
+            order.RecordDate = ParseDate(FormatValue(GetPickerValue(picker), ho.ResourceStrings.GetString(4084)))
+            order.Code = GetTextBoxText(ReadMyLineTextBox3(Me))
+            order.Text2 = GetTextBoxText(ReadMyLineTextBox2(Me))
+            order.Text3 = DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwf
+            order.Amount1 = totalQuantity
+            order.Amount2 = totalAmount
+            order.Text1 = ho.ResourceStrings.GetString(50956)
 
             Dim isValid As Boolean
             isValid = IsValidEntry(GetTextBoxText(ReadMyLineTextBox3(Me)))
@@ -106,9 +106,9 @@ Namespace App.Forms3
                 Dim hasRegion As Boolean
                 ' When the record built from this line already has a region, only its weight is
                 ' replaced. Otherwise a full record is built from the line.
-                hasRegion = CompareStrings(reportData.Region, "", False) <> 0
+                hasRegion = CompareStrings(reportData.nzh, "", False) <> 0
                 If hasRegion Then
-                    reportData.Weight = item.Weight
+                    reportData.nzs = item.Weight
                     Dim numericFormat As Boolean
                     numericFormat = IsNumericFormat(reportData)
                     If numericFormat Then
@@ -127,7 +127,7 @@ Namespace App.Forms3
             ' Resetting happens only after every line is processed, so the grid is not cleared
             ' while ReadEntry still reads it.
             ConfigureColumns()
-            ClearEntries()
+            pxg()
             SetTextBoxText(ReadMyLineTextBox3(Me), GetStoredValue())
             SetTextBoxText(ReadMyLineTextBox4(Me), FormatValue(GetPickerValue(ReadDateTimePicker1(Me)), ho.ResourceStrings.GetString(50408)))
             ' Clearing the customer name here means the next order starts blank.
@@ -149,29 +149,29 @@ Namespace App.Forms3
             layout = DirectCast(GetConfigEntry(item), Startup.StartupState)
             Dim s As dd.AppState
             s = New dd.AppState()
-            s.Region = item.Region
-            s.Owner = item.Owner
-            s.RegionCode = ToText(AppCore.Settings2.ExecuteSteps(TrimText(item.Region), 2L))
-            s.Footer = layout.Footer
-            s.Channel = item.Channel
-            s.Reference = item.Reference
+            s.nzh = item.Region
+            s.nzi = item.Owner
+            s.nzj = ToText(AppCore.Settings2.ExecuteSteps(TrimText(item.Region), 2L))
+            s.nzk = layout.Footer
+            s.nzl = item.Channel
+            s.nzm = item.Reference
             ' If LookupIndexedValue returns Nothing, DirectCast also yields Nothing and reading
             ' Title throws NullReferenceException.
-            s.ReferenceTitle = DirectCast(LookupIndexedValue(item.Reference), App.Entities.Record).Title
-            s.Remarks = item.Remarks
-            s.Summary = item.Summary
-            s.Details = item.Details
-            s.Source = item.Source
-            s.Weight = item.Weight
-            s.Tag = item.Tag
-            s.Offset = layout.Offset
-            s.Ratio = item.Ratio
-            s.Width = layout.Width
-            s.LayoutTag = layout.Tag
+            s.nzn = DirectCast(LookupIndexedValue(item.Reference), App.Entities.Record).Title
+            s.nzo = item.Remarks
+            s.nzp = item.Summary
+            s.nzq = item.Details
+            s.nzr = item.Source
+            s.nzs = item.Weight
+            s.nzt = item.Tag
+            s.nzu = layout.Offset
+            s.nzv = item.Ratio
+            s.nzw = layout.Width
+            s.nzx = layout.Tag
             Return s
         End Function
 
-        Private Sub RefreshGrid(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RefreshGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView1.Resize
             Try
                 Dim singleRow As Boolean
                 ' A count of 1 means only the row that is never saved as a line. That row is
@@ -186,7 +186,7 @@ Namespace App.Forms3
             End Try
         End Sub
 
-        Private Sub OnEditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+        Private Sub OnEditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
             Dim editBox As TextBox
             ' TryCast gives Nothing when the editing control is not a TextBox, and the calls below
             ' then receive Nothing.
@@ -211,7 +211,7 @@ Namespace App.Forms3
             End If
         End Sub
 
-        Private Sub OnFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+        Private Sub OnFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
             DirectCast(GetBaseForm(GetSecondaryAppValue()), App.Forms4.MainForm).IsRolesLoaded = False
         End Sub
 
@@ -348,7 +348,7 @@ Namespace App.Forms3
         End Sub
 
         Friend Shared Sub SetDeleteToolStripMenuItem(ByVal target As Object, ByVal value As Object)
-            DirectCast(target, MainForm).删除ToolStripMenuItem = DirectCast(value, System.Windows.Forms.ToolStripMenuItem)
+            DirectCast(target, MainForm).DeleteToolStripMenuItem = DirectCast(value, System.Windows.Forms.ToolStripMenuItem)
         End Sub
 
         Friend Shared Sub AssignBackgroundWorker(ByVal target As Object, ByVal value As Object)
@@ -401,5 +401,335 @@ Namespace App.Forms3
         Friend Shared Sub SetToolStripGripStyle(ByVal target As Object, ByVal value As System.Windows.Forms.ToolStripGripStyle)
             DirectCast(target, System.Windows.Forms.ToolStrip).GripStyle = value
         End Sub
+
+        Friend Shared Sub SetStyledLabelAccentColor(ByVal target As Object, ByVal value As System.Drawing.Color)
+            DirectCast(target, Handlers.StyledButton).BaseColor = value
+        End Sub
+
+        Friend Shared Sub SetStyledLabelTitle(ByVal target As Object, ByVal value As String)
+            DirectCast(target, Handlers.StyledButton).ButtonText = value
+        End Sub
+
+        Friend Shared Sub SetStyledLabelIntA(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, Handlers.StyledButton).CoverAlpha = value
+        End Sub
+
+        Friend Shared Sub SetStyledLabelIntB(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, Handlers.StyledButton).DownAlpha = value
+        End Sub
+
+        Friend Shared Sub SetStyledLabelIntC(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, Handlers.StyledButton).EnterAlpha = value
+        End Sub
+
+        Friend Shared Sub SetStyledLabelColorB(ByVal target As Object, ByVal value As System.Drawing.Color)
+            DirectCast(target, Handlers.StyledButton).FocusTextColor = value
+        End Sub
+
+        Friend Shared Sub SetValueOptionText(ByVal target As Object, ByVal value As String)
+            DirectCast(target, InputControls.CustomTextBox).HintText = value
+        End Sub
+
+        Friend Shared Sub SetValueOptionFlagQ(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, InputControls.CustomTextBox).ShowHint = value
+        End Sub
+
+        Friend Shared Sub SetValueOptionFlagO(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, InputControls.CustomTextBox).ShowContextMenu = value
+        End Sub
+
+        ''' <summary>
+        ''' The toolbar pictures: ReadSourceAcX is the image resource whose member sits at X's place
+        ''' (Acd the first), as the save (Acd), delete (Acm) and new (Acp) buttons share them with the
+        ''' other document screens.
+        ''' </summary>
+        Friend Shared Function ReadSourceAcd() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage001()
+        End Function
+
+        Friend Shared Function ReadSourceAcg() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage004()
+        End Function
+
+        Friend Shared Function ReadSourceAci() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage006()
+        End Function
+
+        Friend Shared Function ReadSourceAcl() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage009()
+        End Function
+
+        Friend Shared Function ReadSourceAcm() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage010()
+        End Function
+
+        Friend Shared Function ReadSourceAco() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage012()
+        End Function
+
+        Friend Shared Function ReadSourceAcp() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage013()
+        End Function
+
+        Friend Shared Function ReadMyLineTextBox2(ByVal target As Object) As Object
+            Return DirectCast(target, MainForm).MyLineTextBox2
+        End Function
+
+        Friend Shared Function ReadMyLineTextBox3(ByVal target As Object) As Object
+            Return DirectCast(target, MainForm).MyLineTextBox3
+        End Function
+
+        Friend Shared Function ReadMyLineTextBox4(ByVal target As Object) As Object
+            Return DirectCast(target, MainForm).MyLineTextBox4
+        End Function
+
+        Friend Shared Function ReadDateTimePicker1(ByVal target As Object) As Object
+            Return DirectCast(target, MainForm).DateTimePicker1
+        End Function
+
+        Friend Shared Function InvokeFormInitializer(ByVal target As Object) As Object
+            Return DirectCast(target, MainForm).BackgroundWorker1
+        End Function
+
+        Friend Shared Function GetTextBoxText(ByVal target As Object) As String
+            Return DirectCast(target, System.Windows.Forms.Control).Text
+        End Function
+
+        Friend Shared Sub SetTextBoxText(ByVal target As Object, ByVal value As Object)
+            DirectCast(target, System.Windows.Forms.Control).Text = CStr(value)
+        End Sub
+
+        Friend Shared Function ShowDialogForm(ByVal target As Object) As System.Windows.Forms.DialogResult
+            Return DirectCast(target, System.Windows.Forms.Form).ShowDialog()
+        End Function
+
+        Friend Shared Sub SetControlEnabled2(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.Windows.Forms.Control).Enabled = value
+        End Sub
+
+        Friend Shared Sub FocusBaseControl(ByVal target As Object)
+            DirectCast(target, System.Windows.Forms.Control).Focus()
+        End Sub
+
+        Friend Shared Function GetControlHeight(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.Control).Height
+        End Function
+
+        Friend Shared Function GetPickerValue(ByVal target As Object) As Date
+            Return DirectCast(target, System.Windows.Forms.DateTimePicker).Value
+        End Function
+
+        Friend Shared Sub SetPickerValue(ByVal target As Object, ByVal value As Date)
+            DirectCast(target, System.Windows.Forms.DateTimePicker).Value = value
+        End Sub
+
+        Friend Shared Function GetGridRowCount(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Windows.Forms.DataGridView).RowCount
+        End Function
+
+        Friend Shared Function GetGridRows(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridView).Rows
+        End Function
+
+        Friend Shared Function GetRowAt(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRowCollection)(index)
+        End Function
+
+        Friend Shared Function GetRowCells(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewRow).Cells
+        End Function
+
+        Friend Shared Function GetCellAt(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewCellCollection)(index)
+        End Function
+
+        Friend Shared Function GetCellValue(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewCell).Value
+        End Function
+
+        Friend Shared Sub SetGridRowHeight(ByVal target As Object, ByVal value As Integer)
+            DirectCast(target, System.Windows.Forms.DataGridViewRow).Height = value
+        End Sub
+
+        Friend Shared Function GetEditingControl(ByVal target As Object) As Object
+            Return DirectCast(target, System.Windows.Forms.DataGridViewEditingControlShowingEventArgs).Control
+        End Function
+
+        Friend Shared Sub SetControlContextMenuStrip(ByVal target As Object, ByVal value As Object)
+            DirectCast(target, System.Windows.Forms.Control).ContextMenuStrip = DirectCast(value, System.Windows.Forms.ContextMenuStrip)
+        End Sub
+
+        Friend Shared Sub SetShortcutsEnabled(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.Windows.Forms.TextBoxBase).ShortcutsEnabled = value
+        End Sub
+
+        Friend Shared Sub AddKeyPressHandler(ByVal target As Object, ByVal handler As Object)
+            AddHandler DirectCast(target, System.Windows.Forms.Control).KeyPress, DirectCast(handler, System.Windows.Forms.KeyPressEventHandler)
+        End Sub
+
+        Friend Shared Sub RemoveKeyPressHandler(ByVal target As Object, ByVal handler As Object)
+            RemoveHandler DirectCast(target, System.Windows.Forms.Control).KeyPress, DirectCast(handler, System.Windows.Forms.KeyPressEventHandler)
+        End Sub
+
+        Friend Shared Function GetKeyChar(ByVal target As Object) As Char
+            Return DirectCast(target, System.Windows.Forms.KeyPressEventArgs).KeyChar
+        End Function
+
+        Friend Shared Sub SetKeyHandled(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.Windows.Forms.KeyPressEventArgs).Handled = value
+        End Sub
+
+        Friend Shared Function IsNumberChar(ByVal value As Char) As Boolean
+            Return Char.IsDigit(value)
+        End Function
+
+        Friend Shared Function GetTableRows(ByVal target As Object) As Object
+            Return DirectCast(target, System.Data.DataTable).Rows
+        End Function
+
+        Friend Shared Function GetDataRowCount(ByVal target As Object) As Integer
+            Return DirectCast(target, System.Data.DataRowCollection).Count
+        End Function
+
+        Friend Shared Function GetDataRowAt(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Data.DataRowCollection)(index)
+        End Function
+
+        Friend Shared Function GetDataRowValue(ByVal target As Object, ByVal index As Integer) As Object
+            Return DirectCast(target, System.Data.DataRow)(index)
+        End Function
+
+        Friend Shared Sub InvokeOnControl(ByVal target As Object, ByVal method As System.Delegate, ByVal args As Object())
+            DirectCast(target, System.Windows.Forms.Control).Invoke(method, args)
+        End Sub
+
+        Friend Shared Sub SetWorkerReportsProgress(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+        End Sub
+
+        Friend Shared Sub SetWorkerCancellable(ByVal target As Object, ByVal value As Boolean)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+        End Sub
+
+        Friend Shared Function IsWorkerBusy(ByVal target As Object) As Boolean
+            Return DirectCast(target, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+
+        Friend Shared Sub StartWorker(ByVal target As Object)
+            DirectCast(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+
+        Friend Shared Function GetNow() As Date
+            Return Now
+        End Function
+
+        Friend Shared Function FormatValue(ByVal value As Object, ByVal style As String) As String
+            Return Format(value, style)
+        End Function
+
+        Friend Shared Function ParseDate(ByVal value As Object) As Date
+            Return CDate(value)
+        End Function
+
+        Friend Shared Function RoundNumber(ByVal value As Double) As Double
+            Return Math.Round(value)
+        End Function
+
+        Friend Shared Function CompareStrings(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+        End Function
+
+        Friend Shared Function ConcatStrings(ByVal values As String()) As String
+            Return String.Concat(values)
+        End Function
+
+        Friend Shared Function ConcatThreeStrings(ByVal first As Object, ByVal second As Object, ByVal third As Object) As Object
+            Return CStr(first) & CStr(second) & CStr(third)
+        End Function
+
+        Friend Shared Function TrimText(ByVal value As Object) As String
+            Return Trim(CStr(value))
+        End Function
+
+        Friend Shared Function ToText(ByVal value As Object) As String
+            Return CStr(value)
+        End Function
+
+        Friend Shared Function EvaluateFlag(ByVal code As String, ByVal rights As Object, ByVal role As Object) As Boolean
+            Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
+        End Function
+
+        Friend Shared Function GetSecondaryAppValue() As Object
+            Return d.AppContext.Current
+        End Function
+
+        Friend Shared Function GetBaseForm(ByVal target As Object) As Object
+            Return DirectCast(target, d.AppContext.HostForm).BSForm
+        End Function
+
+        ''' <summary>
+        ''' The document header (db.FileRecord) goes through DataAccess4.DataGateway.
+        ''' </summary>
+        Friend Shared Function ToDisplayValue(ByVal code As Object) As Object
+            Return DataAccess4.DataGateway.ReadRecord(code)
+        End Function
+
+        Friend Shared Function IsValidEntry(ByVal code As Object) As Boolean
+            Return DataAccess4.DataGateway.RecordExists(code)
+        End Function
+
+        Friend Shared Function IsLockedEntry(ByVal record As Object) As Boolean
+            Return DataAccess4.DataGateway.InsertRecord(record)
+        End Function
+
+        Friend Shared Function IsActiveEntry(ByVal record As Object) As Boolean
+            Return DataAccess4.DataGateway.UpdateRecord(record)
+        End Function
+
+        Friend Shared Function IsValidValue(ByVal code As Object) As Boolean
+            Return DataAccess4.DataGateway.DeleteRecord(code)
+        End Function
+
+        Friend Shared Function GetStoredValue() As String
+            Return DataAccess4.DataGateway.GenerateUniqueCode()
+        End Function
+
+        ''' <summary>
+        ''' The document lines (TimedRecords.TimedRecord) go through DataAccess3.OleDbGateway.
+        ''' </summary>
+        Friend Shared Function GetTextValue(ByVal code As Object) As Object
+            Return DataAccess3.OleDbGateway.GetTableByKey(code)
+        End Function
+
+        Friend Shared Function IsRequiredValue(ByVal record As Object) As Boolean
+            Return DataAccess3.OleDbGateway.InsertRecord(record)
+        End Function
+
+        Friend Shared Function IsBlankValue(ByVal code As Object) As Boolean
+            Return DataAccess3.OleDbGateway.DeleteRecord(code)
+        End Function
+
+        ''' <summary>
+        ''' The stock rows (dd.AppState) go through Data.Access.DatabaseHelper, keyed by a line.
+        ''' </summary>
+        Friend Shared Function GetFormattedText(ByVal line As Object) As Object
+            Return Global.Data.Access.DatabaseHelper.FetchInvoiceRecord(line)
+        End Function
+
+        Friend Shared Function IsNumericFormat(ByVal state As Object) As Boolean
+            Return Global.Data.Access.DatabaseHelper.UpdateRecordCommand(state)
+        End Function
+
+        Friend Shared Function IsFormatEmpty(ByVal state As Object) As Boolean
+            Return Global.Data.Access.DatabaseHelper.InsertRecordCommand(state)
+        End Function
+
+        Friend Shared Function GetConfigEntry(ByVal line As Object) As Object
+            Return Global.Data.OleDbDataAccess.ReadRecord(line)
+        End Function
+
+        Friend Shared Function LookupIndexedValue(ByVal code As Object) As Object
+            Return DataAccess2.DataAccessHelper.ReadRecord(code)
+        End Function
     End Class
 End Namespace

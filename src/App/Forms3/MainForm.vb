@@ -5,13 +5,13 @@ Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents MyTextBox3 As InputControls.CustomTextBox
-    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub OnFormLoad(sender As Object, e As System.EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
         MyLineTextBox4.Text = Format(DateTimePicker1.Value, ResourceStrings.agff(50408))
         MyLineTextBox3.Text = GetStoredValue()
         ConfigureColumns()
@@ -59,7 +59,7 @@ Partial Friend Class MainForm
         DataGridView1.Columns(11).ReadOnly = True
     End Sub
 
-    Private Sub OnRowsAdded(sender As Object, e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub OnRowsAdded(sender As Object, e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         Dim col As New DataGridViewTextBoxColumn
         Dim i As Int32
         ' Numbers every row except the last one. Adds and removes both run this loop, so after
@@ -69,7 +69,7 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub OnRowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub OnRowsRemoved(sender As Object, e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         Dim col As New DataGridViewTextBoxColumn
         Dim i As Int32
         ' Same numbering as on add: deleting row 3 of 5 numbered rows leaves rows numbered 1 to 4.
@@ -78,7 +78,7 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub ValidateLastRow(sender As Object, e As System.EventArgs)
+    Private Sub ValidateLastRow(sender As Object, e As System.EventArgs) Handles DataGridView1.SelectionChanged
         Try
             ' With no row selected, SelectedRows(0) throws, and the empty Catch turns that into a
             ' no-op.
@@ -89,7 +89,7 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub OnMouseClick(sender As Object, e As MouseEventArgs)
+    Private Sub OnMouseClick(sender As Object, e As MouseEventArgs) Handles MyLineTextBox4.MouseClick
         Dim boo As Boolean
         ' Acts only while the flag is False, which means no mouse-down has been marked since
         ' ClearMouseDown last ran.
@@ -100,15 +100,15 @@ Partial Friend Class MainForm
         My.Computer.Keyboard.SendKeys(ResourceStrings.agff(50482))
     End Sub
 
-    Private Sub MarkMouseDown(sender As Object, e As EventArgs)
+    Private Sub MarkMouseDown(sender As Object, e As EventArgs) Handles DateTimePicker1.DropDown
         _designerReady = True
     End Sub
 
-    Private Sub ClearMouseDown(sender As Object, e As EventArgs)
+    Private Sub ClearMouseDown(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp
         _designerReady = False
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
         MyLineTextBox4.Text = Format(DateTimePicker1.Value, ResourceStrings.agff(50408))
     End Sub
 
@@ -146,12 +146,12 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub OnOpenClick(sender As Object, e As MouseEventArgs)
+    Private Sub OnOpenClick(sender As Object, e As MouseEventArgs) Handles CrystalButton2.MouseClick
         ' Unlike Enter, a click opens the browser even when the key box is blank.
         OpenDataFile()
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim confirm As App.Dialogs2.ConfirmDialog
         Dim allowed As Boolean
         Dim notice As Dialogs.TitleDragForm
@@ -173,5 +173,40 @@ Partial Friend Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Leaves the grid with only the blank last row that numbering, sizing and saving skip.
+    ''' </summary>
+    Private Sub pxg()
+        DataGridView1.Rows.Clear()
+        DataGridView1.Rows.Add()
+    End Sub
+
+    ''' <summary>
+    ''' Adds one line above the blank last row, its cells in the order ReadEntry reads them back.
+    ''' </summary>
+    Private Sub pxe(ByVal line As TimedRecords.TimedRecord)
+        DataGridView1.Rows.Insert(DataGridView1.Rows.Count - 1, line.Region, line.Owner, line.Channel, line.Reference, line.Remarks, line.Summary, line.Details, line.Source, line.Ratio, line.Weight, line.Tag, line.Score)
+    End Sub
+
+    ''' <summary>
+    ''' A picked item (fields as BuildReportData writes them back) counts one more on its line when
+    ''' the grid already holds it, and otherwise becomes a new line of one.
+    ''' </summary>
+    Private Sub pxf(ByVal state As dd.AppState)
+        Dim line As New TimedRecords.TimedRecord With {.Region = state.nzh, .Owner = state.nzi, .Channel = state.nzl, .Reference = state.nzm, .Remarks = state.nzo, .Summary = state.nzp, .Details = state.nzq, .Source = state.nzr, .Ratio = Val(state.nzv), .Weight = 1, .Tag = state.nzt}
+        For i As Integer = 0 To DataGridView1.Rows.Count - 2
+            Dim entry As TimedRecords.TimedRecord = ReadEntry(i)
+            If entry.Region = line.Region And entry.Owner = line.Owner And entry.Channel = line.Channel And entry.Reference = line.Reference And entry.Remarks = line.Remarks And entry.Summary = line.Summary And entry.Details = line.Details And entry.Source = line.Source And entry.Tag = line.Tag Then
+                DataGridView1.Rows(i).Cells(9).Value = entry.Weight + 1
+                DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(9)
+                Return
+            End If
+        Next
+        pxe(line)
+    End Sub
+
+    Friend Sub SetWorker(ByVal worker As System.ComponentModel.BackgroundWorker)
+        BackgroundWorker1 = worker
+    End Sub
 End Class
 End Namespace
