@@ -179,14 +179,14 @@ Partial Friend Class MainForm
     Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox3.KeyPress
         Dim tmp_IsEnter As Boolean
         Dim tmp_Allowed As Boolean
-        Dim tmp_Dialog As Dialogs.TitleDragForm
+        Dim tmp_Dialog As Global.Dialogs.TitleDragForm
 
         tmp_IsEnter = (e.KeyChar = ChrW(13))
         If tmp_IsEnter Then
             e.Handled = True
             tmp_Allowed = ExecuteKkOperation(ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not tmp_Allowed Then
-                tmp_Dialog = New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
+                tmp_Dialog = New Global.Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
                 tmp_Dialog.ShowDialog()
                 Return
             End If

@@ -98,7 +98,7 @@ Partial Friend Class MainForm
                 BackgroundWorker1.RunWorkerAsync()
             End If
         Else
-            Dim frm As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
+            Dim frm As New Global.Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
             frm.ShowDialog()
         End If
     End Sub
@@ -107,11 +107,11 @@ Partial Friend Class MainForm
         If ExecuteKkOperation(ho.ResourceStrings.agff(4424), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
             ' The completion notice shows only when the export reports success.
             If DataExport.DataExporter.ExportGridToFile(DataGridView1, ho.ResourceStrings.agff(49786)) Then
-                Dim frmDone As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(25346), ho.ResourceStrings.agff(4188))
+                Dim frmDone As New Global.Dialogs.TitleDragForm(ho.ResourceStrings.agff(25346), ho.ResourceStrings.agff(4188))
                 frmDone.ShowDialog()
             End If
         Else
-            Dim frm As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
+            Dim frm As New Global.Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
             frm.ShowDialog()
         End If
     End Sub
@@ -149,7 +149,7 @@ Partial Friend Class MainForm
             Dim frmPrint As New BarcodePrinting.BarcodePrintForm(CType(_pendingRow, dd.AppState))
             frmPrint.ShowDialog()
         Else
-            Dim frm As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
+            Dim frm As New Global.Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
             frm.ShowDialog()
         End If
     End Sub
@@ -159,7 +159,7 @@ Partial Friend Class MainForm
             Dim frmPrint As New BarcodePrinting.BarcodePrintForm(CType(_pendingRow, dd.AppState))
             frmPrint.ShowDialog()
         Else
-            Dim frm As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
+            Dim frm As New Global.Dialogs.TitleDragForm(ho.ResourceStrings.agff(4242), ho.ResourceStrings.agff(4188))
             frm.ShowDialog()
         End If
     End Sub

@@ -112,7 +112,7 @@ Partial Friend Class DataEntryForm
 
         ' Permission is checked before the fields are read, so a denied user never reaches the
         ' conversions in BuildSettings.
-        allowed = CheckPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
+        allowed = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
             deniedDialog = New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             deniedDialog.ShowDialog()
@@ -158,7 +158,7 @@ Partial Friend Class DataEntryForm
         Dim deniedDialog As TitleDragForm
         Dim hasTitle As Boolean
 
-        allowed = CheckPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
+        allowed = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             settings = New SessionState()
             settings = BuildSettings()
@@ -186,7 +186,7 @@ Partial Friend Class DataEntryForm
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
 
-        allowed = CheckPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
+        allowed = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             ' Cancel switches to view mode: fields are locked and then refilled from the cached
             ' record.
@@ -207,7 +207,7 @@ Partial Friend Class DataEntryForm
         Dim allowed As Boolean
         Dim deniedDialog As TitleDragForm
 
-        allowed = CheckPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
+        allowed = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             _hasChanges = True
             WriteControlValues()

@@ -8,7 +8,7 @@ Namespace App.Forms
             ' export.
             allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
-                Dim deniedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
+                Dim deniedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
                 ShowDialogBox(deniedDialog)
                 Return
             End If
@@ -20,25 +20,25 @@ Namespace App.Forms
                 ' Only the code is trimmed before the empty check. The label is compared as
                 ' entered.
                 If TrimText(newSettings.Title) = "" Then
-                    Dim emptyTitleDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25198), Localization.ResourceStrings.GetText(4188))
+                    Dim emptyTitleDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25198), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(emptyTitleDialog)
                     Return
                 End If
 
                 If TitleExists(newSettings.Title) Then
-                    Dim titleTakenDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25216), Localization.ResourceStrings.GetText(4188))
+                    Dim titleTakenDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25216), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(titleTakenDialog)
                     Return
                 End If
 
                 If CaptionExists(newSettings.Caption) Then
-                    Dim captionTakenDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25230), Localization.ResourceStrings.GetText(4188))
+                    Dim captionTakenDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25230), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(captionTakenDialog)
                     Return
                 End If
 
                 If newSettings.Label = "" Then
-                    Dim emptyLabelDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25246), Localization.ResourceStrings.GetText(4188))
+                    Dim emptyLabelDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25246), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(emptyLabelDialog)
                     Return
                 End If
@@ -49,12 +49,12 @@ Namespace App.Forms
                 End If
 
                 If InsertSettings(newSettings) Then
-                    SetControlReadOnly(GetEntryControl(Me), True)
-                    SetControlEnabled(GetEntryControl(Me), True)
-                    If Not IsControlFocused(GetEntryControl(Me)) Then
-                        FocusControl(GetEntryControl(Me))
+                    SetHostFlagA(GetHostControl(Me), True)
+                    SetHostFlagB(GetHostControl(Me), True)
+                    If Not GetHostState(GetHostControl(Me)) Then
+                        RefreshHost(GetHostControl(Me))
                     End If
-                    Dim addedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25264), Localization.ResourceStrings.GetText(4188))
+                    Dim addedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25264), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(addedDialog)
                     ReadControlValues()
                     SetToolStripItemEnabled(GetToolStripLabel1(Me), True)
@@ -65,7 +65,7 @@ Namespace App.Forms
                     ' After a successful add, the entry controls are cleared for the next record.
                     ApplySettings(New App.Timing.SessionState())
                 Else
-                    Dim addFailedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25278), Localization.ResourceStrings.GetText(4188))
+                    Dim addFailedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25278), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(addFailedDialog)
                 End If
             Else
@@ -73,7 +73,7 @@ Namespace App.Forms
                 editedSettings = BuildSettings()
 
                 If TrimText(editedSettings.Title) = "" Then
-                    Dim emptyTitleDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25198), Localization.ResourceStrings.GetText(4188))
+                    Dim emptyTitleDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25198), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(emptyTitleDialog)
                     Return
                 End If
@@ -82,19 +82,19 @@ Namespace App.Forms
                 ' own code without being flagged as a duplicate. Both operands of And are
                 ' evaluated, so TitleExists is always called.
                 If TitleExists(editedSettings.Title) And editedSettings.Title <> CType(_cachedSettings, App.Timing.SessionState).Title Then
-                    Dim titleTakenDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25216), Localization.ResourceStrings.GetText(4188))
+                    Dim titleTakenDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25216), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(titleTakenDialog)
                     Return
                 End If
 
                 If CaptionExists(editedSettings.Caption) And editedSettings.Caption <> CType(_cachedSettings, App.Timing.SessionState).Caption Then
-                    Dim captionTakenDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25230), Localization.ResourceStrings.GetText(4188))
+                    Dim captionTakenDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25230), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(captionTakenDialog)
                     Return
                 End If
 
                 If editedSettings.Label = "" Then
-                    Dim emptyLabelDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25246), Localization.ResourceStrings.GetText(4188))
+                    Dim emptyLabelDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25246), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(emptyLabelDialog)
                     Return
                 End If
@@ -106,12 +106,12 @@ Namespace App.Forms
                 ' The cached title is the key of the stored record, which lets an edit change the
                 ' code itself.
                 If UpdateSettings(editedSettings, CType(_cachedSettings, App.Timing.SessionState).Title) Then
-                    SetControlReadOnly(GetEntryControl(Me), True)
-                    SetControlEnabled(GetEntryControl(Me), True)
-                    If Not IsControlFocused(GetEntryControl(Me)) Then
-                        FocusControl(GetEntryControl(Me))
+                    SetHostFlagA(GetHostControl(Me), True)
+                    SetHostFlagB(GetHostControl(Me), True)
+                    If Not GetHostState(GetHostControl(Me)) Then
+                        RefreshHost(GetHostControl(Me))
                     End If
-                    Dim updatedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25292), Localization.ResourceStrings.GetText(4188))
+                    Dim updatedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25292), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(updatedDialog)
                     ReadControlValues()
                     SetToolStripItemEnabled(GetToolStripLabel1(Me), True)
@@ -124,7 +124,7 @@ Namespace App.Forms
                     _cachedSettings = editedSettings
                     ApplySettings(CType(_cachedSettings, App.Timing.SessionState))
                 Else
-                    Dim updateFailedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25306), Localization.ResourceStrings.GetText(4188))
+                    Dim updateFailedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25306), Localization.ResourceStrings.GetText(4188))
                     ShowDialogBox(updateFailedDialog)
                 End If
             End If
@@ -308,7 +308,7 @@ Namespace App.Forms
 
             allowed = HasPermission(Localization.ResourceStrings.GetText(4256), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
-                Dim deniedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
+                Dim deniedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(4242), Localization.ResourceStrings.GetText(4188))
                 ShowDialogBox(deniedDialog)
                 Return
             End If
@@ -317,7 +317,7 @@ Namespace App.Forms
             ' A confirmation appears only when the exporter reports success. A false result gives
             ' no message.
             If exported Then
-                Dim exportedDialog As Dialogs.TitleDragForm = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25346), Localization.ResourceStrings.GetText(4188))
+                Dim exportedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25346), Localization.ResourceStrings.GetText(4188))
                 ShowDialogBox(exportedDialog)
             End If
         End Sub
@@ -476,15 +476,9 @@ Namespace App.Forms
         End Function
 
         ''' <summary>
-        ''' The grid's loader, which Load, delete and save restart: GetHostControl and GetEntryControl
-        ''' give it, the two flag setters and ReadOnly/Enabled set its progress and cancel flags, and
-        ''' the state and focus pair read IsBusy and start it.
+        ''' The grid's loader, which Load, delete and save restart.
         ''' </summary>
         Friend Shared Function GetHostControl(ByVal target As Object) As Object
-            Return DirectCast(target, DataEntryForm).BackgroundWorker1
-        End Function
-
-        Friend Shared Function GetEntryControl(ByVal target As Object) As Object
             Return DirectCast(target, DataEntryForm).BackgroundWorker1
         End Function
 
@@ -492,15 +486,7 @@ Namespace App.Forms
             DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
         End Sub
 
-        Friend Shared Sub SetControlReadOnly(ByVal target As Object, ByVal value As Boolean)
-            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
-        End Sub
-
         Friend Shared Sub SetHostFlagB(ByVal target As Object, ByVal value As Boolean)
-            DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
-        End Sub
-
-        Friend Shared Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
             DirectCast(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
         End Sub
 
@@ -508,15 +494,7 @@ Namespace App.Forms
             Return DirectCast(target, System.ComponentModel.BackgroundWorker).IsBusy
         End Function
 
-        Friend Shared Function IsControlFocused(ByVal target As Object) As Boolean
-            Return DirectCast(target, System.ComponentModel.BackgroundWorker).IsBusy
-        End Function
-
         Friend Shared Sub RefreshHost(ByVal target As Object)
-            DirectCast(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
-        End Sub
-
-        Friend Shared Sub FocusControl(ByVal target As Object)
             DirectCast(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
         End Sub
 
@@ -656,10 +634,6 @@ Namespace App.Forms
             Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
         End Function
 
-        Friend Shared Function CheckPermission(ByVal code As String, ByVal rights As Object, ByVal role As Object) As Boolean
-            Return al.AccessChecker.edk(code, CStr(rights), CStr(role))
-        End Function
-
         ''' <summary>
         ''' The members (App.Timing.SessionState) go through App.Data2.DataAccess12: the card number
         ''' is Title, the second unique key Caption.
@@ -672,15 +646,7 @@ Namespace App.Forms
             Return App.Data2.DataAccess12.CheckRecordExists(code)
         End Function
 
-        Friend Shared Function RecordCodeExists(ByVal code As Object) As Boolean
-            Return App.Data2.DataAccess12.CheckRecordExists(code)
-        End Function
-
         Friend Shared Function CaptionExists(ByVal caption As Object) As Boolean
-            Return App.Data2.DataAccess12.HasPendingRecord(caption)
-        End Function
-
-        Friend Shared Function RecordNameExists(ByVal caption As Object) As Boolean
             Return App.Data2.DataAccess12.HasPendingRecord(caption)
         End Function
 
@@ -689,10 +655,6 @@ Namespace App.Forms
         End Function
 
         Friend Shared Function InsertSettings(ByVal record As Object) As Boolean
-            Return App.Data2.DataAccess12.InsertRecord(record)
-        End Function
-
-        Friend Shared Function SaveRecord(ByVal record As Object) As Boolean
             Return App.Data2.DataAccess12.InsertRecord(record)
         End Function
 

@@ -41,8 +41,8 @@ Partial Friend Class DataEntryForm
                             SetSettingLabel(Me.MyProgress1, ResourceStrings.GetString(25436) & 记录.Title)
                             ' A row is skipped when either its code or its name is already on
                             ' file. Both checks always run because And does not short-circuit.
-                            If Not RecordCodeExists(记录.Title) And Not RecordNameExists(记录.Caption) Then
-                                If SaveRecord(记录) Then
+                            If Not TitleExists(记录.Title) And Not CaptionExists(记录.Caption) Then
+                                If InsertSettings(记录) Then
                                     导入数 = 导入数 + 1
                                 End If
                             End If

@@ -6,8 +6,8 @@ Namespace App.Forms3
             Dim allowed As Boolean
             allowed = EvaluateFlag(ho.ResourceStrings.GetString(4400), DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwk, DirectCast(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
-                Dim deniedDialog As Dialogs.TitleDragForm
-                deniedDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
+                Dim deniedDialog As Global.Dialogs.TitleDragForm
+                deniedDialog = New Global.Dialogs.TitleDragForm(ho.ResourceStrings.GetString(4242), ho.ResourceStrings.GetString(4188))
                 ShowDialogForm(deniedDialog)
                 Return
             End If
@@ -17,8 +17,8 @@ Namespace App.Forms3
             ' count - 2. A count of 0 or 1 therefore means there are no lines to save.
             isEmpty = GetGridRowCount(Me.DataGridView1) <= 1
             If isEmpty Then
-                Dim emptyDialog As Dialogs.TitleDragForm
-                emptyDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51038), ho.ResourceStrings.GetString(4188))
+                Dim emptyDialog As Global.Dialogs.TitleDragForm
+                emptyDialog = New Global.Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51038), ho.ResourceStrings.GetString(4188))
                 ShowDialogForm(emptyDialog)
                 Return
             End If
@@ -29,8 +29,8 @@ Namespace App.Forms3
             Dim exists As Boolean
             exists = CompareStrings(existing.Text1, ho.ResourceStrings.GetString(50956), False) = 0
             If exists Then
-                Dim existsDialog As Dialogs.TitleDragForm
-                existsDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51060), ho.ResourceStrings.GetString(4188))
+                Dim existsDialog As Global.Dialogs.TitleDragForm
+                existsDialog = New Global.Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51060), ho.ResourceStrings.GetString(4188))
                 ShowDialogForm(existsDialog)
                 Return
             End If
@@ -134,8 +134,8 @@ Namespace App.Forms3
             SetTextBoxText(ReadMyLineTextBox2(Me), "")
             SetControlEnabled2(Me, True)
             FocusBaseControl(Me)
-            Dim doneDialog As Dialogs.TitleDragForm
-            doneDialog = New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51094), ho.ResourceStrings.GetString(4188))
+            Dim doneDialog As Global.Dialogs.TitleDragForm
+            doneDialog = New Global.Dialogs.TitleDragForm(ho.ResourceStrings.GetString(51094), ho.ResourceStrings.GetString(4188))
             ShowDialogForm(doneDialog)
         End Sub
 

@@ -115,7 +115,7 @@ Partial Friend Class MainForm
     Private Sub OpenDataFile()
         Dim browser As RecordBrowser.RecordBrowserForm
         Dim allowed As Boolean
-        Dim notice As Dialogs.TitleDragForm
+        Dim notice As Global.Dialogs.TitleDragForm
         allowed = EvaluateFlag(ResourceStrings.agff(4400), AppCore.Settings2.Slot09.gwk, AppCore.Settings2.Slot09.gwi)
         If allowed Then
             ' A fresh state goes in before the browser opens, so a value left over from an earlier
@@ -131,7 +131,7 @@ Partial Friend Class MainForm
                 MyTextBox3.Text = ""
             End If
         Else
-            notice = New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
+            notice = New Global.Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
             notice.ShowDialog()
         End If
     End Sub
@@ -154,7 +154,7 @@ Partial Friend Class MainForm
     Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim confirm As App.Dialogs2.ConfirmDialog
         Dim allowed As Boolean
-        Dim notice As Dialogs.TitleDragForm
+        Dim notice As Global.Dialogs.TitleDragForm
         allowed = EvaluateFlag(ResourceStrings.agff(4400), AppCore.Settings2.Slot09.gwk, AppCore.Settings2.Slot09.gwi)
         If allowed Then
             confirm = New App.Dialogs2.ConfirmDialog(ResourceStrings.agff(50500), ResourceStrings.agff(12512))
@@ -168,7 +168,7 @@ Partial Friend Class MainForm
                 MyLineTextBox2.Text = ""
             End If
         Else
-            notice = New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
+            notice = New Global.Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
             notice.ShowDialog()
         End If
     End Sub
