@@ -135,7 +135,7 @@ Partial Class MainForm
         Me.MtSplitter1.Location = New System.Drawing.Point(653, 40)
         Me.MtSplitter1.Name = Localization.ResourceStrings.agff(6974)
         Me.MtSplitter1.Size = New System.Drawing.Size(4, 498)
-        Me.MtSplitter1.BackColor = System.Drawing.Color.Transparent
+        Me.MtSplitter1.OutlineColor = System.Drawing.Color.Transparent
         Me.MtSplitter1.DarkColor = System.Drawing.Color.FromArgb(CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer), CType(CType(189, Byte), Integer))
         Me.MtSplitter1.LightColor = System.Drawing.SystemColors.ButtonHighlight
         Me.MtSplitter1.GradientAngle = 90.0!
