@@ -54,6 +54,8 @@ Namespace AppHost2
         End Sub
         Sub ofb(ByVal instance As Object)
         End Sub
+        Sub mec(ByVal instance As Object)
+        End Sub
         Sub PrepareControl(ByVal instance As Object)
         End Sub
         Sub InitializeHandlers(ByVal instance As Object)

@@ -57,7 +57,7 @@ Partial Class RecordBrowserForm
         Me.ToolStripButton3.Image = Global.AppResources.ImageResources.GetImage001()
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "打开"
+        Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = "在系统中打开单据"
         '
@@ -72,7 +72,7 @@ Partial Class RecordBrowserForm
         Me.ToolStripButton1.Image = Global.AppResources.ImageResources.GetImage003()
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "删除"
+        Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = "删除选择行"
         '
@@ -86,7 +86,7 @@ Partial Class RecordBrowserForm
         Me.ToolStripButton2.Image = Global.AppResources.ImageResources.GetImage010()
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton2.Text = "选择"
+        Me.ToolStripButton2.Text = Localization.ResourceStrings.GetString(24608)
         Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton2.ToolTipText = "选择单据"
         '
@@ -95,7 +95,7 @@ Partial Class RecordBrowserForm
         Me.ToolStripLabel2.Image = Global.AppResources.ImageResources.GetImage014()
         Me.ToolStripLabel2.Name = "ToolStripLabel2"
         Me.ToolStripLabel2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel2.Text = "取消"
+        Me.ToolStripLabel2.Text = Localization.ResourceStrings.GetString(24584)
         Me.ToolStripLabel2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel2.ToolTipText = "取消操作"
         '
@@ -109,7 +109,7 @@ Partial Class RecordBrowserForm
         Me.ToolStripLabel1.Image = Global.AppResources.ImageResources.GetImage013()
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel1.Text = "刷新"
+        Me.ToolStripLabel1.Text = Localization.ResourceStrings.GetString(24526)
         Me.ToolStripLabel1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel1.ToolTipText = "刷新附件管理状态"
         '

@@ -26,8 +26,15 @@ Partial Class OptionsForm
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents ImagedComboBox2 As ThumbnailControls.ThumbnailComboBox
-    Friend WithEvents ImagedComboBox1 As ThumbnailControls.ThumbnailComboBox
+
+    Friend Overridable Property BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+        Get
+            Return GetWorker()
+        End Get
+        Set(ByVal value As System.ComponentModel.BackgroundWorker)
+            SetWorker(value)
+        End Set
+    End Property
 
     Friend Overridable Function GetWorker() As System.ComponentModel.BackgroundWorker
         Return _backgroundWorker1
@@ -57,6 +64,43 @@ Partial Class OptionsForm
             AddHandler _backgroundWorker1.DoWork, doWorkHandler
             AddHandler _backgroundWorker1.RunWorkerCompleted, completedHandler
         End If
+    End Sub
+
+    Private Sub OptionsForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        BackgroundWorker1.WorkerReportsProgress = True
+        BackgroundWorker1.WorkerSupportsCancellation = True
+        If Not BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.RunWorkerAsync()
+        End If
+        ApplyControlStates()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        e.Result = Database.OleDbRecordAccess.LoadDataTable()
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        DataGridView1.DataSource = e.Result
+    End Sub
+
+    ''' <summary>
+    ''' Shows the operator of the clicked row, found by its first column, in browse mode.
+    ''' </summary>
+    Private Sub DataGridView1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseClick
+        Try
+            Dim record As bi.AppSettings = Database.OleDbRecordAccess.ReadRecord(CStr(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value))
+            _pendingRecord = record
+            If record.gwf <> "" Then
+                ApplyControlStates()
+                ToolStripLabel1.Enabled = True
+                ToolStripLabel2.Enabled = True
+                ToolStripButton2.Enabled = True
+                ToolStripButton1.Enabled = False
+                ToolStripButton3.Enabled = False
+                lri(record)
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox

@@ -5,7 +5,7 @@ Namespace ControlPanel
         ''' <summary>
         ''' Switches to edit mode for the record read by lrh().
         ''' </summary>
-        Private Sub InitializeRecord(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub InitializeRecord(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripLabel2.Click
             ' Every handler runs this permission check first, so a denied operator changes no form
             ' state.
             Dim allowed As Boolean = InvokeDynamicMember(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
@@ -38,7 +38,7 @@ Namespace ControlPanel
         ''' <summary>
         ''' Returns to browse mode and shows _pendingRecord again.
         ''' </summary>
-        Private Sub ProcessSelection(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ProcessSelection(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
             Dim allowed As Boolean = InvokeDynamicMember(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim tipForm As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
@@ -57,7 +57,7 @@ Namespace ControlPanel
         ''' <summary>
         ''' Switches to new mode with a blank record.
         ''' </summary>
-        Private Sub ProcessCommand(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ProcessCommand(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripLabel1.Click
             Dim allowed As Boolean = InvokeDynamicMember(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim tipForm As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
@@ -80,7 +80,7 @@ Namespace ControlPanel
         ''' the first failure and shows its own message, so the order of the checks decides which
         ''' message the user sees.
         ''' </summary>
-        Private Sub ValidateInputFields(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ValidateInputFields(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton3.Click
             Dim allowed As Boolean = InvokeDynamicMember(Localization.ResourceStrings.agff(4280), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim tipForm As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
@@ -202,6 +202,118 @@ Namespace ControlPanel
                 End If
             End If
         End Sub
+
+        Friend Shared Function InvokeDynamicMember(ByVal code As Object, ByVal rights As Object, ByVal role As Object) As Boolean
+            Return al.AccessChecker.edk(CStr(code), CStr(rights), CStr(role))
+        End Function
+
+        Friend Shared Function ShowFormDialog(ByVal form As Object) As DialogResult
+            Return DirectCast(form, Form).ShowDialog()
+        End Function
+
+        Friend Shared Sub SetToolStripItemEnabled(ByVal item As Object, ByVal value As Boolean)
+            DirectCast(item, ToolStripItem).Enabled = value
+        End Sub
+
+        Friend Shared Sub SetTextBoxBaseReadOnly(ByVal textBox As Object, ByVal value As Boolean)
+            DirectCast(textBox, TextBoxBase).ReadOnly = value
+        End Sub
+
+        Friend Shared Function GetTextBoxText(ByVal textBox As Object) As String
+            Return DirectCast(textBox, TextBoxBase).Text
+        End Function
+
+        Friend Shared Sub SetBackgroundWorkerReportsProgress(ByVal worker As Object, ByVal value As Boolean)
+            DirectCast(worker, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+        End Sub
+
+        Friend Shared Sub SetBackgroundWorkerSupportsCancellation(ByVal worker As Object, ByVal value As Boolean)
+            DirectCast(worker, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+        End Sub
+
+        Friend Shared Function IsBackgroundWorkerBusy(ByVal worker As Object) As Boolean
+            Return DirectCast(worker, System.ComponentModel.BackgroundWorker).IsBusy
+        End Function
+
+        Friend Shared Sub StartBackgroundWorker(ByVal worker As Object)
+            DirectCast(worker, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+        End Sub
+
+        Friend Shared Function GetToolStripCaptionLabel1(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).ToolStripLabel1
+        End Function
+
+        Friend Shared Function GetToolStripCaptionLabel2(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).ToolStripLabel2
+        End Function
+
+        Friend Shared Function GetToolStripActionButton1(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).ToolStripButton1
+        End Function
+
+        Friend Shared Function GetToolStripActionButton2(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).ToolStripButton2
+        End Function
+
+        Friend Shared Function GetToolStripActionButton3(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).ToolStripButton3
+        End Function
+
+        Friend Shared Function GetMyTextBox1(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).MyTextBox1
+        End Function
+
+        Friend Shared Function GetMyTextBox2(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).MyTextBox2
+        End Function
+
+        Friend Shared Function GetValueTextBox4(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).MyTextBox4
+        End Function
+
+        Friend Shared Function GetValueTextBox5(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).MyTextBox5
+        End Function
+
+        Friend Shared Function GetHelperResult(ByVal target As Object) As Object
+            Return DirectCast(target, OptionsForm).BackgroundWorker1
+        End Function
+
+        Friend Shared Function CheckLookupFlagA(ByVal key As Object) As Boolean
+            Return Database.OleDbRecordAccess.ExecuteUpdate(key)
+        End Function
+
+        Friend Shared Function CheckLookupFlagB(ByVal key As Object) As Boolean
+            Return Database.OleDbRecordAccess.CheckRecord(key)
+        End Function
+
+        Friend Shared Function CheckLookupFlagC(ByVal record As Object) As Boolean
+            Return Database.OleDbRecordAccess.SaveRecord(record)
+        End Function
+
+        Friend Shared Function CheckLookupFlagD(ByVal record As Object) As Boolean
+            Return Database.OleDbRecordAccess.UpdateRecord(record)
+        End Function
+
+        Friend Shared Function ResolveResource1() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage013()
+        End Function
+
+        Friend Shared Function ResolveResource2() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage014()
+        End Function
+
+        Friend Shared Function ResolveResource3() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage010()
+        End Function
+
+        Friend Shared Function ResolveResource4() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage003()
+        End Function
+
+        Friend Shared Function ResolveResource5() As System.Drawing.Image
+            Return AppResources.ImageResources.GetImage001()
+        End Function
 
     End Class
 End Namespace

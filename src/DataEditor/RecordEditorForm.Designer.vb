@@ -70,7 +70,7 @@ Partial Class RecordEditorForm
         Me.ToolStripLabel1.Image = Global.AppResources.ImageResources.GetImage013()
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel1.Text = "打印"
+        Me.ToolStripLabel1.Text = Localization.ResourceStrings.GetString(24526)
         Me.ToolStripLabel1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel1.ToolTipText = "打印"
         '
@@ -84,7 +84,7 @@ Partial Class RecordEditorForm
         Me.ToolStripLabel2.Image = Global.AppResources.ImageResources.GetImage014()
         Me.ToolStripLabel2.Name = "ToolStripLabel2"
         Me.ToolStripLabel2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel2.Text = "导出"
+        Me.ToolStripLabel2.Text = Localization.ResourceStrings.GetString(24584)
         Me.ToolStripLabel2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel2.ToolTipText = "导出"
         '
@@ -98,7 +98,7 @@ Partial Class RecordEditorForm
         Me.ToolStripButton2.Image = Global.AppResources.ImageResources.GetImage010()
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton2.Text = "退出"
+        Me.ToolStripButton2.Text = Localization.ResourceStrings.GetString(24608)
         Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton2.ToolTipText = "退出"
         '
@@ -113,7 +113,7 @@ Partial Class RecordEditorForm
         Me.ToolStripButton1.Image = Global.AppResources.ImageResources.GetImage003()
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "取消"
+        Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = "取消"
         '
@@ -128,7 +128,7 @@ Partial Class RecordEditorForm
         Me.ToolStripButton3.Image = Global.AppResources.ImageResources.GetImage001()
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "全部修复"
+        Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = "全部修复"
         '
@@ -281,7 +281,7 @@ Partial Class RecordEditorForm
         Me.Controls.Add(Me.MyPanel1)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "数据修复"
-        Me.Text = "数据修复"
+        Me.Text = Localization.ResourceStrings.GetString(28940)
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.MyPanel1.ResumeLayout(False)

@@ -31,3 +31,6 @@ CREATE TABLE ujh24 (thh TEXT, jpm TEXT, madf TEXT);
 CREATE TABLE nay0a (thh TEXT, jpm TEXT, thi TEXT, urf TEXT, ufe TEXT, uxv TEXT, madf TEXT);
 CREATE TABLE sq_supply (agupid TEXT, gyname TEXT);
 CREATE TABLE sq_stock (agupid TEXT, sname TEXT);
+
+-- App.Database2.PageRepository (cq.MainForm)
+CREATE TABLE pages (code TEXT, title TEXT, url TEXT);

@@ -82,7 +82,7 @@ Partial Class MainForm
         Me.ToolStripLabel1.Image = Global.AppResources.ImageResources.GetImage013()
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel1.Text = "保存"
+        Me.ToolStripLabel1.Text = Localization.ResourceStrings.GetString(24526)
         Me.ToolStripLabel1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel1.ToolTipText = "保存"
         '
@@ -96,7 +96,7 @@ Partial Class MainForm
         Me.ToolStripLabel2.Image = Global.AppResources.ImageResources.GetImage014()
         Me.ToolStripLabel2.Name = "ToolStripLabel2"
         Me.ToolStripLabel2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel2.Text = "新建"
+        Me.ToolStripLabel2.Text = Localization.ResourceStrings.GetString(24584)
         Me.ToolStripLabel2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel2.ToolTipText = "新建"
         '
@@ -110,7 +110,7 @@ Partial Class MainForm
         Me.ToolStripButton2.Image = Global.AppResources.ImageResources.GetImage010()
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton2.Text = "撤销"
+        Me.ToolStripButton2.Text = Localization.ResourceStrings.GetString(24608)
         Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton2.ToolTipText = "撤销"
         '
@@ -125,7 +125,7 @@ Partial Class MainForm
         Me.ToolStripButton1.Image = Global.AppResources.ImageResources.GetImage003()
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "退出"
+        Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = "退出"
         '
@@ -140,7 +140,7 @@ Partial Class MainForm
         Me.ToolStripButton3.Image = Global.AppResources.ImageResources.GetImage001()
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "打印"
+        Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = "打印"
         '
@@ -408,7 +408,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.MyPanel1)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "其它出库单"
-        Me.Text = "其它出库单"
+        Me.Text = Localization.ResourceStrings.GetString(28888)
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.MyPanel2.ResumeLayout(False)

@@ -5,6 +5,8 @@ Imports App.Config
 Imports DataAccess
 Imports App.Entities
 Imports DataAccess2
+Imports al
+Imports bi
 Namespace Inventory
 ''' <summary>
 ''' Tree of coded entries: level 1 comes from sq_supply, and up to three deeper levels come from
@@ -307,6 +309,15 @@ Class MainForm
         Dim info As New ConnectionSettings
         info = DatabaseReader.ReadRecord(MyComboBox1.Text)
         Tbz.Text = info.DatabaseName
+    End Sub
+
+    ''' <summary>
+    ''' Lists the keys of the DataEditor table, whose entry the text then looks up.
+    ''' </summary>
+    Private Sub MyComboBox1_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim rows As String() = New String() {}
+        MyComboBox1.Items.Clear()
+        If DatabaseReader.TryFillRows(rows) Then MyComboBox1.Items.AddRange(rows)
     End Sub
 End Class
 End Namespace

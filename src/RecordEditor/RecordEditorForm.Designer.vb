@@ -271,7 +271,7 @@ Partial Class RecordEditorForm
         Me.ToolStripButton1.Image = Global.AppResources.ImageResources.GetImage003
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "打印"
+        Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = "打印"
         '
@@ -286,7 +286,7 @@ Partial Class RecordEditorForm
         Me.ToolStripButton3.Image = Global.AppResources.ImageResources.GetImage001
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "导出"
+        Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = Global.Localization.ResourceStrings.agff(24756)
         '

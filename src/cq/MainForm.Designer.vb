@@ -203,7 +203,7 @@ Partial Class MainForm
         Me.ToolStripButton3.Image = Global.AppResources.ImageResources.GetImage001()
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "导出"
+        Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = "导出数据表"
         '
@@ -218,7 +218,7 @@ Partial Class MainForm
         Me.ToolStripButton1.Image = Global.AppResources.ImageResources.GetImage003()
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "打印"
+        Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = "打印当前页面"
         '
@@ -232,7 +232,7 @@ Partial Class MainForm
         Me.ToolStripButton2.Image = Global.AppResources.ImageResources.GetImage010()
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton2.Text = "查询"
+        Me.ToolStripButton2.Text = Localization.ResourceStrings.GetString(24608)
         Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton2.ToolTipText = "执行查询"
         '
@@ -246,7 +246,7 @@ Partial Class MainForm
         Me.ToolStripLabel2.Image = Global.AppResources.ImageResources.GetImage014()
         Me.ToolStripLabel2.Name = "ToolStripLabel2"
         Me.ToolStripLabel2.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel2.Text = "清空"
+        Me.ToolStripLabel2.Text = Localization.ResourceStrings.GetString(24584)
         Me.ToolStripLabel2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel2.ToolTipText = "清空表格"
         '
@@ -260,7 +260,7 @@ Partial Class MainForm
         Me.ToolStripLabel1.Image = Global.AppResources.ImageResources.GetImage013()
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripLabel1.Text = "转到"
+        Me.ToolStripLabel1.Text = Localization.ResourceStrings.GetString(24526)
         Me.ToolStripLabel1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripLabel1.ToolTipText = "转到"
         '
@@ -305,7 +305,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.MyPanel1)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "查询出库单单据打印"
-        Me.Text = "查询出库单单据打印"
+        Me.Text = Localization.ResourceStrings.GetString(28928)
         Me.MyPanel2.ResumeLayout(False)
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.MyPanel1.ResumeLayout(False)

@@ -26,7 +26,7 @@ Class MainForm
     ''' Both calls run before InitializeComponent, so no control exists yet when they run.
     ''' </summary>
     Public Sub New()
-        hp.StartupHelper.aghp()
+        AppHost2.StartupHelper.aghp()
         mec(Me)
         InitializeComponent()
     End Sub

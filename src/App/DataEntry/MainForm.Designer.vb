@@ -143,7 +143,7 @@ Partial Class MainForm
         Me.ToolStripButton1.Image = AppResources.ImageResources.GetImage003()
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton1.Text = "保存(&S)"
+        Me.ToolStripButton1.Text = "退出(&Z)"
         Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton1.ToolTipText = ""
         '
@@ -158,7 +158,7 @@ Partial Class MainForm
         Me.ToolStripButton3.Image = AppResources.ImageResources.GetImage001()
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-        Me.ToolStripButton3.Text = "退出(&Z)"
+        Me.ToolStripButton3.Text = "保存(&S)"
         Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.ToolStripButton3.ToolTipText = ""
         '

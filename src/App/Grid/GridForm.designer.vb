@@ -59,7 +59,7 @@ Namespace App.Grid
             Me.ToolStripButton3.Image = CType(Global.AppResources.ImageResources.GetImage001(), System.Drawing.Image)
             Me.ToolStripButton3.Name = "ToolStripButton3"
             Me.ToolStripButton3.Size = New System.Drawing.Size(52, 37)
-            Me.ToolStripButton3.Text = "删除"
+            Me.ToolStripButton3.Text = Localization.ResourceStrings.GetString(24740)
             Me.ToolStripButton3.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
             Me.ToolStripButton3.ToolTipText = "删除"
             '
@@ -74,7 +74,7 @@ Namespace App.Grid
             Me.ToolStripButton1.Image = CType(Global.AppResources.ImageResources.GetImage003(), System.Drawing.Image)
             Me.ToolStripButton1.Name = "ToolStripButton1"
             Me.ToolStripButton1.Size = New System.Drawing.Size(52, 37)
-            Me.ToolStripButton1.Text = "还原"
+            Me.ToolStripButton1.Text = Localization.ResourceStrings.GetString(24674)
             Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
             Me.ToolStripButton1.ToolTipText = "还原"
             '
@@ -88,7 +88,7 @@ Namespace App.Grid
             Me.ToolStripButton2.Image = CType(Global.AppResources.ImageResources.GetImage010(), System.Drawing.Image)
             Me.ToolStripButton2.Name = "ToolStripButton2"
             Me.ToolStripButton2.Size = New System.Drawing.Size(52, 37)
-            Me.ToolStripButton2.Text = "复制"
+            Me.ToolStripButton2.Text = Localization.ResourceStrings.GetString(24608)
             Me.ToolStripButton2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
             Me.ToolStripButton2.ToolTipText = "复制"
             '
@@ -107,7 +107,7 @@ Namespace App.Grid
             Me.ToolStripLabel1.Image = CType(Global.AppResources.ImageResources.GetImage013(), System.Drawing.Image)
             Me.ToolStripLabel1.Name = "ToolStripLabel1"
             Me.ToolStripLabel1.Size = New System.Drawing.Size(52, 37)
-            Me.ToolStripLabel1.Text = "原区"
+            Me.ToolStripLabel1.Text = Localization.ResourceStrings.GetString(24526)
             Me.ToolStripLabel1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
             Me.ToolStripLabel1.ToolTipText = "还原到原区域"
             '
@@ -127,7 +127,7 @@ Namespace App.Grid
             Me.ToolStripLabel2.Image = CType(Global.AppResources.ImageResources.GetImage014(), System.Drawing.Image)
             Me.ToolStripLabel2.Name = "ToolStripLabel2"
             Me.ToolStripLabel2.Size = New System.Drawing.Size(52, 37)
-            Me.ToolStripLabel2.Text = "对象"
+            Me.ToolStripLabel2.Text = Localization.ResourceStrings.GetString(24584)
             Me.ToolStripLabel2.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
             Me.ToolStripLabel2.ToolTipText = "对象"
             '
@@ -267,7 +267,7 @@ Namespace App.Grid
             Me.Controls.Add(Me.MyPanel1)
             Me.Controls.Add(Me.ToolStrip1)
             Me.Name = "放入回收站-新"
-            Me.Text = "放入回收站-新"
+            Me.Text = Localization.ResourceStrings.GetString(35708)
             Me.ToolStrip1.ResumeLayout(False)
             Me.ToolStrip1.PerformLayout()
             Me.MyPanel1.ResumeLayout(False)

@@ -60,13 +60,13 @@ Namespace App.Grid
         End Sub
 
         Private Sub DeleteRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
+            If AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4280), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 Dim record As New AccountRecord()
                 record = ReadRecord()
                 ' An empty name means no account is shown, so Delete does nothing and shows no
                 ' message.
                 If record.UserName <> "" Then
-                    Dim confirm As New ConfirmDialog("Text36158" & record.UserName, "Text12512")
+                    Dim confirm As New ConfirmDialog(Localization.ResourceStrings.GetString(36158) & record.UserName, Localization.ResourceStrings.GetString(12512))
                     If confirm.ShowDialog() = DialogResult.OK Then
                         If OleDbGateway.DeleteRecord(record.UserName) Then
                             BackgroundWorker1.WorkerReportsProgress = True
@@ -77,22 +77,22 @@ Namespace App.Grid
                             ' Reset so a later Cancel cannot bring back the deleted account.
                             currentRecord = New AccountRecord()
                             ShowRecord(New AccountRecord())
-                            Dim deleted As New TitleDragForm("Text25170", "Text4188")
+                            Dim deleted As New TitleDragForm(Localization.ResourceStrings.GetString(25170), Localization.ResourceStrings.GetString(4188))
                             deleted.ShowDialog()
                         Else
-                            Dim failed As New TitleDragForm("Text25184", "Text4188")
+                            Dim failed As New TitleDragForm(Localization.ResourceStrings.GetString(25184), Localization.ResourceStrings.GetString(4188))
                             failed.ShowDialog()
                         End If
                     End If
                 End If
             Else
-                Dim denied As New TitleDragForm("Text4242", "Text4188")
+                Dim denied As New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 denied.ShowDialog()
             End If
         End Sub
 
         Private Sub EditRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
+            If AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4280), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 Dim record As New AccountRecord()
                 record = ReadRecord()
                 ' Edit is ignored when no account is shown.
@@ -108,13 +108,13 @@ Namespace App.Grid
                     ToolStripButton3.Enabled = True
                 End If
             Else
-                Dim denied As New TitleDragForm("Text4242", "Text4188")
+                Dim denied As New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 denied.ShowDialog()
             End If
         End Sub
 
         Private Sub CancelEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
+            If AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4280), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 LockInputs()
                 ToolStripLabel1.Enabled = True
                 ToolStripLabel2.Enabled = True
@@ -123,13 +123,13 @@ Namespace App.Grid
                 ToolStripButton3.Enabled = False
                 ShowRecord(CType(currentRecord, AccountRecord))
             Else
-                Dim denied As New TitleDragForm("Text4242", "Text4188")
+                Dim denied As New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 denied.ShowDialog()
             End If
         End Sub
 
         Private Sub AddRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
-            If AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
+            If AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4280), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
                 isAdding = True
                 UnlockInputs()
                 ToolStripLabel1.Enabled = False
@@ -139,14 +139,14 @@ Namespace App.Grid
                 ToolStripButton3.Enabled = True
                 ShowRecord(New AccountRecord())
             Else
-                Dim denied As New TitleDragForm("Text4242", "Text4188")
+                Dim denied As New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 denied.ShowDialog()
             End If
         End Sub
 
         Private Sub SaveRecord_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-            If Not AccessChecker.HasPermission("Text4280", CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
-                Dim denied As New TitleDragForm("Text4242", "Text4188")
+            If Not AccessChecker.HasPermission(Localization.ResourceStrings.GetString(4280), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
+                Dim denied As New TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
                 denied.ShowDialog()
                 Return
             End If
@@ -156,14 +156,14 @@ Namespace App.Grid
                 record = ReadRecord()
                 ' Only the add path rejects blank or whitespace-only names.
                 If record.UserName.Trim() = "" Then
-                    Dim emptyName As New TitleDragForm("Text35968", "Text4188")
+                    Dim emptyName As New TitleDragForm(Localization.ResourceStrings.GetString(35968), Localization.ResourceStrings.GetString(4188))
                     emptyName.ShowDialog()
                     Return
                 End If
                 ' On a duplicate or a failed insert, the inputs stay unlocked so the user can
                 ' correct and save again.
                 If OleDbGateway.CheckExists(record.UserName) Then
-                    Dim exists As New TitleDragForm("Text35990", "Text4188")
+                    Dim exists As New TitleDragForm(Localization.ResourceStrings.GetString(35990), Localization.ResourceStrings.GetString(4188))
                     exists.ShowDialog()
                     Return
                 End If
@@ -173,7 +173,7 @@ Namespace App.Grid
                     If Not BackgroundWorker1.IsBusy Then
                         BackgroundWorker1.RunWorkerAsync()
                     End If
-                    Dim saved As New TitleDragForm("Text25264", "Text4188")
+                    Dim saved As New TitleDragForm(Localization.ResourceStrings.GetString(25264), Localization.ResourceStrings.GetString(4188))
                     saved.ShowDialog()
                     LockInputs()
                     ToolStripLabel1.Enabled = True
@@ -183,7 +183,7 @@ Namespace App.Grid
                     ToolStripButton3.Enabled = False
                     ShowRecord(New AccountRecord())
                 Else
-                    Dim failed As New TitleDragForm("Text25278", "Text4188")
+                    Dim failed As New TitleDragForm(Localization.ResourceStrings.GetString(25278), Localization.ResourceStrings.GetString(4188))
                     failed.ShowDialog()
                 End If
             Else
@@ -195,7 +195,7 @@ Namespace App.Grid
                     If Not BackgroundWorker1.IsBusy Then
                         BackgroundWorker1.RunWorkerAsync()
                     End If
-                    Dim updated As New TitleDragForm("Text25292", "Text4188")
+                    Dim updated As New TitleDragForm(Localization.ResourceStrings.GetString(25292), Localization.ResourceStrings.GetString(4188))
                     updated.ShowDialog()
                     LockInputs()
                     ToolStripLabel1.Enabled = True
@@ -208,7 +208,7 @@ Namespace App.Grid
                     currentRecord = record
                     ShowRecord(CType(currentRecord, AccountRecord))
                 Else
-                    Dim failed As New TitleDragForm("Text25306", "Text4188")
+                    Dim failed As New TitleDragForm(Localization.ResourceStrings.GetString(25306), Localization.ResourceStrings.GetString(4188))
                     failed.ShowDialog()
                 End If
             End If
@@ -231,7 +231,7 @@ Namespace App.Grid
             Dim headerHeight As Integer = Me.DataGridView1.ColumnHeadersHeight
             Dim rowHeight As Integer = Me.DataGridView1.RowTemplate.Height
             ' lastIndex is read after this call, so it counts the rows as they stand afterwards.
-            CallByName(CallByName(DataGridView1.DataSource, "Text25320", CallType.Get), "Text8066", CallType.Method, "")
+            CallByName(CallByName(DataGridView1.DataSource, Localization.ResourceStrings.GetString(25320), CallType.Get), Localization.ResourceStrings.GetString(8066), CallType.Method, "")
             Dim lastIndex As Integer = DataGridView1.RowCount - 1
 
             Try
