@@ -56,7 +56,7 @@ Friend Class MainForm
     ''设置添加状态
     Private Sub ToolStripLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
         Dim allowed As Boolean
-        Dim alert As Dialogs.TitleDragForm
+        Dim alert As Global.Dialogs.TitleDragForm
 
         ' Permission is checked on every click, not once. A refusal leaves inputs and buttons as
         ' they were.
@@ -73,7 +73,7 @@ Friend Class MainForm
             ' record.
             ShowRecord(New App.Models3.RecordState)
         Else
-            alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
+            alert = New Global.Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
         End If
 
@@ -82,7 +82,7 @@ Friend Class MainForm
     Private Sub ToolStripLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
         Dim s_code As App.Models3.RecordState
         Dim allowed As Boolean
-        Dim alert As Dialogs.TitleDragForm
+        Dim alert As Global.Dialogs.TitleDragForm
 
         allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
@@ -99,7 +99,7 @@ Friend Class MainForm
                 ToolStripButton3.Enabled = True
             End If
         Else
-            alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
+            alert = New Global.Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
         End If
     End Sub
@@ -107,16 +107,16 @@ Friend Class MainForm
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Dim skp As App.Models3.RecordState
         Dim allowed As Boolean
-        Dim alert As Dialogs.TitleDragForm
+        Dim alert As Global.Dialogs.TitleDragForm
         Dim exec As App.Dialogs2.ConfirmDialog
         Dim ensure As Boolean
         Dim delete As Boolean
-        Dim done As Dialogs.TitleDragForm
-        Dim failed As Dialogs.TitleDragForm
+        Dim done As Global.Dialogs.TitleDragForm
+        Dim failed As Global.Dialogs.TitleDragForm
 
         allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
-            alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
+            alert = New Global.Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
             Exit Sub
         End If
@@ -139,10 +139,10 @@ Friend Class MainForm
                     ' Reset so that cancelling afterwards shows an empty form.
                     currentRecord = New App.Models3.RecordState
                     ShowRecord(New App.Models3.RecordState)
-                    done = New Dialogs.TitleDragForm("作废成功！", "提示")
+                    done = New Global.Dialogs.TitleDragForm("作废成功！", "提示")
                     done.ShowDialog()
                 Else
-                    failed = New Dialogs.TitleDragForm("作废失败！", "提示")
+                    failed = New Global.Dialogs.TitleDragForm("作废失败！", "提示")
                     failed.ShowDialog()
                 End If
             End If
@@ -156,7 +156,7 @@ Friend Class MainForm
     ''' </summary>
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Dim allowed As Boolean
-        Dim alert As Dialogs.TitleDragForm
+        Dim alert As Global.Dialogs.TitleDragForm
 
         allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
@@ -168,7 +168,7 @@ Friend Class MainForm
             ToolStripButton3.Enabled = False
             ShowRecord(currentRecord)
         Else
-            alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
+            alert = New Global.Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
         End If
 
@@ -183,19 +183,19 @@ Friend Class MainForm
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         Dim allowed As Boolean
-        Dim alert As Dialogs.TitleDragForm
+        Dim alert As Global.Dialogs.TitleDragForm
         Dim skp As App.Models3.RecordState
-        Dim hqyz As Dialogs.TitleDragForm
-        Dim exists As Dialogs.TitleDragForm
+        Dim hqyz As Global.Dialogs.TitleDragForm
+        Dim exists As Global.Dialogs.TitleDragForm
         Dim insert As Boolean
-        Dim done As Dialogs.TitleDragForm
-        Dim failed As Dialogs.TitleDragForm
+        Dim done As Global.Dialogs.TitleDragForm
+        Dim failed As Global.Dialogs.TitleDragForm
         Dim edited As App.Models3.RecordState
         Dim isValid As Boolean
 
         allowed = al.AccessChecker.HasPermission("冲销单权限", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If Not allowed Then
-            alert = New Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
+            alert = New Global.Dialogs.TitleDragForm("您没有此操作的权限！", "提示")
             alert.ShowDialog()
             Exit Sub
         End If
@@ -203,14 +203,14 @@ Friend Class MainForm
         If isAdding Then
             skp = ReadRecord()
             If skp.Name.Trim() = "" Then
-                hqyz = New Dialogs.TitleDragForm("请完整输入需要保存的信息!", "提示")
+                hqyz = New Global.Dialogs.TitleDragForm("请完整输入需要保存的信息!", "提示")
                 hqyz.ShowDialog()
                 Exit Sub
             End If
 
             ' True means the name is already taken, and the insert is not attempted.
             If App.Data4.OleDbQueries.ExecuteLookup(skp.Name) Then
-                exists = New Dialogs.TitleDragForm("该名称已存在！", "提示")
+                exists = New Global.Dialogs.TitleDragForm("该名称已存在！", "提示")
                 exists.ShowDialog()
                 Exit Sub
             End If
@@ -222,7 +222,7 @@ Friend Class MainForm
                 If Not BackgroundWorker1.IsBusy Then
                     BackgroundWorker1.RunWorkerAsync()
                 End If
-                done = New Dialogs.TitleDragForm("保存成功！", "提示")
+                done = New Global.Dialogs.TitleDragForm("保存成功！", "提示")
                 done.ShowDialog()
                 LockInputs()
                 ToolStripLabel1.Enabled = True
@@ -234,7 +234,7 @@ Friend Class MainForm
                 ' record.
                 ShowRecord(New App.Models3.RecordState)
             Else
-                failed = New Dialogs.TitleDragForm("保存失败！", "提示")
+                failed = New Global.Dialogs.TitleDragForm("保存失败！", "提示")
                 failed.ShowDialog()
             End If
         Else
@@ -247,7 +247,7 @@ Friend Class MainForm
                 If Not BackgroundWorker1.IsBusy Then
                     BackgroundWorker1.RunWorkerAsync()
                 End If
-                done = New Dialogs.TitleDragForm("修改成功！", "提示")
+                done = New Global.Dialogs.TitleDragForm("修改成功！", "提示")
                 done.ShowDialog()
                 LockInputs()
                 ToolStripLabel1.Enabled = True
@@ -259,7 +259,7 @@ Friend Class MainForm
                 currentRecord = edited
                 ShowRecord(currentRecord)
             Else
-                failed = New Dialogs.TitleDragForm("修改失败！", "提示")
+                failed = New Global.Dialogs.TitleDragForm("修改失败！", "提示")
                 failed.ShowDialog()
             End If
         End If
