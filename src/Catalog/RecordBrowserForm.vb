@@ -222,7 +222,7 @@ Partial Class RecordBrowserForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The table loads on the worker thread, and the grid is bound through Invoke because
         ' controls may only be touched on the UI thread.
-        Me.Invoke(New EventHandler(AddressOf themeToData), New Object() {App.Data5.DatabaseHelper.LoadTable()})
+        Me.Invoke(New EventHandler(AddressOf themeToData), New Object() {App.Data5.DatabaseHelper.LoadTable(), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -211,7 +211,7 @@ Partial Class RecordEditorForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The query runs on the worker thread; only the binding is marshalled to the UI thread
         ' through Invoke, because controls may be touched only from the thread that created them.
-        Me.Invoke(New EventHandler(AddressOf BindData), New Object() {DatabaseReader.QueryTable()})
+        Me.Invoke(New EventHandler(AddressOf BindData), New Object() {DatabaseReader.QueryTable(), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

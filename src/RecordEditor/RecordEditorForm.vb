@@ -275,7 +275,7 @@ Partial Class RecordEditorForm
         ' Runs on the worker thread, so the table is loaded here, but the grid is bound on the UI
         ' thread through Invoke. The table travels as the sender argument, which is why Data
         ' receives it as its first parameter.
-        Me.Invoke(New EventHandler(AddressOf Data), New Object() {RecordAccess.LoadTable()})
+        Me.Invoke(New EventHandler(AddressOf Data), New Object() {RecordAccess.LoadTable(), EventArgs.Empty})
     End Sub
 
     Private Sub Data(ByVal e As System.Data.DataTable, ByVal e1 As System.EventArgs)

@@ -237,10 +237,9 @@ Namespace ce
 
         Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
             ' The table is loaded here on the worker thread, and only the binding is passed to the
-            ' UI thread, because grid members may only be touched there. Control.Invoke calls an
-            ' EventHandler with the first array element as sender and EventArgs.Empty, which is
-            ' how the table reaches BindTable.
-            Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Persistence.OleDbHelpers.LoadDataTable()})
+            ' UI thread, because grid members may only be touched there. The table goes as the
+            ' sender and EventArgs.Empty as e, which is how the table reaches BindTable.
+            Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Persistence.OleDbHelpers.LoadDataTable(), EventArgs.Empty})
         End Sub
 
         Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

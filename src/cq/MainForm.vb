@@ -219,8 +219,8 @@ Class MainForm
     End Sub
 
     ''' <summary>
-    ''' This has an EventHandler shape so Control.Invoke can call it; a one-element argument array
-    ''' arrives as the sender, with EventArgs.Empty as e.
+    ''' This has an EventHandler shape so Control.Invoke can call it; the table arrives as the
+    ''' sender, with EventArgs.Empty as e.
     ''' </summary>
     Private Sub BindTable(ByVal table As DataTable, ByVal e As EventArgs)
         DataGridView1.DataSource = table
@@ -229,7 +229,7 @@ Class MainForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The load runs on the worker thread, but the grid may only be touched on the UI thread,
         ' so the binding is marshalled back.
-        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {PageRepository.LoadPageTable()})
+        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {PageRepository.LoadPageTable(), EventArgs.Empty})
     End Sub
 
     ''' <summary>

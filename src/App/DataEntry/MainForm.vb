@@ -277,7 +277,7 @@ Friend Class MainForm
         ' The query runs on the worker thread, but the grid must be set on the UI thread, which is
         ' why Invoke is used. The table is passed as the first (sender) argument of the
         ' EventHandler.
-        Me.Invoke(New EventHandler(AddressOf SetGridSource), New Object() {App.Data4.OleDbQueries.QueryTable()})
+        Me.Invoke(New EventHandler(AddressOf SetGridSource), New Object() {App.Data4.OleDbQueries.QueryTable(), EventArgs.Empty})
     End Sub
 
     Private Sub SetGridSource(ByVal dt As DataTable, ByVal e As System.EventArgs)

@@ -219,10 +219,10 @@ Namespace App.Grid
         End Sub
 
         Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-            ' Control.Invoke calls an EventHandler with its single argument as sender and
-            ' EventArgs.Empty, so the table arrives as BindTable's first parameter. Invoke also
+            ' The table goes as the sender and EventArgs.Empty as e, so the table arrives as
+            ' BindTable's first parameter. Invoke also
             ' blocks until binding finishes, so RunWorkerCompleted sees the new rows.
-            Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {OleDbGateway.GetTable()})
+            Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {OleDbGateway.GetTable(), EventArgs.Empty})
         End Sub
 
         '完成事件
