@@ -112,9 +112,8 @@ Class MainForm
             ' Level 1 or deeper always has a parent, at minimum the root.
             Tsjbh.Text = TreeView1.SelectedNode.Parent.Name
             Tsjmc.Text = TreeView1.SelectedNode.Parent.Text
-            ' Backslashes and single quotes in the key are doubled so it can sit inside a quoted
-            ' literal.
-            dt = DataAccessHelper.LoadTable("select * from sq_supply where agupid='" & TreeView1.SelectedNode.Name.Replace("\", "\\").Replace("'", "''") & "'")
+            ' Single quotes in the key are doubled so it can sit inside a quoted literal.
+            dt = DataAccessHelper.LoadTable("select * from sq_supply where agupid='" & TreeView1.SelectedNode.Name.Replace("'", "''") & "'")
             ' Expects at least one matching row. An empty result throws here.
             Tbh.Text = dt.Rows(0)("").ToString
             Txh.Text = dt.Rows(0)("").ToString
@@ -158,7 +157,7 @@ Class MainForm
             msgCode.ShowDialog()
             Exit Sub
         End If
-        If DataAccessHelper.LoadTable("" & Tbh.Text.Replace("\", "\\").Replace("'", "''") & "'").Rows.Count > 0 Then
+        If DataAccessHelper.LoadTable("" & Tbh.Text.Replace("'", "''") & "'").Rows.Count > 0 Then
             Dim rec As New Record
             rec.Description = Tmc.Text
             rec.Notes = MyComboBox1.Text
@@ -222,7 +221,7 @@ Class MainForm
         If TreeView1.SelectedNode.Level = 0 Then
             dt = DataAccessHelper.LoadTable("")
         Else
-            dt = DataAccessHelper.LoadTable("" & TreeView1.SelectedNode.Name.Replace("\", "\\").Replace("'", "''") & "")
+            dt = DataAccessHelper.LoadTable("" & TreeView1.SelectedNode.Name.Replace("'", "''") & "")
         End If
         If dt.Rows.Count > 0 Then
             fmt = ""
