@@ -12,6 +12,11 @@ Namespace RecordBrowser
         Private categoryFilter As Object
         Private searchBoxFocused As Boolean
 
+        Public Sub New(ByVal text As String)
+            InitializeComponent()
+            Me.initialText = text
+        End Sub
+
         Private Sub RecordBrowserForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
             ' Lets the form KeyDown handler see Escape and Enter before the focused control does.
@@ -135,16 +140,16 @@ Namespace RecordBrowser
                 My.Application.DoEvents()
                 '添加第一级结点
                 firstNode = rootNode.Nodes.Add(categories.Rows(i)(0), categories.Rows(i)(1))
-                firstView.RowFilter = "a0 = '" & categories.Rows(i)(0) & "'" & (categories.Rows(i)(0).ToString().Length + 4)
+                firstView.RowFilter = "a0 like '" & categories.Rows(i)(0) & "%' and len(a0) = " & (categories.Rows(i)(0).ToString().Length + 4)
                 For j = 0 To firstView.Count - 1
                     My.Application.DoEvents()
                     '添加第二级结点
                     secondNode = firstNode.Nodes.Add(firstView(j)(0).ToString(), firstView(j)(1).ToString())
-                    secondView.RowFilter = "a0 = '" & firstView(j)(0) & "'" & (firstView(j)(0).ToString().Length + 4)
+                    secondView.RowFilter = "a0 like '" & firstView(j)(0) & "%' and len(a0) = " & (firstView(j)(0).ToString().Length + 4)
                     For k = 0 To secondView.Count - 1
                         My.Application.DoEvents()
                         thirdNode = secondNode.Nodes.Add(secondView(k)(0).ToString(), secondView(k)(1).ToString())
-                        thirdView.RowFilter = "a0 = '" & secondView(k)(0) & "'" & (secondView(k)(0).ToString().Length + 4)
+                        thirdView.RowFilter = "a0 like '" & secondView(k)(0) & "%' and len(a0) = " & (secondView(k)(0).ToString().Length + 4)
                         For m = 0 To thirdView.Count - 1
                             My.Application.DoEvents()
                             fourthNode = thirdNode.Nodes.Add(thirdView(m)(0).ToString(), thirdView(m)(1).ToString())
@@ -167,7 +172,7 @@ Namespace RecordBrowser
         Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
             ' The query runs on the worker thread. Binding is marshalled to the UI thread through
             ' Invoke, because the grid may only be touched from that thread.
-            Me.Invoke(New System.EventHandler(AddressOf Me.BindGrid), New Object() {Global.Data.Access.DatabaseHelper.LoadTableByKey(Me.querySql)})
+            Me.Invoke(New System.EventHandler(AddressOf Me.BindGrid), New Object() {DataAccess2.DataAccessHelper.LoadTable(Me.querySql)})
         End Sub
 
         Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -275,8 +280,7 @@ Namespace RecordBrowser
                 If e.KeyCode = Keys.Enter And Not Me.searchBoxFocused Then
                     e.Handled = True
                     Dim rowIndex As Long = -1 '写入行号
-                    ' This reads cells 0 to 10 of the current row, so the bound table must have at
-                    ' least 11 columns. A shorter table throws, and the form stays open.
+                    ' This reads the six cells of the current row that the query returns.
                     rowIndex = Me.DataGridView1.CurrentCell.RowIndex
                     Dim record As New dd.AppState
                     record.nzh = Me.DataGridView1.Rows(rowIndex).Cells(0).Value
@@ -285,11 +289,6 @@ Namespace RecordBrowser
                     record.nzm = Me.DataGridView1.Rows(rowIndex).Cells(3).Value
                     record.nzo = Me.DataGridView1.Rows(rowIndex).Cells(4).Value
                     record.nzp = Me.DataGridView1.Rows(rowIndex).Cells(5).Value
-                    record.nzq = Me.DataGridView1.Rows(rowIndex).Cells(6).Value
-                    record.nzr = Me.DataGridView1.Rows(rowIndex).Cells(7).Value
-                    record.nzs = Me.DataGridView1.Rows(rowIndex).Cells(8).Value
-                    record.nzt = Me.DataGridView1.Rows(rowIndex).Cells(9).Value
-                    record.nzx = Me.DataGridView1.Rows(rowIndex).Cells(10).Value
                     '如果数据包有数据 
                     If record.nzh <> "" Then
                         AppCore.Settings2.Slot24 = Global.Data.Access.DatabaseHelper.FetchFullRecord(record)
@@ -313,11 +312,6 @@ Namespace RecordBrowser
                 record.nzm = Me.DataGridView1.Rows(rowIndex).Cells(3).Value
                 record.nzo = Me.DataGridView1.Rows(rowIndex).Cells(4).Value
                 record.nzp = Me.DataGridView1.Rows(rowIndex).Cells(5).Value
-                record.nzq = Me.DataGridView1.Rows(rowIndex).Cells(6).Value
-                record.nzr = Me.DataGridView1.Rows(rowIndex).Cells(7).Value
-                record.nzs = Me.DataGridView1.Rows(rowIndex).Cells(8).Value
-                record.nzt = Me.DataGridView1.Rows(rowIndex).Cells(9).Value
-                record.nzx = Me.DataGridView1.Rows(rowIndex).Cells(10).Value
                 '如果数据包有数据 
                 If record.nzh <> "" Then
                     AppCore.Settings2.Slot24 = Global.Data.Access.DatabaseHelper.FetchFullRecord(record)

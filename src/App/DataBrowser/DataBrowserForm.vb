@@ -14,6 +14,11 @@ Partial Class DataBrowserForm
     Dim classId As String
     Dim isEditing As Boolean
 
+    Public Sub New(ByVal text As String)
+        InitializeComponent()
+        searchText = text
+    End Sub
+
     Private Sub BaseForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.KeyPreview = True
@@ -279,7 +284,7 @@ Partial Class DataBrowserForm
         Try
             ' Sorting stays off so the filler row stays last, which the numbering, selection and
             ' sizing code rely on.
-            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
+            For i = 0 To Me.DataGridView1.Columns.Count - 1
                 Me.DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         Catch ex As Exception

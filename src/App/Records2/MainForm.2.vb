@@ -21,8 +21,8 @@ Partial Friend Class MainForm
 
     Private Sub ShowRecordDetails()
 
-        Dim totals As TimeStamps
-        totals = New TimeStamps()
+        Dim totals As App.Timestamps.TimeStamps
+        totals = New App.Timestamps.TimeStamps()
         totals = SumRecords()
 
         ' Columns 8 to 11 of the summary grid line up with columns 8 to 11 of the sale-line grid,
@@ -36,10 +36,10 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Function SumRecords() As TimeStamps
+    Private Function SumRecords() As App.Timestamps.TimeStamps
 
-        Dim total As TimeStamps
-        total = New TimeStamps()
+        Dim total As App.Timestamps.TimeStamps
+        total = New App.Timestamps.TimeStamps()
 
         Dim lastIndex As Integer
         ' The last row is the grid's new-row placeholder, so it is left out of the totals. With 4
@@ -49,8 +49,8 @@ Partial Friend Class MainForm
 
         For i As Integer = 0 To lastIndex
 
-            Dim record As TimeStamps
-            record = New TimeStamps()
+            Dim record As App.Timestamps.TimeStamps
+            record = New App.Timestamps.TimeStamps()
             record = ReadRecord(i)
 
             total.Ratio = total.Ratio + record.Ratio
@@ -64,10 +64,10 @@ Partial Friend Class MainForm
 
     End Function
 
-    Private Function ReadRecord(ByVal rowIndex As Integer) As TimeStamps
+    Private Function ReadRecord(ByVal rowIndex As Integer) As App.Timestamps.TimeStamps
 
-        Dim record As TimeStamps
-        record = New TimeStamps()
+        Dim record As App.Timestamps.TimeStamps
+        record = New App.Timestamps.TimeStamps()
 
         record.Title = CStr(Me.DataGridView1.Rows(rowIndex).Cells(0).Value)
         record.Caption = CStr(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
@@ -90,7 +90,7 @@ Partial Friend Class MainForm
 
     End Function
 
-    Private Sub OnGridRowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub OnGridRowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
 
         Dim lastIndex As Integer
         ' All row headers are renumbered on every add, so numbers stay 1-based and without gaps.
@@ -107,7 +107,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnGridRowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub OnGridRowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
 
         Dim lastIndex As Integer
         ' Renumbering after a removal closes the gap. Deleting row 2 of 1, 2, 3 gives 1, 2.
@@ -123,7 +123,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub ValidateRowCount(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValidateRowCount(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
 
         Try
 
@@ -141,7 +141,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyLineTextBox4.MouseUp
 
         Dim notActive As Boolean
         notActive = Not _isActive
@@ -156,25 +156,25 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnActivated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnActivated(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.DropDown
 
         _isActive = True
 
     End Sub
 
-    Private Sub OnDeactivated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDeactivated(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.CloseUp
 
         _isActive = False
 
     End Sub
 
-    Private Sub ShowStatusMessage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowStatusMessage(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
 
         Me.MyLineTextBox4.Text = Format(Me.DateTimePicker1.Value, ResourceStrings.GetString(50408))
 
     End Sub
 
-    Private Sub ExportRecords(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportRecords(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.Resize, DataGridView1.ColumnWidthChanged
 
         Try
 
@@ -220,16 +220,16 @@ Partial Friend Class MainForm
             browser.ShowDialog()
 
             Dim hasRecord As Boolean
-            hasRecord = (CType(Settings2.Slot24, AppState).RecordKey <> "")
+            hasRecord = (CType(Settings2.Slot24, AppState).nzh <> "")
             If Not hasRecord Then
                 Exit Sub
             End If
 
             Dim notSynced As Boolean
-            ' LoadRecord runs only when SyncRecord returns False.
+            ' AppendRecord runs only when SyncRecord returns False.
             notSynced = Not SyncRecord(CType(Settings2.Slot24, AppState))
             If notSynced Then
-                LoadRecord(CType(Settings2.Slot24, AppState))
+                AppendRecord(CType(Settings2.Slot24, AppState))
             End If
 
             Me.MyTextBox3.Focus()
@@ -254,16 +254,16 @@ Partial Friend Class MainForm
 
         Dim state As AppState
         state = New AppState()
-        state = CType(Settings2.Slot23, AppState)
+        state = Global.Data.Access.DatabaseHelper.FetchItemRecord(Settings2.Slot23)
 
         Dim hasKey As Boolean
-        hasKey = (state.RecordKey <> "")
+        hasKey = (state.nzh <> "")
         If hasKey Then
 
             Dim keyNotSynced As Boolean
             keyNotSynced = Not SyncRecord(state)
             If keyNotSynced Then
-                LoadRecord(state)
+                AppendRecord(state)
             End If
 
         Else
@@ -274,7 +274,7 @@ Partial Friend Class MainForm
             Dim sourceNotSynced As Boolean
             sourceNotSynced = Not SyncRecord(state)
             If sourceNotSynced Then
-                LoadRecord(state)
+                AppendRecord(state)
             End If
 
         End If
@@ -284,7 +284,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnKeyPressed(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnKeyPressed(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox3.KeyPress
 
         Dim isEnter As Boolean
         isEnter = (e.KeyChar = ControlChars.Cr)
@@ -304,13 +304,13 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSaveClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton2.MouseClick
 
         SaveChanges()
 
     End Sub
 
-    Private Sub OpenEditor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenEditor(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
 
         Dim allowed As Boolean
         ' This uses the same permission rule and denied message as SaveChanges and
@@ -334,7 +334,7 @@ Partial Friend Class MainForm
         End If
 
         ConfigureColumns()
-        ResetEditor()
+        ResetEntries()
 
         Me.MyLineTextBox3.Text = GetDataContext()
         Me.MyLineTextBox4.Text = Format(Me.DateTimePicker1.Value, ResourceStrings.GetString(50408))
@@ -342,7 +342,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub RunEditorDialog(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunEditorDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
 
         Dim allowed As Boolean
         allowed = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
@@ -371,7 +371,7 @@ Partial Friend Class MainForm
         Me.MyLineTextBox2.Text = CType(Settings2.Slot29, SessionInfo).Note
 
         ConfigureColumns()
-        ResetEditor()
+        ResetEntries()
 
         Me.BackgroundWorker1.WorkerReportsProgress = True
         Me.BackgroundWorker1.WorkerSupportsCancellation = True
@@ -389,11 +389,11 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
-        ' ReadRecordValue runs on the worker thread. Only HandleTableChanged is marshalled to the
+        ' ReadRecordValue runs on the worker thread. Only ImportTableRows is marshalled to the
         ' UI thread, which blocks until that handler returns.
-        Me.Invoke(New EventHandler(AddressOf HandleTableChanged), New Object() {ReadRecordValue(CType(Settings2.Slot29, SessionInfo).Label)})
+        Me.Invoke(New EventHandler(AddressOf ImportTableRows), New Object() {ReadRecordValue(CType(Settings2.Slot29, SessionInfo).Label)})
 
     End Sub
 

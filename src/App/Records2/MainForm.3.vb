@@ -18,12 +18,12 @@ Namespace App.Records2
 #Region "明细"
         Private Sub ImportTableRows(ByVal table As DataTable, ByVal e As EventArgs)
             Dim rowIndex As Integer
-            Dim record As TimeStamps
+            Dim record As App.Timestamps.TimeStamps
             Try
                 ' An empty table gives lastRow = -1, so the loop adds nothing.
                 Dim lastRow As Integer = GetRowCount(GetTableRows(table)) - 1
                 For rowIndex = 0 To lastRow
-                    record = New TimeStamps()
+                    record = New App.Timestamps.TimeStamps()
                     ' Column positions are fixed from 0 to 19, and the source table must keep this
                     ' order. Columns 1, 11, 13, 14, 15 and 16 are converted to date and double,
                     ' and the rest to string.
@@ -58,7 +58,7 @@ Namespace App.Records2
         End Sub
 #End Region
 
-        Private Sub EditSelectedEntry(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub EditSelectedEntry(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton3.Click
             ' Every handler uses the same rule check, with resource 4412 plus the account name and
             ' level. A denied user always sees message 4242.
             Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
@@ -83,7 +83,7 @@ Namespace App.Records2
                         ' the edit: TextBox3 comes from GetDataContext, and TextBox4 takes the
                         ' picker date formatted with resource 50408.
                         ConfigureColumns()
-                        RefreshEntries()
+                        ResetEntries()
                         SetTextBoxText(GetMyLineTextBox3(Me), GetDataContext())
                         SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDatePickerValue(GetDateTimePicker1(Me)), ResourceStrings.GetString(50408)))
                     End If
@@ -94,7 +94,7 @@ Namespace App.Records2
             End If
         End Sub
 
-        Private Sub RefreshTimePicker(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshTimePicker(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton4.Click
             Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 Dim deniedMessage As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -120,7 +120,7 @@ Namespace App.Records2
                 Exit Sub
             End If
 
-            Dim totals As New TimeStamps()
+            Dim totals As New App.Timestamps.TimeStamps()
             totals = SumRecords()
             Dim session As New SessionInfo()
             Dim picker As New DateTimePicker()
@@ -162,9 +162,9 @@ Namespace App.Records2
             ' are copied, which matches the check above that treats a count of 1 as empty.
             Dim lastIndex As Integer = GetGridRowCount(GetDataGridView1(Me)) - 2
             Dim index As Integer
-            Dim entry As TimeStamps
+            Dim entry As App.Timestamps.TimeStamps
             For index = 0 To lastIndex
-                entry = New TimeStamps()
+                entry = New App.Timestamps.TimeStamps()
                 entry = ReadRecord(index)
                 ' Every entry gets the same picker value as the session, formatted with resource
                 ' 4084, so all saved rows share one timestamp.
@@ -180,13 +180,13 @@ Namespace App.Records2
             ShowFormDialog(doneMessage)
         End Sub
 
-        Private Sub PromptAndSave(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub PromptAndSave(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click
             Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If allowed Then
                 Dim confirm As New ConfirmDialog(ResourceStrings.GetString(50682), ResourceStrings.GetString(12512))
                 If ShowFormDialog(confirm) = System.Windows.Forms.DialogResult.OK Then
                     ConfigureColumns()
-                    RefreshEntries()
+                    ResetEntries()
                 End If
             Else
                 Dim deniedMessage As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -194,7 +194,7 @@ Namespace App.Records2
             End If
         End Sub
 
-        Private Sub ShowInitialPrompt(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ShowInitialPrompt(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton6.Click
             Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If allowed Then
                 SetTextBoxText(GetMyLineTextBox3(Me), GetDataContext())
@@ -205,7 +205,7 @@ Namespace App.Records2
             End If
         End Sub
 
-        Private Sub ReloadData(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ReloadData(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton7.Click
             Dim allowed As Boolean = CheckAccessRule(ResourceStrings.GetString(4412), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi)
             If Not allowed Then
                 Dim deniedMessage As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -249,29 +249,29 @@ Namespace App.Records2
         ''' This mixes two sources. Footer, Offset, Width and ItemTag come from the StartupState
         ''' returned by GetDataValue, and the other fields come from the entry itself.
         ''' </summary>
-        Private Function ToExportRecord(ByVal source As TimeStamps) As AppState
+        Private Function ToExportRecord(ByVal source As App.Timestamps.TimeStamps) As AppState
             Dim state As New StartupState()
             state = CType(GetDataValue(source), StartupState)
             Dim result As New AppState()
-            result.Title = source.Title
-            result.Caption = source.Caption
-            result.TitleCode = ConvertToString(Settings2.ExecuteSteps(TrimString(source.Title), 2L))
-            result.Footer = state.Footer
-            result.Header = source.Header
+            result.nzh = source.Title
+            result.nzi = source.Caption
+            result.nzj = ConvertToString(Settings2.ExecuteSteps(TrimString(source.Title), 2L))
+            result.nzk = state.Footer
+            result.nzl = source.Header
             ' FooterKey keeps the raw Footer value, and FooterTitle holds the Record it resolves
             ' to.
-            result.FooterKey = source.Footer
-            result.FooterTitle = CType(ResolveIndex(source.Footer), Record).Title
-            result.Note = source.Note
-            result.Tag = source.Tag
-            result.Comment = source.Comment
-            result.Description = source.Description
-            result.Scale = source.Scale
-            result.Source = source.Source
-            result.Offset = state.Offset
-            result.Ratio = source.Ratio
-            result.Width = state.Width
-            result.ItemTag = state.Tag
+            result.nzm = source.Footer
+            result.nzn = CType(ResolveIndex(source.Footer), Record).Title
+            result.nzo = source.Note
+            result.nzp = source.Tag
+            result.nzq = source.Comment
+            result.nzr = source.Description
+            result.nzs = source.Scale
+            result.nzt = source.Source
+            result.nzu = state.Offset
+            result.nzx = source.Ratio
+            result.nzw = state.Width
+            result.nzv = state.Tag
             Return result
         End Function
 
@@ -283,24 +283,24 @@ Namespace App.Records2
             Dim state As New StartupState()
             state = CType(GetDataRecord(source), StartupState)
             Dim result As New AppState()
-            result.Title = source.Subtitle
-            result.Caption = source.Summary
-            result.TitleCode = ConvertToString(Settings2.ExecuteSteps(TrimString(source.Subtitle), 2L))
-            result.Footer = state.Footer
-            result.Header = source.Title
-            result.FooterKey = source.Prefix
-            result.FooterTitle = CType(ResolveIndex(source.Prefix), Record).Title
-            result.Note = source.Separator
-            result.Tag = source.Header
-            result.Comment = source.Tooltip
-            result.Description = source.Hint
+            result.nzh = source.Subtitle
+            result.nzi = source.Summary
+            result.nzj = ConvertToString(Settings2.ExecuteSteps(TrimString(source.Subtitle), 2L))
+            result.nzk = state.Footer
+            result.nzl = source.Title
+            result.nzm = source.Prefix
+            result.nzn = CType(ResolveIndex(source.Prefix), Record).Title
+            result.nzo = source.Separator
+            result.nzp = source.Header
+            result.nzq = source.Tooltip
+            result.nzr = source.Hint
             ' This path has no scale value, so Scale is always zero here.
-            result.Scale = 0.0
-            result.Source = source.Caption
-            result.Offset = state.Offset
-            result.Ratio = source.Height
-            result.Width = state.Width
-            result.ItemTag = state.Tag
+            result.nzs = 0.0
+            result.nzt = source.Caption
+            result.nzu = state.Offset
+            result.nzx = source.Height
+            result.nzw = state.Width
+            result.nzv = state.Tag
             Return result
         End Function
     End Class

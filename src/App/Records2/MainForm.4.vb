@@ -8,18 +8,18 @@ Partial Class MainForm
     ''' </summary>
     Private Function BuildRecord(ByVal state As dd.AppState) As App.Timestamps.TimeStamps
         Dim record As New App.Timestamps.TimeStamps
-        record.Title = state.ItemCode
-        record.Caption = state.ItemName
-        record.Header = state.Color
-        record.Footer = state.Size
-        record.Note = state.Style
-        record.Tag = state.Category
-        record.Comment = state.Unit
-        record.Description = state.Spec
-        record.Ratio = state.Quantity
-        record.Source = state.Barcode
-        record.Offset = state.Price
-        record.Scale = state.Price
+        record.Title = state.nzh
+        record.Caption = state.nzi
+        record.Header = state.nzl
+        record.Footer = state.nzm
+        record.Note = state.nzo
+        record.Tag = state.nzp
+        record.Comment = state.nzq
+        record.Description = state.nzr
+        record.Ratio = state.nzx
+        record.Source = state.nzt
+        record.Offset = state.nzs
+        record.Scale = state.nzs
         record.Weight = 0
         record.Bias = 0
         record.Summary = Localization.ResourceStrings.GetString(50786)
@@ -30,13 +30,13 @@ Partial Class MainForm
         _dataTable = table
     End Sub
 
-    Private Sub OnLoadDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        ' DoWork runs off the UI thread, so the form's state is handed to HandleTableChanging
+    Private Sub OnLoadDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        ' DoWork runs off the UI thread, so the form's state is handed to StoreLoadedTable
         ' through the control's invoke.
-        InvokeOnControl(Me, New System.EventHandler(AddressOf HandleTableChanging), New Object() {CreateState()})
+        InvokeOnControl(Me, New System.EventHandler(AddressOf StoreLoadedTable), New Object() {CreateState()})
     End Sub
 
-    Private Sub OnLoadCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnLoadCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         Dim timePicker As System.Windows.Forms.DateTimePicker
         Dim totals As App.Timestamps.TimeStamps
         Dim session As App.Timing2.SessionInfo
@@ -67,17 +67,17 @@ Partial Class MainForm
                 record = New dd.AppState
                 ' Table columns differ from the grid: here 8 is price, 9 is barcode and 10 is
                 ' quantity, while the grid keeps the barcode in column 12.
-                record.ItemCode = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 0))
-                record.ItemName = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 1))
-                record.Color = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 2))
-                record.Size = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 3))
-                record.Style = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 4))
-                record.Category = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 5))
-                record.Unit = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 6))
-                record.Spec = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 7))
-                record.Price = ConvertToDouble(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 8))
-                record.Barcode = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 9))
-                record.Quantity = ConvertToDouble(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 10))
+                record.nzh = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 0))
+                record.nzi = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 1))
+                record.nzl = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 2))
+                record.nzm = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 3))
+                record.nzo = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 4))
+                record.nzp = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 5))
+                record.nzq = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 6))
+                record.nzr = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 7))
+                record.nzs = ConvertToDouble(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 8))
+                record.nzt = ConvertToString(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 9))
+                record.nzx = ConvertToDouble(GetRowItem(GetRowAt(GetTableRows(_dataTable), rowIndex), 10))
                 ' Rows already in the grid are not appended again, but every loaded row is still
                 ' stamped and passed to IsRecordMarked.
                 isNewRecord = Not IsSameRecord(record)
@@ -141,9 +141,9 @@ Partial Class MainForm
             ' Rows with an item code get their price from Scale, which BuildRecord fills from
             ' Price. Rows without a code are converted by ToExportRecord and checked with
             ' IsStateActive instead.
-            hasCode = CompareStrings(rowState.ItemCode, "", False) <> 0
+            hasCode = CompareStrings(rowState.nzh, "", False) <> 0
             If hasCode Then
-                rowState.Price = rowStamps.Scale
+                rowState.nzs = rowStamps.Scale
                 isReady = IsStateReady(rowState)
                 If isReady Then
                     IsRecordMarked(rowStamps)
@@ -177,7 +177,7 @@ Partial Class MainForm
             ' Only columns 0 to 7 and the barcode in column 12 are compared, so a loaded row whose
             ' price or quantity differs still counts as the same item. The first match wins and an
             ' empty grid returns False.
-            matches = ToBooleanValue(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(CompareObjects(record.ItemCode, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 0)), False), CompareObjects(record.ItemName, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 1)), False)), CompareObjects(record.Color, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 2)), False)), CompareObjects(record.Size, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 3)), False)), CompareObjects(record.Style, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 4)), False)), CompareObjects(record.Category, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 5)), False)), CompareObjects(record.Unit, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 6)), False)), CompareObjects(record.Spec, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 7)), False)), CompareObjects(record.Barcode, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 12)), False)))
+            matches = ToBooleanValue(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(CompareObjects(record.nzh, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 0)), False), CompareObjects(record.nzi, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 1)), False)), CompareObjects(record.nzl, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 2)), False)), CompareObjects(record.nzm, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 3)), False)), CompareObjects(record.nzo, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 4)), False)), CompareObjects(record.nzp, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 5)), False)), CompareObjects(record.nzq, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 6)), False)), CompareObjects(record.nzr, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 7)), False)), CompareObjects(record.nzt, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 12)), False)))
             If matches Then
                 found = True
                 Return found
@@ -196,7 +196,7 @@ Partial Class MainForm
         Dim row As Integer
         Dim matches As Boolean
         For row = 0 To GetGridRowCount(GetDataGridView1(Me)) - 2
-            matches = ToBooleanValue(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(CompareObjects(record.ItemCode, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 0)), False), CompareObjects(record.ItemName, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 1)), False)), CompareObjects(record.Color, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 2)), False)), CompareObjects(record.Size, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 3)), False)), CompareObjects(record.Style, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 4)), False)), CompareObjects(record.Category, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 5)), False)), CompareObjects(record.Unit, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 6)), False)), CompareObjects(record.Spec, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 7)), False)), CompareObjects(record.Barcode, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 12)), False)))
+            matches = ToBooleanValue(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(AndObjects(CompareObjects(record.nzh, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 0)), False), CompareObjects(record.nzi, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 1)), False)), CompareObjects(record.nzl, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 2)), False)), CompareObjects(record.nzm, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 3)), False)), CompareObjects(record.nzo, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 4)), False)), CompareObjects(record.nzp, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 5)), False)), CompareObjects(record.nzq, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 6)), False)), CompareObjects(record.nzr, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 7)), False)), CompareObjects(record.nzt, GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 12)), False)))
             If matches Then
                 ' Column 10 is incremented first and column 11 is then computed from the new
                 ' value, so these two lines must stay in this order. Example: column 10 at 3 and
@@ -215,7 +215,7 @@ Partial Class MainForm
         Return found
     End Function
 
-    Private Sub OnEditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub OnEditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         Dim editor As System.Windows.Forms.TextBox
         editor = TryCast(GetEditingControl(e), System.Windows.Forms.TextBox)
         ' Shortcuts are off and the grid's own context menu replaces the default one, so pasted
@@ -257,7 +257,7 @@ Partial Class MainForm
         End Try
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
         Dim allowed As Boolean
         Dim deniedDialog As Dialogs.TitleDragForm
         Dim exported As Boolean

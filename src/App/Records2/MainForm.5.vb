@@ -22,7 +22,7 @@ Partial Friend Class MainForm
     ''' passes, a file is picked, the grid accepts it and the headers match. The header record is
     ''' written before any row.
     ''' </summary>
-    Private Sub ExportData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExportData(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
         Dim allowed As Boolean = CheckAccessRule(Localization.ResourceStrings.agff(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             Dim dialog As New System.Windows.Forms.OpenFileDialog
@@ -397,6 +397,538 @@ Partial Friend Class MainForm
 
     Friend Shared Sub SetDataGridView1(ByVal target As Object, ByVal value As Object)
         CType(target, MainForm).DataGridView1 = CType(value, System.Windows.Forms.DataGridView)
+    End Sub
+
+    Friend Shared Function GetDataGridView1(ByVal target As Object) As System.Windows.Forms.DataGridView
+        Return CType(target, MainForm).DataGridView1
+    End Function
+
+    Friend Shared Function GetDataGridView3(ByVal target As Object) As System.Windows.Forms.DataGridView
+        Return CType(target, MainForm).DataGridView3
+    End Function
+
+    Friend Shared Function GetMyLineTextBox2(ByVal target As Object) As TextControls.UnderlinedTextBox
+        Return CType(target, MainForm).MyLineTextBox2
+    End Function
+
+    Friend Shared Function GetMyLineTextBox3(ByVal target As Object) As TextControls.UnderlinedTextBox
+        Return CType(target, MainForm).MyLineTextBox3
+    End Function
+
+    Friend Shared Function GetMyLineTextBox4(ByVal target As Object) As TextControls.UnderlinedTextBox
+        Return CType(target, MainForm).MyLineTextBox4
+    End Function
+
+    Friend Shared Function GetDateTimePicker1(ByVal target As Object) As System.Windows.Forms.DateTimePicker
+        Return CType(target, MainForm).DateTimePicker1
+    End Function
+
+    Friend Shared Function GetMyProgress1(ByVal target As Object) As ProgressUI.ProgressPanel
+        Return CType(target, MainForm).MyProgress1
+    End Function
+
+    Friend Shared Function GetContextMenuStrip1(ByVal target As Object) As System.Windows.Forms.ContextMenuStrip
+        Return CType(target, MainForm).ContextMenuStrip1
+    End Function
+
+    Friend Shared Function InvokeFormMethod(ByVal target As Object) As System.ComponentModel.BackgroundWorker
+        Return CType(target, MainForm).BackgroundWorker2
+    End Function
+
+    Private Sub SetWorker(ByVal value As System.ComponentModel.BackgroundWorker)
+        BackgroundWorker2 = value
+    End Sub
+
+    Private Sub SetWorker2(ByVal value As System.ComponentModel.BackgroundWorker)
+        BackgroundWorker1 = value
+    End Sub
+
+    ''' <summary>
+    ''' The toolbar and menu art is missing, so each icon is a blank placeholder.
+    ''' </summary>
+    Friend Shared Function GetIconSetPrimary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetSecondary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetTertiary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetQuaternary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetQuinary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetSenary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetSeptenary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetOctonary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Function GetIconSetNonary() As System.Drawing.Image
+        Return Nothing
+    End Function
+
+    Friend Shared Sub SetThemeBackColor(ByVal target As Object, ByVal value As System.Drawing.Color)
+        CType(target, Handlers.StyledButton).BaseColor = value
+    End Sub
+
+    Friend Shared Sub SetThemeLabel(ByVal target As Object, ByVal value As String)
+        CType(target, Handlers.StyledButton).ButtonText = value
+    End Sub
+
+    Friend Shared Sub SetThemeIndex(ByVal target As Object, ByVal value As Integer)
+        CType(target, Handlers.StyledButton).CoverAlpha = value
+    End Sub
+
+    Friend Shared Sub SetThemeCount(ByVal target As Object, ByVal value As Integer)
+        CType(target, Handlers.StyledButton).DownAlpha = value
+    End Sub
+
+    Friend Shared Sub SetThemeOffset(ByVal target As Object, ByVal value As Integer)
+        CType(target, Handlers.StyledButton).EnterAlpha = value
+    End Sub
+
+    Friend Shared Sub SetThemeBorderColor(ByVal target As Object, ByVal value As System.Drawing.Color)
+        CType(target, Handlers.StyledButton).FocusTextColor = value
+    End Sub
+
+    Friend Shared Sub SetConfigValue(ByVal target As Object, ByVal value As String)
+        CType(target, InputControls.CustomTextBox).HintText = value
+    End Sub
+
+    Friend Shared Sub SetConfigEnabled(ByVal target As Object, ByVal value As Boolean)
+        CType(target, InputControls.CustomTextBox).ShowHint = value
+    End Sub
+
+    Friend Shared Sub SetConfigVisible(ByVal target As Object, ByVal value As Boolean)
+        CType(target, InputControls.CustomTextBox).ShowContextMenu = value
+    End Sub
+
+    Friend Shared Sub ApplyFloatSetting(ByVal target As Object, ByVal value As Single)
+        CType(target, ProgressUI.ProgressPanel).SetPercentage(value)
+    End Sub
+
+    Friend Shared Sub ApplyBoolSetting(ByVal target As Object, ByVal value As Boolean)
+        CType(target, ProgressUI.ProgressPanel).SetShowPercentage(value)
+    End Sub
+
+    Friend Shared Sub ApplyLongSetting(ByVal target As Object, ByVal value As Long)
+        CType(target, ProgressUI.ProgressPanel).SetTickCount(value)
+    End Sub
+
+    Friend Shared Sub ApplyStringSetting(ByVal target As Object, ByVal value As String)
+        CType(target, ProgressUI.ProgressPanel).SetMessageTitle(value)
+    End Sub
+
+    Friend Shared Sub ApplyTextSetting(ByVal target As Object, ByVal value As String)
+        CType(target, ProgressUI.ProgressPanel).SetStatusText(value)
+    End Sub
+
+    Friend Shared Sub InvokeReportMethod(ByVal target As Object)
+        CType(target, ProgressUI.ProgressPanel).UpdateLayout()
+    End Sub
+
+    Friend Shared Function CheckAccessRule(ByVal code As Object, ByVal rights As Object, ByVal role As Object) As Boolean
+        Return al.AccessChecker.edk(CStr(code), CStr(rights), CStr(role))
+    End Function
+
+    Friend Shared Function GetSharedConstant() As Object
+        Return d.AppContext.Current
+    End Function
+
+    Friend Shared Function GetBindingSource(ByVal target As Object) As App.Forms4.MainForm
+        Return CType(target, d.AppContext.HostForm).BSForm
+    End Function
+
+    Friend Shared Function GetDataContext() As String
+        Return DataAccess6.QueryHelper.GenerateUniqueCode()
+    End Function
+
+    Friend Shared Function IsFieldKeySet(ByVal label As Object) As Boolean
+        Return DataAccess6.QueryHelper.HasRecord(label)
+    End Function
+
+    Friend Shared Function ReadFieldValue(ByVal label As Object) As App.Timing2.SessionInfo
+        Return DataAccess6.QueryHelper.ReadRecord(label)
+    End Function
+
+    Friend Shared Function IsFieldMarked(ByVal session As Object) As Boolean
+        Return DataAccess6.QueryHelper.InsertRecord(session)
+    End Function
+
+    Friend Shared Function IsFieldNameSet(ByVal session As Object) As Boolean
+        Return DataAccess6.QueryHelper.UpdateRecord(session)
+    End Function
+
+    Friend Shared Function IsFieldFlagSet(ByVal label As Object) As Boolean
+        Return DataAccess6.QueryHelper.ExecuteDelete(label)
+    End Function
+
+    Friend Shared Function ReadRecordValue(ByVal label As Object) As System.Data.DataTable
+        Return DataAccess5.OleDbHelper.LoadTable(label)
+    End Function
+
+    Friend Shared Function IsRecordMarked(ByVal record As Object) As Boolean
+        Return DataAccess5.OleDbHelper.InsertRecord(record)
+    End Function
+
+    Friend Shared Function IsRecordFlagSet(ByVal label As Object) As Boolean
+        Return DataAccess5.OleDbHelper.DeleteRecord(label)
+    End Function
+
+    Friend Shared Function CreateState() As System.Data.DataTable
+        Return Global.Data.Access.DatabaseHelper.LoadDefaultTable()
+    End Function
+
+    Friend Shared Function GetStateValue(ByVal record As Object) As dd.AppState
+        Return Global.Data.Access.DatabaseHelper.FetchOrderLineRecord(record)
+    End Function
+
+    Friend Shared Function IsStateReady(ByVal state As Object) As Boolean
+        Return Global.Data.Access.DatabaseHelper.InsertAmountCommand(state)
+    End Function
+
+    Friend Shared Function IsStateActive(ByVal state As Object) As Boolean
+        Return Global.Data.Access.DatabaseHelper.InsertRecordCommand(state)
+    End Function
+
+    Friend Shared Function GetDataValue(ByVal record As Object) As Startup.StartupState
+        Return Global.Data.OleDbDataAccess.ReadNcRecord(record)
+    End Function
+
+    Friend Shared Function GetDataRecord(ByVal record As Object) As Startup.StartupState
+        Return Global.Data.OleDbDataAccess.ReadRecordDetail(record)
+    End Function
+
+    Friend Shared Function ResolveIndex(ByVal key As Object) As App.Entities.Record
+        Return DataAccess2.DataAccessHelper.ReadRecord(key)
+    End Function
+
+    Friend Shared Function GetDevValue(ByVal target As Object) As System.Data.DataTable
+        Return DataExport.DataExporter.GridToDataTable(target)
+    End Function
+
+    Friend Shared Function IsDetValue(ByVal target As Object, ByVal path As Object) As Boolean
+        Return DataExport.DataExporter.BindFileToGrid(target, path)
+    End Function
+
+    Friend Shared Function GetGridRows(ByVal target As Object) As System.Windows.Forms.DataGridViewRowCollection
+        Return CType(target, System.Windows.Forms.DataGridView).Rows
+    End Function
+
+    Friend Shared Function GetGridRowAt(ByVal target As Object, ByVal index As Integer) As System.Windows.Forms.DataGridViewRow
+        Return CType(target, System.Windows.Forms.DataGridViewRowCollection)(index)
+    End Function
+
+    Friend Shared Function GetGridRowCells(ByVal target As Object) As System.Windows.Forms.DataGridViewCellCollection
+        Return CType(target, System.Windows.Forms.DataGridViewRow).Cells
+    End Function
+
+    Friend Shared Function GetGridCellAt(ByVal target As Object, ByVal index As Integer) As System.Windows.Forms.DataGridViewCell
+        Return CType(target, System.Windows.Forms.DataGridViewCellCollection)(index)
+    End Function
+
+    Friend Shared Function GetGridCellValue(ByVal target As Object) As Object
+        Return CType(target, System.Windows.Forms.DataGridViewCell).Value
+    End Function
+
+    Friend Shared Sub SetGridCellValue(ByVal target As Object, ByVal value As Object)
+        CType(target, System.Windows.Forms.DataGridViewCell).Value = value
+    End Sub
+
+    Friend Shared Sub SetGridCellSelected(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.DataGridViewCell).Selected = value
+    End Sub
+
+    Friend Shared Sub SetRowSelected(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.DataGridViewRow).Selected = value
+    End Sub
+
+    Friend Shared Function GetGridRowCount(ByVal target As Object) As Integer
+        Return CType(target, System.Windows.Forms.DataGridView).RowCount
+    End Function
+
+    Friend Shared Function GetColumnCount(ByVal target As Object) As Integer
+        Return CType(target, System.Windows.Forms.DataGridView).ColumnCount
+    End Function
+
+    Friend Shared Function GetGridColumns(ByVal target As Object) As System.Windows.Forms.DataGridViewColumnCollection
+        Return CType(target, System.Windows.Forms.DataGridView).Columns
+    End Function
+
+    Friend Shared Function GetGridColumnAt(ByVal target As Object, ByVal index As Integer) As System.Windows.Forms.DataGridViewColumn
+        Return CType(target, System.Windows.Forms.DataGridViewColumnCollection)(index)
+    End Function
+
+    Friend Shared Function GetColumnHeaderText(ByVal target As Object) As String
+        Return CType(target, System.Windows.Forms.DataGridViewColumn).HeaderText
+    End Function
+
+    Friend Shared Function GetCurrentCell(ByVal target As Object) As System.Windows.Forms.DataGridViewCell
+        Return CType(target, System.Windows.Forms.DataGridView).CurrentCell
+    End Function
+
+    Friend Shared Function GetCellRowIndex(ByVal target As Object) As Integer
+        Return CType(target, System.Windows.Forms.DataGridViewCell).RowIndex
+    End Function
+
+    Friend Shared Sub ClearGridSelection(ByVal target As Object)
+        CType(target, System.Windows.Forms.DataGridView).ClearSelection()
+    End Sub
+
+    Friend Shared Sub SetGridFirstDisplayedRow(ByVal target As Object, ByVal index As Integer)
+        CType(target, System.Windows.Forms.DataGridView).FirstDisplayedScrollingRowIndex = index
+    End Sub
+
+    Friend Shared Function GetEditingControl(ByVal target As Object) As System.Windows.Forms.Control
+        Return CType(target, System.Windows.Forms.DataGridViewEditingControlShowingEventArgs).Control
+    End Function
+
+    Friend Shared Function GetTableRows(ByVal target As Object) As System.Data.DataRowCollection
+        Return CType(target, System.Data.DataTable).Rows
+    End Function
+
+    Friend Shared Function GetRowCount(ByVal target As Object) As Integer
+        Return CType(target, System.Data.DataRowCollection).Count
+    End Function
+
+    Friend Shared Function GetRowAt(ByVal target As Object, ByVal index As Integer) As System.Data.DataRow
+        Return CType(target, System.Data.DataRowCollection)(index)
+    End Function
+
+    Friend Shared Function GetRowItem(ByVal target As Object, ByVal index As Integer) As Object
+        Return CType(target, System.Data.DataRow)(index)
+    End Function
+
+    Friend Shared Function GetTextBoxText(ByVal target As Object) As String
+        Return CType(target, System.Windows.Forms.Control).Text
+    End Function
+
+    Friend Shared Sub SetTextBoxText(ByVal target As Object, ByVal value As Object)
+        CType(target, System.Windows.Forms.Control).Text = CStr(value)
+    End Sub
+
+    Friend Shared Sub SetControlEnabled2(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.Control).Enabled = value
+    End Sub
+
+    Friend Shared Sub SetControlVisible(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.Control).Visible = value
+    End Sub
+
+    Friend Shared Sub FocusControl2(ByVal target As Object)
+        CType(target, System.Windows.Forms.Control).Focus()
+    End Sub
+
+    Friend Shared Sub SetControlContextMenu(ByVal target As Object, ByVal value As Object)
+        CType(target, System.Windows.Forms.Control).ContextMenuStrip = CType(value, System.Windows.Forms.ContextMenuStrip)
+    End Sub
+
+    Friend Shared Sub SetShortcutsEnabled(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.TextBoxBase).ShortcutsEnabled = value
+    End Sub
+
+    Friend Shared Sub HookControlKeyPress(ByVal target As Object, ByVal handler As Object)
+        AddHandler CType(target, System.Windows.Forms.Control).KeyPress, CType(handler, System.Windows.Forms.KeyPressEventHandler)
+    End Sub
+
+    Friend Shared Sub UnhookControlKeyPress(ByVal target As Object, ByVal handler As Object)
+        RemoveHandler CType(target, System.Windows.Forms.Control).KeyPress, CType(handler, System.Windows.Forms.KeyPressEventHandler)
+    End Sub
+
+    Friend Shared Sub AddTextChangedHandler(ByVal target As Object, ByVal handler As Object)
+        AddHandler CType(target, System.Windows.Forms.Control).TextChanged, CType(handler, System.EventHandler)
+    End Sub
+
+    Friend Shared Sub RemoveTextChangedHandler(ByVal target As Object, ByVal handler As Object)
+        RemoveHandler CType(target, System.Windows.Forms.Control).TextChanged, CType(handler, System.EventHandler)
+    End Sub
+
+    Friend Shared Function GetKeyPressChar(ByVal target As Object) As Char
+        Return CType(target, System.Windows.Forms.KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Shared Sub SetKeyPressHandled(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.KeyPressEventArgs).Handled = value
+    End Sub
+
+    Friend Shared Function IsNumericChar(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+
+    Friend Shared Function ShowFormDialog(ByVal target As Object) As System.Windows.Forms.DialogResult
+        Return CType(target, System.Windows.Forms.Form).ShowDialog()
+    End Function
+
+    Friend Shared Function ShowCommonDialog(ByVal target As Object) As System.Windows.Forms.DialogResult
+        Return CType(target, System.Windows.Forms.CommonDialog).ShowDialog()
+    End Function
+
+    Friend Shared Sub SetFileFilter(ByVal target As Object, ByVal value As String)
+        CType(target, System.Windows.Forms.FileDialog).Filter = value
+    End Sub
+
+    Friend Shared Sub SetFilterIndex(ByVal target As Object, ByVal value As Integer)
+        CType(target, System.Windows.Forms.FileDialog).FilterIndex = value
+    End Sub
+
+    Friend Shared Sub SetRestoreDirectory(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.Windows.Forms.FileDialog).RestoreDirectory = value
+    End Sub
+
+    Friend Shared Function GetSelectedFileName(ByVal target As Object) As String
+        Return CType(target, System.Windows.Forms.FileDialog).FileName
+    End Function
+
+    Friend Shared Function GetDatePickerValue(ByVal target As Object) As Date
+        Return CType(target, System.Windows.Forms.DateTimePicker).Value
+    End Function
+
+    Friend Shared Sub SetPickerValue(ByVal target As Object, ByVal value As Date)
+        CType(target, System.Windows.Forms.DateTimePicker).Value = value
+    End Sub
+
+    Friend Shared Sub SetWorkerReportsProgress(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.ComponentModel.BackgroundWorker).WorkerReportsProgress = value
+    End Sub
+
+    Friend Shared Sub SetWorkerSupportsCancellation(ByVal target As Object, ByVal value As Boolean)
+        CType(target, System.ComponentModel.BackgroundWorker).WorkerSupportsCancellation = value
+    End Sub
+
+    Friend Shared Function IsWorkerBusy(ByVal target As Object) As Boolean
+        Return CType(target, System.ComponentModel.BackgroundWorker).IsBusy
+    End Function
+
+    Friend Shared Sub StartWorker(ByVal target As Object)
+        CType(target, System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+    End Sub
+
+    Friend Shared Function InvokeOnControl(ByVal target As Object, ByVal method As Object, ByVal args As Object) As Object
+        Return CType(target, System.Windows.Forms.Control).Invoke(CType(method, System.Delegate), CType(args, Object()))
+    End Function
+
+    Friend Shared Sub ProcessPendingEvents()
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    Friend Shared Function GetCurrentTime() As Date
+        Return Now
+    End Function
+
+    Friend Shared Function ParseDate(ByVal value As Object) As Date
+        Return CDate(value)
+    End Function
+
+    Friend Shared Function ToDateValue(ByVal value As Object) As Date
+        Return CDate(value)
+    End Function
+
+    Friend Shared Function FormatValue(ByVal value As Object, ByVal style As Object) As String
+        Return Format(value, CStr(style))
+    End Function
+
+    Friend Shared Function ParseNumber(ByVal value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Shared Function ConvertToDouble(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Shared Function ConvertToString(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Shared Function TrimString(ByVal value As Object) As String
+        Return Trim(CStr(value))
+    End Function
+
+    Friend Shared Function ConcatTwoStrings(ByVal first As Object, ByVal second As Object) As String
+        Return CStr(first) & CStr(second)
+    End Function
+
+    Friend Shared Function ConcatThreeStrings(ByVal first As Object, ByVal second As Object, ByVal third As Object) As String
+        Return CStr(first) & CStr(second) & CStr(third)
+    End Function
+
+    Friend Shared Function ConcatStringArray(ByVal parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+
+    Friend Shared Function CompareStrings(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+
+    Friend Shared Function CompareObjects(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+
+    Friend Shared Function AndObjects(ByVal left As Object, ByVal right As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.AndObject(left, right)
+    End Function
+
+    Friend Shared Function ToBooleanValue(ByVal value As Object) As Boolean
+        Return CBool(value)
+    End Function
+
+    Friend Shared Function GetObjectCopy(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+
+    Friend Shared Function LateGetMember(ByVal target As Object, ByVal type As System.Type, ByVal name As String, ByVal args As Object(), ByVal argNames As String(), ByVal typeArgs As System.Type(), ByVal copyBack As Boolean()) As Object
+        Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(target, type, name, args, argNames, typeArgs, copyBack)
+    End Function
+
+    Friend Shared Sub RecordProjectError(ByVal ex As System.Exception)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(ex)
+    End Sub
+
+    Friend Shared Sub ClearProjectErrorState()
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
+    End Sub
+
+    ''' <summary>
+    ''' Empties the lines, leaving the blank last row that every loop over the grid stops before.
+    ''' </summary>
+    Private Sub ResetEntries()
+        Me.DataGridView1.Rows.Clear()
+        Me.DataGridView1.Rows.Add()
+    End Sub
+
+    ''' <summary>
+    ''' Puts a line above the blank last row, in the fourteen columns that ReadRecord reads back.
+    ''' </summary>
+    Private Sub AddEntry(ByVal record As App.Timestamps.TimeStamps)
+        Me.DataGridView1.Rows.Insert(Me.DataGridView1.RowCount - 1, record.Title, record.Caption, record.Header, record.Footer, record.Note, record.Tag, record.Comment, record.Description, record.Ratio, record.Offset, record.Scale, record.Weight, record.Source, record.Summary)
+        ShowRecordDetails()
+    End Sub
+
+    Private Sub AppendRecord(ByVal state As dd.AppState)
+        AddEntry(BuildRecord(state))
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        Dim row As Integer = Me.DataGridView1.CurrentCell.RowIndex
+        ' The blank last row stays.
+        If row < Me.DataGridView1.RowCount - 1 Then
+            Me.DataGridView1.Rows.RemoveAt(row)
+            ShowRecordDetails()
+        End If
     End Sub
 End Class
 End Namespace

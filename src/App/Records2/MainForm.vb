@@ -14,14 +14,33 @@ Namespace App.Records2
         Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
         Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
         Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-        Friend WithEvents 删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+        Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
         Friend WithEvents ToolStripButton9 As System.Windows.Forms.ToolStripButton
         Friend WithEvents MyProgress1 As ProgressUI.ProgressPanel
         Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+        Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+        Friend WithEvents MyPanel1 As FormControls.HoverTrackingPanel
+        Friend WithEvents CrystalButton2 As Handlers.StyledButton
+        Friend WithEvents MyTextBox3 As InputControls.CustomTextBox
+        Friend WithEvents MyLineTextBox2 As TextControls.UnderlinedTextBox
+        Friend WithEvents MyLineTextBox3 As TextControls.UnderlinedTextBox
+        Friend WithEvents MyLineTextBox4 As TextControls.UnderlinedTextBox
+        Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+        Friend WithEvents Label3 As System.Windows.Forms.Label
+        Friend WithEvents Label4 As System.Windows.Forms.Label
+        Friend WithEvents Label5 As System.Windows.Forms.Label
+        Private _cachedState As System.ComponentModel.IContainer
 
         Dim _retryCount As Integer
         Dim _columnCount As Integer
+
+        Public Sub New()
+            InitializeAppState()
+            BindLoadEvent(Me, New EventHandler(AddressOf HandleFormLoad))
+            BindFormClosingEvent(Me, New FormClosingEventHandler(AddressOf HandleFormClosing))
+            InitializeComponent()
+        End Sub
 
         Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
             Me.MyLineTextBox4.Text = Format(Me.DateTimePicker1.Value, ResourceStrings.agff(50408))
@@ -29,7 +48,7 @@ Namespace App.Records2
             ConfigureColumns()
             _retryCount = Me.DataGridView1.ColumnHeadersHeight
             _columnCount = Me.DataGridView1.RowTemplate.Height
-            pgg()
+            ResetEntries()
         End Sub
 
         Private Sub ConfigureColumns()
