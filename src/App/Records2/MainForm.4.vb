@@ -40,7 +40,7 @@ Partial Class MainForm
         Dim timePicker As System.Windows.Forms.DateTimePicker
         Dim totals As App.Timestamps.TimeStamps
         Dim session As App.Timing2.SessionInfo
-        Dim dialog As Dialogs.TitleDragForm
+        Dim dialog As Global.Dialogs.TitleDragForm
         Dim rowIndex As Integer
         Dim record As dd.AppState
         Dim recordStamps As App.Timestamps.TimeStamps
@@ -165,7 +165,7 @@ Partial Class MainForm
         SetTextBoxText(GetMyLineTextBox2(Me), "")
         SetControlEnabled2(Me, True)
         FocusControl2(Me)
-        dialog = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(50806), Localization.ResourceStrings.GetString(4188))
+        dialog = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(50806), Localization.ResourceStrings.GetString(4188))
         ShowFormDialog(dialog)
     End Sub
 
@@ -259,9 +259,9 @@ Partial Class MainForm
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
         Dim allowed As Boolean
-        Dim deniedDialog As Dialogs.TitleDragForm
+        Dim deniedDialog As Global.Dialogs.TitleDragForm
         Dim exported As Boolean
-        Dim doneDialog As Dialogs.TitleDragForm
+        Dim doneDialog As Global.Dialogs.TitleDragForm
         ' Export is allowed only when the access rule accepts both the current role code and the
         ' user code.
         allowed = CheckAccessRule(Localization.ResourceStrings.GetString(4412), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
@@ -269,11 +269,11 @@ Partial Class MainForm
             exported = DataExport.DataExporter.PromptAndExportGrid(GetDevValue(GetDataGridView1(Me)), Localization.ResourceStrings.GetString(50830))
             ' No confirmation is shown when the exporter returns False.
             If exported = True Then
-                doneDialog = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(25346), Localization.ResourceStrings.GetString(4188))
+                doneDialog = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(25346), Localization.ResourceStrings.GetString(4188))
                 ShowFormDialog(doneDialog)
             End If
         Else
-            deniedDialog = New Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
+            deniedDialog = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetString(4242), Localization.ResourceStrings.GetString(4188))
             ShowFormDialog(deniedDialog)
         End If
     End Sub

@@ -115,10 +115,10 @@ Partial Friend Class MainForm
                         FocusControl2(Me)
                         ' The reported count is the number of rows saved, which can be lower than
                         ' the number of grid rows read.
-                        Dim doneForm As New Dialogs.TitleDragForm(CStr(ConcatThreeStrings(Localization.ResourceStrings.agff(25446), importedCount.ToString(), Localization.ResourceStrings.agff(25460))), Localization.ResourceStrings.agff(4188))
+                        Dim doneForm As New Global.Dialogs.TitleDragForm(CStr(ConcatThreeStrings(Localization.ResourceStrings.agff(25446), importedCount.ToString(), Localization.ResourceStrings.agff(25460))), Localization.ResourceStrings.agff(4188))
                         ShowFormDialog(doneForm)
                     Else
-                        Dim failedForm As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(25474), Localization.ResourceStrings.agff(4188))
+                        Dim failedForm As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(25474), Localization.ResourceStrings.agff(4188))
                         ShowFormDialog(failedForm)
                     End If
                 End If
@@ -126,7 +126,7 @@ Partial Friend Class MainForm
         Else
             ' Shown only when the access check fails. A cancelled dialog or a rejected file shows
             ' nothing.
-            Dim deniedForm As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
+            Dim deniedForm As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
             ShowFormDialog(deniedForm)
         End If
     End Sub
