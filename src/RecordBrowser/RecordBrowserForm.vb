@@ -172,7 +172,7 @@ Namespace RecordBrowser
         Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
             ' The query runs on the worker thread. Binding is marshalled to the UI thread through
             ' Invoke, because the grid may only be touched from that thread.
-            Me.Invoke(New System.EventHandler(AddressOf Me.BindGrid), New Object() {DataAccess2.DataAccessHelper.LoadTable(Me.querySql)})
+            Me.Invoke(New System.EventHandler(AddressOf Me.BindGrid), New Object() {DataAccess2.DataAccessHelper.LoadTable(Me.querySql), EventArgs.Empty})
         End Sub
 
         Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

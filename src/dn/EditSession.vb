@@ -27,7 +27,7 @@ Partial Class EditSession
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The query runs on the worker thread, and the binding is marshalled to the UI thread
         ' through Invoke, since the grid may only be touched there.
-        Me.Invoke(New EventHandler(AddressOf bindContact), New Object() {DataAccess6.QueryHelper.GetTableBetweenDates(DateTimePicker1, DateTimePicker2)})
+        Me.Invoke(New EventHandler(AddressOf bindContact), New Object() {DataAccess6.QueryHelper.GetTableBetweenDates(DateTimePicker1, DateTimePicker2), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -36,7 +36,7 @@ Partial Class EditSession
     End Sub
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Me.Invoke(New EventHandler(AddressOf bindContact), New Object() {DataAccess6.QueryHelper.GetFilteredTable(DateTimePicker1, DateTimePicker2, queryType)})
+        Me.Invoke(New EventHandler(AddressOf bindContact), New Object() {DataAccess6.QueryHelper.GetFilteredTable(DateTimePicker1, DateTimePicker2, queryType), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted

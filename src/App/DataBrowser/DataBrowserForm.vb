@@ -151,8 +151,8 @@ Partial Class DataBrowserForm
     End Sub
 
     ''' <summary>
-    ''' Shaped like EventHandler so Invoke can call it. The single argument from DoWork arrives as
-    ''' the table.
+    ''' Shaped like EventHandler so Invoke can call it. DoWork passes the table as the sender and
+    ''' EventArgs.Empty.
     ''' </summary>
     Private Sub BindTable(ByVal table As DataTable, ByVal e As System.EventArgs)
         Me.DataGridView1.DataSource = table
@@ -162,7 +162,7 @@ Partial Class DataBrowserForm
         ' Controls may only be touched on their own thread, so the query runs here and the binding
         ' is marshalled to the UI thread. Invoke waits for the binding, so RunWorkerCompleted sees
         ' the new rows. cmdstring is read when the work starts.
-        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(cmdstring)})
+        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(cmdstring), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -393,7 +393,7 @@ Partial Friend Class MainForm
 
         ' ReadRecordValue runs on the worker thread. Only ImportTableRows is marshalled to the
         ' UI thread, which blocks until that handler returns.
-        Me.Invoke(New EventHandler(AddressOf ImportTableRows), New Object() {ReadRecordValue(CType(Settings2.Slot29, SessionInfo).Label)})
+        Me.Invoke(New EventHandler(AddressOf ImportTableRows), New Object() {ReadRecordValue(CType(Settings2.Slot29, SessionInfo).Label), EventArgs.Empty})
 
     End Sub
 

@@ -33,7 +33,7 @@ Partial Class MainForm
     Private Sub OnLoadDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' DoWork runs off the UI thread, so the form's state is handed to StoreLoadedTable
         ' through the control's invoke.
-        InvokeOnControl(Me, New System.EventHandler(AddressOf StoreLoadedTable), New Object() {CreateState()})
+        InvokeOnControl(Me, New System.EventHandler(AddressOf StoreLoadedTable), New Object() {CreateState(), EventArgs.Empty})
     End Sub
 
     Private Sub OnLoadCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
