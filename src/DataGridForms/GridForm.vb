@@ -64,7 +64,7 @@ Friend Class GridForm
         lastrowindex = Me.DataGridView1.RowCount - 1
 
         Try
-            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
+            For i = 0 To Me.DataGridView1.Columns.Count - 1
                 ' Sorting is turned off so a click on a header cannot move the last row, which
                 ' serves as the bottom filler, away from the end.
                 Me.DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable

@@ -12,19 +12,19 @@ Namespace Sales
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Lets the form see keystrokes before the focused control does.
         Me.KeyPreview = True
-        LineTextBox4.Text = Format(DatePicker1.Value, "")
-        LineTextBox3.Text = GetHelperValue()
+        MyLineTextBox4.Text = Format(DateTimePicker1.Value, "")
+        MyLineTextBox3.Text = GetHelperValue()
         ConfigureGridColumns()
         ' These fields hold the header height and the row template height in pixels, whatever
         ' their names say.
         _gridRowCount = DataGridView1.ColumnHeadersHeight
         _gridColumnCount = DataGridView1.RowTemplate.Height
-        InitializeGridState()
+        LoadGridData()
         ' CType throws if Slot09 does not hold a bi.AppSettings.
-        ComboBox1.Text = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
+        MyComboBox1.Text = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
         LoadImportData()
         ' The flag is set only after the import data has loaded.
         _isInitialized = True
@@ -112,25 +112,25 @@ Partial Friend Class MainForm
     ''' </summary>
     Private Function BuildRecord(rowIndex As Integer) As App.Reporting.ReportHeader
         Dim record As New App.Reporting.ReportHeader
-        record.Code = CStr(DataGridView1.Rows(rowIndex).Cells(0).Value)
-        record.Title = CStr(DataGridView1.Rows(rowIndex).Cells(1).Value)
+        record.acye = CStr(DataGridView1.Rows(rowIndex).Cells(0).Value)
+        record.acyd = CStr(DataGridView1.Rows(rowIndex).Cells(1).Value)
         record.Status = CStr(DataGridView1.Rows(rowIndex).Cells(2).Value)
-        record.Category = CStr(DataGridView1.Rows(rowIndex).Cells(3).Value)
-        record.Brand = CStr(DataGridView1.Rows(rowIndex).Cells(4).Value)
+        record.acyg = CStr(DataGridView1.Rows(rowIndex).Cells(3).Value)
+        record.acyh = CStr(DataGridView1.Rows(rowIndex).Cells(4).Value)
         record.Source = CStr(DataGridView1.Rows(rowIndex).Cells(5).Value)
         record.Tag = CStr(DataGridView1.Rows(rowIndex).Cells(6).Value)
-        record.Unit = CStr(DataGridView1.Rows(rowIndex).Cells(7).Value)
-        record.Quantity = CDbl(DataGridView1.Rows(rowIndex).Cells(8).Value)
-        record.Price = CDbl(DataGridView1.Rows(rowIndex).Cells(9).Value)
-        record.Discount = CDbl(DataGridView1.Rows(rowIndex).Cells(10).Value)
-        record.Note = CStr(DataGridView1.Rows(rowIndex).Cells(11).Value)
-        record.Amount = CDbl(DataGridView1.Rows(rowIndex).Cells(12).Value)
-        record.Remark = CStr(DataGridView1.Rows(rowIndex).Cells(13).Value)
+        record.acyk = CStr(DataGridView1.Rows(rowIndex).Cells(7).Value)
+        record.acyl = CDbl(DataGridView1.Rows(rowIndex).Cells(8).Value)
+        record.acyn = CDbl(DataGridView1.Rows(rowIndex).Cells(9).Value)
+        record.acyo = CDbl(DataGridView1.Rows(rowIndex).Cells(10).Value)
+        record.acyp = CStr(DataGridView1.Rows(rowIndex).Cells(11).Value)
+        record.acyr = CDbl(DataGridView1.Rows(rowIndex).Cells(12).Value)
+        record.acyb = CStr(DataGridView1.Rows(rowIndex).Cells(13).Value)
         Return record
     End Function
 
 
-    Private Sub OnRowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs)
+    Private Sub OnRowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         Dim lieshu As New DataGridViewTextBoxColumn
 
         ' Stops one row short of the end, so the last row never gets a number; on an empty grid
@@ -142,7 +142,7 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub OnRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs)
+    Private Sub OnRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         Dim lieshu As New DataGridViewTextBoxColumn
 
         ' Same renumbering as OnRowsAdded, so the numbers close up after a deletion.

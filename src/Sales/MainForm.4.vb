@@ -2,9 +2,9 @@ Imports App.Dialogs2
 Imports App.Reporting
 Imports App.Timing
 Imports App.Timing3
-Imports AppConfig
+Imports bi
 Imports AppCore
-Imports AppModel
+Imports dd
 Imports Dialogs
 Imports Localization
 Imports RecordBrowser
@@ -17,7 +17,7 @@ Namespace Sales
         ''' Any exception here is swallowed, so a failed lookup (for example with no row selected)
         ''' leaves the selection unchanged.
         ''' </summary>
-        Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnFormLoad2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
             Try
                 Dim isLastRow As Boolean = GetBandIndex(GetSelectedRowAt(GetSelectedRows(GetDataGridView1(Me)), 0)) = GetRowsCount(GetGridRows(GetDataGridView1(Me))) - 1
 
@@ -29,7 +29,7 @@ Namespace Sales
             End Try
         End Sub
 
-        Private Sub OnColumnHeaderClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+        Private Sub OnColumnHeaderClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnWidthChanged
             RecalculateTotals()
         End Sub
 
@@ -75,7 +75,7 @@ Namespace Sales
             _isInitialized = True
         End Sub
 
-        Private Sub ShowContextMenu(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub ShowContextMenu(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyLineTextBox4.MouseClick
             Dim int_Columns As Integer = 0
             Dim notEditing As Boolean
 
@@ -88,15 +88,15 @@ Namespace Sales
             SendKeyStrokes(GetKeyboard(GetDefaultSetting()), ResourceStrings.GetString(50482))
         End Sub
 
-        Private Sub OnEditingEntered(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnEditingEntered(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.DropDown
             _editingActive = True
         End Sub
 
-        Private Sub OnEditingLeft(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnEditingLeft(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.CloseUp
             _editingActive = False
         End Sub
 
-        Private Sub RefreshCaption(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshCaption(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
             SetTextBoxText(GetLineTextBox4(Me), FormatText(GetPickerDate(GetDatePicker1(Me)), ResourceStrings.GetString(50408)))
         End Sub
 
@@ -121,15 +121,15 @@ Namespace Sales
             browser = New RecordBrowserForm(CStr(TrimText(GetSourceItem(GetTextBox1(Me)))))
             ShowDialogResult(browser)
 
-            found = CompareStrings(DirectCast(Settings2.Slot24, AppState).RecordCode, "", False) <> 0
+            found = CompareStrings(DirectCast(Settings2.Slot24, AppState).nzh, "", False) <> 0
             If Not found Then Exit Sub
 
             ' StatusValue is forced to 0 or 1, e.g. -3 becomes 0 and 5 becomes 1.
-            belowOne = DirectCast(Settings2.Slot24, AppState).StatusValue < 1
+            belowOne = DirectCast(Settings2.Slot24, AppState).nzs < 1
             If belowOne Then
-                DirectCast(Settings2.Slot24, AppState).StatusValue = 0
+                DirectCast(Settings2.Slot24, AppState).nzs = 0
             Else
-                DirectCast(Settings2.Slot24, AppState).StatusValue = 1
+                DirectCast(Settings2.Slot24, AppState).nzs = 1
             End If
 
             LoadRecord(DirectCast(Settings2.Slot24, AppState))
@@ -139,7 +139,7 @@ Namespace Sales
             SetTextBoxText(GetTextBox1(Me), "")
         End Sub
 
-        Private Sub OnGridKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Private Sub OnGridKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox1.KeyPress
             Dim bln_enter As Boolean
             Dim mbln_KeyPress As Boolean
 
@@ -156,12 +156,12 @@ Namespace Sales
             End If
         End Sub
 
-        Private Sub OnGridMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnGridMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton2.MouseClick
             ' Unlike Enter, a mouse-up opens the search even when the text box is blank.
             LoadSettings()
         End Sub
 
-        Private Sub OpenEditDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OpenEditDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
             Dim confirmDlg As ConfirmDialog
             Dim allowed As Boolean
             Dim deniedMessage As TitleDragForm
@@ -191,7 +191,7 @@ Namespace Sales
             End If
         End Sub
 
-        Private Sub OnEditRecord(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnEditRecord(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
             Dim confirmDlg As ConfirmDialog
             Dim allowed As Boolean
             Dim deniedMessage As TitleDragForm
@@ -221,14 +221,14 @@ Namespace Sales
 
             ' Checks run in order: permission, confirmation, missing number, then status; each
             ' failure shows its message and stops.
-            noNumber = CompareStrings(current.Number, "", False) = 0
+            noNumber = CompareStrings(current.供应商, "", False) = 0
             If noNumber Then
                 noNumberMessage = New TitleDragForm(ResourceStrings.GetString(50556), ResourceStrings.GetString(4188))
                 ShowDialogResult(noNumberMessage)
                 Exit Sub
             End If
 
-            alreadyDone = CompareStrings(current.Status, ResourceStrings.GetString(81486), False) = 0
+            alreadyDone = CompareStrings(current.配货方式, ResourceStrings.GetString(81486), False) = 0
             If alreadyDone Then
                 alreadyDoneMessage = New TitleDragForm(ResourceStrings.GetString(81496), ResourceStrings.GetString(4188))
                 ShowDialogResult(alreadyDoneMessage)
@@ -248,7 +248,7 @@ Namespace Sales
             _context = New SessionState()
         End Sub
 
-        Private Sub OnDeleteRecord(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnDeleteRecord(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
             Dim confirmDlg As ConfirmDialog
             Dim allowed As Boolean
             Dim deniedMessage As TitleDragForm
@@ -270,7 +270,7 @@ Namespace Sales
             End If
         End Sub
 
-        Private Sub ApplyTimeFilter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ApplyTimeFilter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
             Dim current As TimingState
             Dim totalQuantity As Long
             Dim totalAmount As Double
@@ -310,7 +310,7 @@ Namespace Sales
             current = New TimingState()
             current = DirectCast(ProcessHelperValue(GetTextBoxText(GetLineTextBox3(Me))), TimingState)
 
-            alreadyDone = CompareStrings(current.Status, ResourceStrings.GetString(81486), False) = 0
+            alreadyDone = CompareStrings(current.配货方式, ResourceStrings.GetString(81486), False) = 0
             If alreadyDone Then
                 alreadyDoneMessage = New TitleDragForm(ResourceStrings.GetString(81544), ResourceStrings.GetString(4188))
                 ShowDialogResult(alreadyDoneMessage)
@@ -325,8 +325,8 @@ Namespace Sales
                 item = BuildRecord(i)
                 ' The running quantity is rounded to a whole number at every step, not once at the
                 ' end.
-                totalQuantity = CLng(RoundToWhole(totalQuantity + item.Quantity))
-                totalAmount += item.Amount
+                totalQuantity = CLng(RoundToWhole(totalQuantity + item.acyo))
+                totalAmount += item.acyr
             Next
 
             record = New TimingState()
@@ -335,17 +335,17 @@ Namespace Sales
             ' the parsed result is shared by the header and every line.
             SetPickerDate(picker, ParseDate(ConcatLines(New String() {CStr(GetTextBoxText(GetLineTextBox4(Me))), ResourceStrings.GetString(7978), GetCurrentTime().Hour.ToString(), ResourceStrings.GetString(50676), GetCurrentTime().Minute.ToString(), ResourceStrings.GetString(50676), GetCurrentTime().Second.ToString()})))
 
-            record.RecordDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
-            record.Number = GetTextBoxText(GetLineTextBox3(Me))
-            record.Summary = GetTextBoxText(GetLineTextBox2(Me))
-            record.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
-            record.TotalQuantity = totalQuantity
+            record.开单日期 = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
+            record.供应商 = GetTextBoxText(GetLineTextBox3(Me))
+            record.区域 = GetTextBoxText(GetLineTextBox2(Me))
+            record.单据编号 = DirectCast(Settings2.Slot09, AppSettings).gwf
+            record.数量 = totalQuantity
             ' Amounts are summed unrounded and rounded once here, with _currentRow as the second
             ' argument.
-            record.TotalAmount = RoundValue(totalAmount, _currentRow)
-            record.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
+            record.配货数量 = RoundValue(totalAmount, _currentRow)
+            record.款号 = DirectCast(Settings2.Slot09, AppSettings).gwf
             record.Note = GetTextBoxText(GetLineTextBox1(Me))
-            record.Status = ResourceStrings.GetString(72058)
+            record.配货方式 = ResourceStrings.GetString(72058)
 
             ' The result of IsHelperReady on the number decides which of the two calls receives
             ' the header record.
@@ -366,9 +366,9 @@ Namespace Sales
                 header = BuildRecord(j)
                 header.Timestamp = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
                 header.Label = GetTextBoxText(GetLineTextBox3(Me))
-                header.ModifiedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
-                header.CreatedBy = DirectCast(Settings2.Slot09, AppSettings).gwf
-                header.Remark = GetTextBoxText(GetLineTextBox1(Me))
+                header.acya = DirectCast(Settings2.Slot09, AppSettings).gwf
+                header.acyt = DirectCast(Settings2.Slot09, AppSettings).gwf
+                header.acyb = GetTextBoxText(GetLineTextBox1(Me))
                 IsStateActive(header)
             Next
 

@@ -2,16 +2,16 @@ Namespace Sales
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad3(sender As System.Object, e As System.EventArgs)
+    Private Sub OnFormLoad3(sender As System.Object, e As System.EventArgs) Handles ToolStripButton7.Click
         If CheckCondition(Localization.ResourceStrings.agff(4364), AppCore.Settings2.Slot09.gwk, AppCore.Settings2.Slot09.gwi) Then
             Dim gridForm As New App.Grid2.GridForm
             ShowDialogResult(gridForm)
-            ' Only continues when the dialog left a value in Slot25.adao. An empty value leaves
+            ' Only continues when the dialog left a value in Slot25.供应商. An empty value leaves
             ' the screen as it was.
-            If CompareStrings(AppCore.Settings2.Slot25.adao, "", False) <> 0 Then
-                SetTextBoxText(GetLineTextBox4(Me), FormatText(AppCore.Settings2.Slot25.adan, Localization.ResourceStrings.agff(50408)))
-                SetTextBoxText(GetLineTextBox3(Me), AppCore.Settings2.Slot25.adao)
-                SetTextBoxText(GetLineTextBox2(Me), AppCore.Settings2.Slot25.adau)
+            If CompareStrings(AppCore.Settings2.Slot25.供应商, "", False) <> 0 Then
+                SetTextBoxText(GetLineTextBox4(Me), FormatText(AppCore.Settings2.Slot25.开单日期, Localization.ResourceStrings.agff(50408)))
+                SetTextBoxText(GetLineTextBox3(Me), AppCore.Settings2.Slot25.供应商)
+                SetTextBoxText(GetLineTextBox2(Me), AppCore.Settings2.Slot25.区域)
                 SetTextBoxText(GetLineTextBox1(Me), AppCore.Settings2.Slot25.Note)
                 If CompareStrings(AppCore.Settings2.Slot25.Note, "", False) <> 0 Then
                     ' Lookup order matters: the first source that knows the code wins, and a fresh
@@ -27,9 +27,9 @@ Partial Class MainForm
                         SetLabelText(GetLabel11(Me), _context.Label)
                     End If
                 End If
-                SetComboText(GetComboBox1(Me), AppCore.Settings2.Slot25.adap)
+                SetComboText(GetComboBox1(Me), AppCore.Settings2.Slot25.单据编号)
                 ConfigureGridColumns()
-                InitializeView()
+                LoadGridData()
                 SetWorkerReportsProgress(GetReportForm(Me), True)
                 SetWorkerSupportsCancel(GetReportForm(Me), True)
                 ' A BackgroundWorker cannot be started again while it is busy. The form stays
@@ -45,10 +45,10 @@ Partial Class MainForm
         End If
     End Sub
 
-    Private Sub OnWorkerDoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnWorkerDoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' This runs on the worker thread. The state is fetched here, and HandleTableChanged is
         ' then marshalled to the UI thread.
-        InvokeOnControl(Me, New EventHandler(AddressOf HandleTableChanged), New Object() {GetStateValue(AppCore.Settings2.Slot25.adao)})
+        InvokeOnControl(Me, New EventHandler(AddressOf ImportTableRows), New Object() {GetStateValue(AppCore.Settings2.Slot25.供应商), EventArgs.Empty})
     End Sub
 
     Private Sub ImportTableRows(table As System.Data.DataTable, e As System.EventArgs)
@@ -91,7 +91,7 @@ Partial Class MainForm
         SetControlEnabled2(Me, True)
     End Sub
 
-    Private Sub HandleMouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleMouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PngButton1.MouseClick
         Dim gridForm As New DataGridForms.GridForm
         ShowDialogResult(gridForm)
         ' An empty Slot26.Title means nothing was picked, so nothing changes.
@@ -103,7 +103,7 @@ Partial Class MainForm
         End If
     End Sub
 
-    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyLineTextBox1.KeyPress
         ' Only Enter (character 13) triggers the lookup.
         If GetKeyChar(e) = ChrW(13) Then
             ' An empty box resets to a default SessionState and reprices every line.

@@ -8,6 +8,8 @@ Imports Clock
 Imports Dialogs
 Imports Localization
 Imports Startup
+Imports bi
+Imports dd
 
 Namespace Sales
 Partial Friend Class MainForm
@@ -25,7 +27,7 @@ Partial Friend Class MainForm
         End If
         e = New TimingState()
         e = CType(ProcessHelperValue(GetTextBoxText(GetLineTextBox3(Me))), TimingState)
-        If CompareStrings(e.State, ResourceStrings.GetString(81486), False) = 0 Then
+        If CompareStrings(e.配货方式, ResourceStrings.GetString(81486), False) = 0 Then
             Dim s As New TitleDragForm(ResourceStrings.GetString(81620), ResourceStrings.GetString(4188))
             ShowDialogResult(s)
             Exit Sub
@@ -45,8 +47,8 @@ Partial Friend Class MainForm
         For i As Integer = 0 To GetRowCount(GetDataGridView1(Me)) - 2
             Dim header As New ReportHeader()
             header = BuildRecord(i)
-            quantity = CLng(RoundToWhole(quantity + header.Quantity))
-            amount += header.Amount
+            quantity = CLng(RoundToWhole(quantity + header.acyo))
+            amount += header.acyr
         Next
 
         Dim state As New TimingState()
@@ -62,15 +64,15 @@ Partial Friend Class MainForm
         parts(5) = ResourceStrings.GetString(50676)
         parts(6) = GetCurrentTime().Second.ToString()
         SetPickerDate(picker, ParseDate(ConcatLines(parts)))
-        state.BillDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
-        state.Code = GetTextBoxText(GetLineTextBox3(Me))
-        state.Remark = GetTextBoxText(GetLineTextBox2(Me))
-        state.Clerk = CType(Settings2.Slot09, AppSettings).gwf
-        state.Quantity = quantity
-        state.Amount = RoundValue(amount, _currentRow)
-        state.Creator = CType(Settings2.Slot09, AppSettings).gwf
+        state.开单日期 = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
+        state.供应商 = GetTextBoxText(GetLineTextBox3(Me))
+        state.区域 = GetTextBoxText(GetLineTextBox2(Me))
+        state.单据编号 = CType(Settings2.Slot09, AppSettings).gwf
+        state.数量 = quantity
+        state.配货数量 = RoundValue(amount, _currentRow)
+        state.款号 = CType(Settings2.Slot09, AppSettings).gwf
         state.Note = CType(_context, SessionState).Title
-        state.State = ResourceStrings.GetString(81486)
+        state.配货方式 = ResourceStrings.GetString(81486)
         If IsHelperReady(GetTextBoxText(GetLineTextBox3(Me))) Then
             IsHelperEmpty(state)
         Else
@@ -85,46 +87,46 @@ Partial Friend Class MainForm
             header = BuildRecord(i)
             header.Timestamp = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
             header.Label = GetTextBoxText(GetLineTextBox3(Me))
-            header.Clerk = CType(Settings2.Slot09, AppSettings).gwf
-            header.Creator = CType(Settings2.Slot09, AppSettings).gwf
-            header.Session = CType(_context, SessionState).Title
+            header.acya = CType(Settings2.Slot09, AppSettings).gwf
+            header.acyt = CType(Settings2.Slot09, AppSettings).gwf
+            header.acyb = CType(_context, SessionState).Title
             header.Banner = ResourceStrings.GetString(81486)
             IsStateActive(header)
             Dim startup As New StartupState()
             startup = CType(GetDisplayString(header), StartupState)
-            header.Cost = startup.Offset
+            header.acym = startup.Offset
             ' Profit is the amount minus unit cost times quantity. For example, 200 - 60 × 3 = 20.
-            header.Profit = header.Amount - header.Cost * header.Quantity
-            profit += header.Profit
-            header.Ratio = header.Price * header.Discount
+            header.acys = header.acyr - header.acym * header.acyo
+            profit += header.acys
+            header.Ratio = header.acyl * header.acyn
             IsValidObject(header)
             Dim item As New AppState()
             item = CType(GetNodeValue(header), AppState)
             ' An empty Code means no stock record exists for this item. A new one is created with
             ' stock equal to minus the quantity sold, e.g. selling 2 gives -2.
-            If CompareStrings(item.Code, "", False) <> 0 Then
-                item.Stock = item.Stock - header.Quantity
+            If CompareStrings(item.nzh, "", False) <> 0 Then
+                item.nzs = item.nzs - header.acyo
                 IsNodeActive(item)
             Else
                 item = MapToRecord(header)
                 ' This replaces the Stock of header.Quantity that MapToRecord sets, so a new
                 ' record always starts negative.
-                item.Stock = -header.Quantity
+                item.nzs = -header.acyo
                 IsNodeReady(item)
             End If
-            total += header.Amount
+            total += header.acyr
         Next
 
-        IsHelperInRange(state.Code, profit)
+        IsHelperInRange(state.供应商, profit)
         Dim cache As New TimestampCache()
-        cache.Code = GetTextBoxText(GetLineTextBox3(Me))
-        cache.BillDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
-        cache.Clerk = CType(Settings2.Slot09, AppSettings).gwf
-        cache.Quantity = quantity
+        cache.FirstText = GetTextBoxText(GetLineTextBox3(Me))
+        cache.CurrentDate = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
+        cache.SecondText = CType(Settings2.Slot09, AppSettings).gwf
+        cache.Amount = quantity
         ' Weight gets the unrounded amount, while state.Amount holds the rounded one.
         cache.Weight = amount
-        cache.Kind = ResourceStrings.GetString(27240)
-        cache.Creator = CType(Settings2.Slot09, AppSettings).gwf
+        cache.Label = ResourceStrings.GetString(27240)
+        cache.Suffix = CType(Settings2.Slot09, AppSettings).gwf
         IsParserValid(cache)
 
         ' Member figures change only when a member is attached. The sale total is added to both
@@ -145,7 +147,7 @@ Partial Friend Class MainForm
         ' The reset runs only after saving and optional printing. The code box gets a fresh value,
         ' and the member context is cleared for the next sale.
         ConfigureGridColumns()
-        RefreshList()
+        LoadGridData()
         SetTextBoxText(GetLineTextBox3(Me), GetHelperValue())
         SetTextBoxText(GetLineTextBox4(Me), FormatText(GetPickerDate(GetDatePicker1(Me)), ResourceStrings.GetString(50408)))
         SetTextBoxText(GetLineTextBox2(Me), "")
@@ -164,7 +166,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' This handler and OnMouseClick apply the same permission check before saving.
     ''' </summary>
-    Private Sub OnFormShown(sender As Object, e As EventArgs)
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             BuildReport()
         Else
@@ -172,7 +174,7 @@ Partial Friend Class MainForm
             ShowDialogResult(s)
         End If
     End Sub
-    Private Sub OnMouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnMouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton1.MouseClick
         If CheckCondition(ResourceStrings.GetString(4364), CType(Settings2.Slot09, AppSettings).gwk, CType(Settings2.Slot09, AppSettings).gwi) Then
             BuildReport()
         Else
@@ -195,9 +197,9 @@ Partial Friend Class MainForm
         For i As Integer = 0 To GetRowCount(GetDataGridView1(Me)) - 2
             Dim header As New ReportHeader()
             header = BuildRecord(i)
-            amount += header.Amount
-            quantity = CLng(RoundToWhole(quantity + header.Quantity))
-            value += header.Price * header.Quantity
+            amount += header.acyr
+            quantity = CLng(RoundToWhole(quantity + header.acyo))
+            value += header.acyl * header.acyo
         Next
         SetColumnHeaderText(GetGridColumnAt(GetGridColumns(GetDataGridView2(Me)), 10), quantity.ToString())
         SetColumnHeaderText(GetGridColumnAt(GetGridColumns(GetDataGridView2(Me)), 12), FormatText(RoundValue(amount, _currentRow), ResourceStrings.GetString(50470)))
@@ -223,7 +225,7 @@ Partial Friend Class MainForm
         For i As Integer = 0 To GetRowCount(GetDataGridView1(Me)) - 2
             Dim header As New ReportHeader()
             header = BuildRecord(i)
-            total += header.Amount
+            total += header.acyr
         Next
         Return total
     End Function
@@ -237,7 +239,7 @@ Partial Friend Class MainForm
         For i As Integer = 0 To GetRowCount(GetDataGridView1(Me)) - 2
             Dim header As New ReportHeader()
             header = BuildRecord(i)
-            total += header.Price * header.Quantity
+            total += header.acyl * header.acyo
         Next
         Return total
     End Function
@@ -249,23 +251,23 @@ Partial Friend Class MainForm
         Dim startup As New StartupState()
         startup = CType(GetDisplayString(header), StartupState)
         Dim item As New AppState()
-        item.Code = header.Code
-        item.ItemName = header.ItemName
-        item.ShortCode = ObjectToText(Settings2.ExecuteSteps(TrimText(header.Code), 2L))
-        item.Footer = startup.Footer
-        item.Status = header.Status
-        item.CategoryId = header.CategoryId
-        item.CategoryName = CType(GetIndexValue(header.CategoryId), Record).Title
-        item.Size = header.Size
-        item.Source = header.Source
-        item.Tag = header.Tag
-        item.Color = header.Color
-        item.Stock = header.Quantity
-        item.Note = header.Note
-        item.Offset = startup.Offset
-        item.Price = header.Price
-        item.Width = startup.Width
-        item.Marker = startup.Tag
+        item.nzh = header.acye
+        item.nzi = header.acyd
+        item.nzj = ObjectToText(Settings2.ExecuteSteps(TrimText(header.acye), 2L))
+        item.nzk = startup.Footer
+        item.nzl = header.Status
+        item.nzm = header.acyg
+        item.nzn = CType(GetIndexValue(header.acyg), Record).Title
+        item.nzo = header.acyh
+        item.nzp = header.Source
+        item.nzq = header.Tag
+        item.nzr = header.acyk
+        item.nzs = header.acyo
+        item.nzt = header.acyp
+        item.nzu = startup.Offset
+        item.nzx = header.acyl
+        item.nzw = startup.Width
+        item.nzv = startup.Tag
         Return item
     End Function
 End Class

@@ -13,7 +13,7 @@ Namespace Sales
     Partial Friend Class MainForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleMouseClick2(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub HandleMouseClick2(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseDoubleClick
             Dim record As ReportHeader
             Dim hasCode As Boolean
             Dim editor As CalculatorForm
@@ -26,7 +26,7 @@ Namespace Sales
                 record = BuildRecord(CInt(rowIndex))
                 ' A row whose record has an empty Code is not editable, so the dialog is not
                 ' shown.
-                hasCode = record.Code <> ""
+                hasCode = record.acye <> ""
                 If hasCode = False Then Return
 
                 ' The slot is reset before the dialog opens, so a result left from an earlier edit
@@ -36,7 +36,7 @@ Namespace Sales
                 editor = New CalculatorForm(record)
                 ShowDialogResult(editor)
 
-                changed = CType(Settings2.Slot27, ReportHeader).Code <> ""
+                changed = CType(Settings2.Slot27, ReportHeader).acye <> ""
                 If changed = True Then
                     UpdateRecord(CType(Settings2.Slot27, ReportHeader), CInt(rowIndex))
                 End If
@@ -45,7 +45,7 @@ Namespace Sales
 
         End Sub
 
-        Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
             Dim settingsDialog As SettingsForm
             Dim confirmed As Boolean
             Dim notice As TitleDragForm
@@ -167,9 +167,9 @@ Namespace Sales
                                 Case Localization.ResourceStrings.GetString(81664)
                                     fieldText = Settings2.Values.PrintText1
                                 Case Localization.ResourceStrings.GetString(49770)
-                                    fieldText = timing.Quantity.ToString()
+                                    fieldText = timing.数量.ToString()
                                 Case Localization.ResourceStrings.GetString(81656)
-                                    fieldText = timing.Amount.ToString()
+                                    fieldText = timing.配货数量.ToString()
                                 Case Localization.ResourceStrings.GetString(81672)
                                     fieldText = Settings2.Values.PrintText2
                                 Case Localization.ResourceStrings.GetString(81680)
@@ -205,9 +205,9 @@ Namespace Sales
                                 Case Localization.ResourceStrings.GetString(81664)
                                     fieldText = Settings2.Values.PrintText1
                                 Case Localization.ResourceStrings.GetString(49770)
-                                    fieldText = timing.Quantity.ToString()
+                                    fieldText = timing.数量.ToString()
                                 Case Localization.ResourceStrings.GetString(81656)
-                                    fieldText = timing.Amount.ToString()
+                                    fieldText = timing.配货数量.ToString()
                                 Case Localization.ResourceStrings.GetString(81672)
                                     fieldText = Settings2.Values.PrintText2
                                 Case Localization.ResourceStrings.GetString(81680)
@@ -260,7 +260,7 @@ Namespace Sales
 
         End Sub
 
-        Private Sub OnPrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Private Sub OnPrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
             ' The stored page is drawn at the top-left of the print area, scaled to the picture
             ' box size.
             DrawImageRect(GetPrintGraphics(e), GetPictureImage(GetPictureBox1(Me)), 0, 0, GetControlWidth(GetPictureBox1(Me)), GetControlHeight(GetPictureBox1(Me)))

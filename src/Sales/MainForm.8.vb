@@ -35,20 +35,20 @@ Partial Friend Class MainForm
 #End Region
 
 #Region "修改数量/金额"
-    Private Sub SubmitRecord(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubmitRecord(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditQuantityAmountMenuItem.Click
         Try
             Dim row As Long = -1
             row = DataGridView1.CurrentCell.RowIndex
             Dim record As New ReportHeader()
             record = BuildRecord(CInt(row))
-            If record.Code <> "" Then
+            If record.acye <> "" Then
                 ' Cleared before the dialog so that an earlier result is never applied. The row
                 ' changes only if the dialog leaves a non-empty Code.
                 Settings2.Slot27 = New ReportHeader()
                 Dim calculator As New CalculatorForm(record)
                 calculator.ShowDialog()
-                If Settings2.Slot27.Code <> "" Then
-                    ApplyRecord(Settings2.Slot27, CInt(row))
+                If Settings2.Slot27.acye <> "" Then
+                    UpdateRecord(Settings2.Slot27, CInt(row))
                 End If
             End If
         Catch ex As Exception
@@ -57,7 +57,7 @@ Partial Friend Class MainForm
 #End Region
 
 #Region "快捷键"
-    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         '删除行
         If e.KeyCode = Keys.Delete Then
             Try
@@ -97,10 +97,10 @@ Partial Friend Class MainForm
                     Exit Sub
                 Else
                     Dim current As New TimingState()
-                    current = ProcessHelperValue(LineTextBox3.Text)
+                    current = ProcessHelperValue(MyLineTextBox3.Text)
                     ' An order with this status is not saved again; the same status also blocks
                     ' voiding under F3.
-                    If current.Status = ResourceStrings.GetString(81486) Then
+                    If current.配货方式 = ResourceStrings.GetString(81486) Then
                         Dim notice As New TitleDragForm(ResourceStrings.GetString(81544), ResourceStrings.GetString(4188))
                         notice.ShowDialog()
                         Exit Sub
@@ -113,35 +113,35 @@ Partial Friend Class MainForm
                         For i = 0 To DataGridView1.RowCount - 2
                             Dim record As New ReportHeader()
                             record = BuildRecord(i)
-                            totalQuantity = CLng(totalQuantity + record.Quantity)
-                            totalAmount += record.Amount
+                            totalQuantity = CLng(totalQuantity + record.acyo)
+                            totalAmount += record.acyr
                         Next
                         Dim state As New TimingState()
                         Dim picker As New System.Windows.Forms.DateTimePicker()
                         ' The date comes from LineTextBox4 and the time from the clock when
                         ' saving. Text that CDate cannot parse raises an exception here, before
                         ' anything is stored.
-                        picker.Value = CDate(LineTextBox4.Text & ResourceStrings.GetString(7978) & Now.Hour.ToString() & ResourceStrings.GetString(50676) & Now.Minute.ToString() & ResourceStrings.GetString(50676) & Now.Second.ToString())
-                        state.OrderDate = CDate(Format(picker.Value, ResourceStrings.GetString(4084)))
-                        state.Number = LineTextBox3.Text
-                        state.Customer = LineTextBox2.Text
-                        state.Operator = Settings2.Slot09.gwf
-                        state.TotalQuantity = totalQuantity
+                        picker.Value = CDate(MyLineTextBox4.Text & ResourceStrings.GetString(7978) & Now.Hour.ToString() & ResourceStrings.GetString(50676) & Now.Minute.ToString() & ResourceStrings.GetString(50676) & Now.Second.ToString())
+                        state.开单日期 = CDate(Format(picker.Value, ResourceStrings.GetString(4084)))
+                        state.供应商 = MyLineTextBox3.Text
+                        state.区域 = MyLineTextBox2.Text
+                        state.单据编号 = Settings2.Slot09.gwf
+                        state.数量 = totalQuantity
                         ' Math.Round takes _currentRow as the number of decimals; it must be 0 to
                         ' 15, or ArgumentOutOfRangeException is thrown. With 2, a total of 123.456
                         ' is saved as 123.46.
-                        state.TotalAmount = Math.Round(totalAmount, _currentRow)
-                        state.Creator = Settings2.Slot09.gwf
-                        state.Note = LineTextBox1.Text
-                        state.Status = ResourceStrings.GetString(72058)
+                        state.配货数量 = Math.Round(totalAmount, _currentRow)
+                        state.款号 = Settings2.Slot09.gwf
+                        state.Note = MyLineTextBox1.Text
+                        state.配货方式 = ResourceStrings.GetString(72058)
                         ' IsHelperReady on the order number decides which of the two header calls
                         ' runs. The lines are written only after the header and CheckStateFlag.
-                        If IsHelperReady(LineTextBox3.Text) Then
+                        If IsHelperReady(MyLineTextBox3.Text) Then
                             IsHelperEmpty(state)
                         Else
                             IsHelperValid(state)
                         End If
-                        CheckStateFlag(LineTextBox3.Text)
+                        CheckStateFlag(MyLineTextBox3.Text)
                         Dim j As Integer
                         ' Same row range as the totals loop, so the saved header totals match the
                         ' lines written here.
@@ -151,10 +151,10 @@ Partial Friend Class MainForm
                             ' Every line gets the header's date and time from the same picker
                             ' value, so header and lines carry one timestamp.
                             record.Timestamp = CDate(Format(picker.Value, ResourceStrings.GetString(4084)))
-                            record.Label = LineTextBox3.Text
-                            record.Creator = Settings2.Slot09.gwf
-                            record.Operator = Settings2.Slot09.gwf
-                            record.Note = LineTextBox1.Text
+                            record.Label = MyLineTextBox3.Text
+                            record.acya = Settings2.Slot09.gwf
+                            record.acyt = Settings2.Slot09.gwf
+                            record.acyb = MyLineTextBox1.Text
                             IsStateActive(record)
                         Next
                         TryFocusControl(Me)
@@ -171,30 +171,30 @@ Partial Friend Class MainForm
 
         If e.KeyCode = Keys.F3 Then
             If CheckCondition(ResourceStrings.GetString(4364), Settings2.Slot09.gwk, Settings2.Slot09.gwi) Then
-                Dim confirm As New ConfirmDialog(ResourceStrings.GetString(81464) & LineTextBox3.Text, ResourceStrings.GetString(12512))
+                Dim confirm As New ConfirmDialog(ResourceStrings.GetString(81464) & MyLineTextBox3.Text, ResourceStrings.GetString(12512))
                 If confirm.ShowDialog() = DialogResult.OK Then
                     Dim current As New TimingState()
-                    current = ProcessHelperValue(LineTextBox3.Text)
+                    current = ProcessHelperValue(MyLineTextBox3.Text)
                     ' An empty Number stops the void before either flag call runs.
-                    If current.Number = "" Then
+                    If current.供应商 = "" Then
                         Dim notice As New TitleDragForm(ResourceStrings.GetString(50556), ResourceStrings.GetString(4188))
                         notice.ShowDialog()
                         Exit Sub
-                    ElseIf current.Status = ResourceStrings.GetString(81486) Then
+                    ElseIf current.配货方式 = ResourceStrings.GetString(81486) Then
                         Dim notice As New TitleDragForm(ResourceStrings.GetString(81496), ResourceStrings.GetString(4188))
                         notice.ShowDialog()
                         Exit Sub
                     Else
                         ' After the void, the grid, the entry fields, the order number, the date
                         ' text and the session context are all renewed for a fresh order.
-                        CheckStateFlag(LineTextBox3.Text)
-                        CheckHelperFlag(LineTextBox3.Text)
+                        CheckStateFlag(MyLineTextBox3.Text)
+                        CheckHelperFlag(MyLineTextBox3.Text)
                         Dim notice As New TitleDragForm(ResourceStrings.GetString(50616), ResourceStrings.GetString(4188))
                         notice.ShowDialog()
                         ConfigureGridColumns()
-                        ResetEntry()
-                        LineTextBox3.Text = GetHelperValue()
-                        LineTextBox4.Text = Format(DatePicker1.Value, ResourceStrings.GetString(50408))
+                        LoadGridData()
+                        MyLineTextBox3.Text = GetHelperValue()
+                        MyLineTextBox4.Text = Format(DateTimePicker1.Value, ResourceStrings.GetString(50408))
                         _context = New SessionState()
                     End If
                 End If
@@ -210,7 +210,7 @@ Partial Friend Class MainForm
                 Dim confirm As New ConfirmDialog(ResourceStrings.GetString(50682), ResourceStrings.GetString(12512))
                 If confirm.ShowDialog() = DialogResult.OK Then
                     ConfigureGridColumns()
-                    ResetEntry()
+                    LoadGridData()
                 End If
             Else
                 Dim notice As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -221,16 +221,16 @@ Partial Friend Class MainForm
     End Sub
 #End Region
 
-    Private Sub ReloadReport(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReloadReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyLineTextBox1.TextChanged
         ' The context and footer reset only while the note box is empty.
-        If LineTextBox1.Text = "" Then
+        If MyLineTextBox1.Text = "" Then
             _context = New SessionState()
             Label11.Text = _context.Label
             WriteCellValues()
         End If
     End Sub
 
-    Private Sub HandleFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing the form clears FooterLoaded on the shared form state.
         GetBsForm(GetSharedState()).FooterLoaded = False
     End Sub

@@ -4,21 +4,29 @@ Namespace App.Calculator
 Class CalculatorForm
 
     ''' <summary>
+    ''' The sales line to edit; the dialog shows it and on OK hands it back in Slot27.
+    ''' </summary>
+    Public Sub New(ByVal record As ReportHeader)
+        InitializeComponent()
+        sfxx = record
+    End Sub
+
+    ''' <summary>
     ''' Each assignment to a watched box runs its handler, so later lines recompute earlier ones;
     ''' setting MyTextBox7 last rederives MyTextBox5 and MyTextBox6 from Total / Quantity.
     ''' </summary>
     Private Sub BindData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
-        Me.MyTextBox1.Text = sfxx.Title
-        Me.MyTextBox2.Text = sfxx.Category
+        Me.MyTextBox1.Text = sfxx.acyd
+        Me.MyTextBox2.Text = sfxx.acyg
         Me.MyTextBox3.Text = sfxx.Status
-        Me.MyTextBox9.Text = sfxx.BaseValue
-        Me.MyTextBox4.Text = sfxx.Quantity
+        Me.MyTextBox9.Text = sfxx.acyl
+        Me.MyTextBox4.Text = sfxx.acyo
         ' For example, BaseValue 200 and Multiplier 0.8 show 160.
-        Me.MyTextBox5.Text = CDbl(sfxx.BaseValue * sfxx.Multiplier)
-        Me.MyTextBox6.Text = sfxx.Multiplier
-        Me.MyTextBox7.Text = sfxx.Total
-        Me.MyTextBox8.Text = sfxx.Note
+        Me.MyTextBox5.Text = CDbl(sfxx.acyl * sfxx.acyn)
+        Me.MyTextBox6.Text = sfxx.acyn
+        Me.MyTextBox7.Text = sfxx.acyr
+        Me.MyTextBox8.Text = sfxx.acyp
     End Sub
 
     ''' <summary>
@@ -70,11 +78,11 @@ Class CalculatorForm
     End Sub
 
     Private Sub 确定_关闭(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CrystalButton1.MouseClick
-        sfxx.Quantity = Val(Me.MyTextBox4.Text)
+        sfxx.acyo = Val(Me.MyTextBox4.Text)
         sfxx.Ratio = Val(Me.MyTextBox5.Text)
-        sfxx.Multiplier = Val(Me.MyTextBox6.Text)
-        sfxx.Total = Val(Me.MyTextBox7.Text)
-        sfxx.Note = Me.MyTextBox8.Text
+        sfxx.acyn = Val(Me.MyTextBox6.Text)
+        sfxx.acyr = Val(Me.MyTextBox7.Text)
+        sfxx.acyp = Me.MyTextBox8.Text
         AppCore.Settings2.Slot27 = sfxx
         Close()
     End Sub
