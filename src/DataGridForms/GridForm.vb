@@ -35,7 +35,7 @@ Friend Class GridForm
 
         'Do your slow work here
         Invoke(New EventHandler(AddressOf Me.FinishWork), _
-               New Object() {App.Data2.DataAccess12.LoadTable()})
+               New Object() {App.Data2.DataAccess12.LoadTable(), EventArgs.Empty})
     End Sub
 
     ' Run this code in the main thread after the work thread has finished.
@@ -163,7 +163,7 @@ Friend Class GridForm
         isexist = App.Data2.DataAccess12.CheckRecordExists(Me.MyTextBox1.Text)
         If isexist Then
             ' The typed text is escaped before it is joined into the query string.
-            Me.QuerySql = Localization.ResourceStrings.agff(72004) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Me.MyTextBox1.Text) & Localization.ResourceStrings.agff(7972)
+            Me.QuerySql = Localization.ResourceStrings.agff(72004) & Replace(Me.MyTextBox1.Text, "'", "''") & Localization.ResourceStrings.agff(7972)
             Me.BackgroundWorker2.WorkerReportsProgress = True
             Me.BackgroundWorker2.WorkerSupportsCancellation = True
             canrun2 = Not Me.BackgroundWorker2.IsBusy
@@ -174,7 +174,7 @@ Friend Class GridForm
         End If
         ispending = App.Data2.DataAccess12.HasPendingRecord(Me.MyTextBox1.Text)
         If ispending Then
-            Me.QuerySql = Localization.ResourceStrings.agff(72030) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Me.MyTextBox1.Text) & Localization.ResourceStrings.agff(7972)
+            Me.QuerySql = Localization.ResourceStrings.agff(72030) & Replace(Me.MyTextBox1.Text, "'", "''") & Localization.ResourceStrings.agff(7972)
             Me.BackgroundWorker2.WorkerReportsProgress = True
             Me.BackgroundWorker2.WorkerSupportsCancellation = True
             canrun3 = Not Me.BackgroundWorker2.IsBusy
@@ -182,7 +182,7 @@ Friend Class GridForm
                 Me.BackgroundWorker2.RunWorkerAsync()
             End If
         Else
-            Me.QuerySql = Localization.ResourceStrings.agff(72004) & MySql.Data.MySqlClient.MySqlHelper.EscapeString(Me.MyTextBox1.Text) & Localization.ResourceStrings.agff(7972)
+            Me.QuerySql = Localization.ResourceStrings.agff(72004) & Replace(Me.MyTextBox1.Text, "'", "''") & Localization.ResourceStrings.agff(7972)
             Me.BackgroundWorker2.WorkerReportsProgress = True
             Me.BackgroundWorker2.WorkerSupportsCancellation = True
             canrun4 = Not Me.BackgroundWorker2.IsBusy
@@ -197,7 +197,7 @@ Friend Class GridForm
      Handles BackgroundWorker2.DoWork
 
         Invoke(New EventHandler(AddressOf Me.FinishWork), _
-               New Object() {App.Data2.DataAccess12.QueryTable(Me.QuerySql)})
+               New Object() {App.Data2.DataAccess12.QueryTable(Me.QuerySql), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, _

@@ -15,7 +15,7 @@ Partial Friend Class MainForm
     Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Lets the form see keystrokes before the focused control does.
         Me.KeyPreview = True
-        MyLineTextBox4.Text = Format(DateTimePicker1.Value, "")
+        MyLineTextBox4.Text = Format(DateTimePicker1.Value, Localization.ResourceStrings.GetString(50408))
         MyLineTextBox3.Text = GetHelperValue()
         ConfigureGridColumns()
         ' These fields hold the header height and the row template height in pixels, whatever

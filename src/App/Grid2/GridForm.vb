@@ -36,7 +36,7 @@ Partial Friend Class GridForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Invoke is synchronous, so the grid is bound on the UI thread before RunWorkerCompleted
         ' calls LD.
-        Me.Invoke(New EventHandler(AddressOf DataBind), New Object() {ReportQueries.FetchPeriodTable(DateTimePicker1, DateTimePicker2)}) '执行查询中
+        Me.Invoke(New EventHandler(AddressOf DataBind), New Object() {ReportQueries.FetchPeriodTable(DateTimePicker1, DateTimePicker2), EventArgs.Empty}) '执行查询中
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -93,7 +93,7 @@ Partial Friend Class GridForm
     ''' <remarks></remarks>
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
 
-        Me.Invoke(New EventHandler(AddressOf DataBind), New Object() {ReportQueries.FetchFilteredTable(Me.DateTimePicker1, Me.DateTimePicker2, SearchTxt)}) '执行查询中
+        Me.Invoke(New EventHandler(AddressOf DataBind), New Object() {ReportQueries.FetchFilteredTable(Me.DateTimePicker1, Me.DateTimePicker2, SearchTxt), EventArgs.Empty}) '执行查询中
 
     End Sub
 
