@@ -152,7 +152,7 @@ Namespace Sales
         End Function
 
         Friend Shared Function GetBsForm(ByVal target As Object) As Object
-            Return target.BSForm
+            Return DirectCast(target, d.AppContext.HostForm).BSForm
         End Function
 
         Friend Shared Function GetDataGridView1(ByVal target As Object) As Object
