@@ -4,6 +4,8 @@ Imports Mono.Data.Sqlite
 ' App.Forms.DataEntryForm (VIP管理). The member queries are hidden, so the list stays empty and the
 ' jobs that look a card up run to that query and stop with its error or the form's own Catch.
 Public Class MembersTests
+    Inherits StockScreens
+
     Private Shared Function OpenScreen() As App.Forms.DataEntryForm
         SignIn()
         Dim screen As New App.Forms.DataEntryForm()

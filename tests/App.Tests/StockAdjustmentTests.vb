@@ -4,8 +4,8 @@ Imports Mono.Data.Sqlite
 
 ' The screens of issues 13-15, made as the main window makes them, behind the login: the operator in
 ' Settings2.Slot09 and the local database in Slot12.
-Friend Module StockScreens
-    Friend Sub SignIn()
+Public MustInherit Class StockScreens
+    Protected Shared Sub SignIn()
         Settings2.Slot09 = New bi.AppSettings With {.gwf = "店员甲", .gwi = "店员"}
         Dim path As String = IO.Path.GetTempFileName()
         Using connection As New SqliteConnection("Data Source=" & path)
@@ -20,7 +20,7 @@ Friend Module StockScreens
     ' Runs a job on the form's thread and answers each window it opens modally: OK to a message or
     ' question, reply (else close) to any other. Gives the windows' types in order; errors the
     ' thread reported (a failed Load) go to errors.
-    Friend Function Run(ByVal job As Action, Optional ByVal reply As Action(Of Form) = Nothing, Optional ByVal errors As List(Of Exception) = Nothing) As List(Of Type)
+    Protected Shared Function Run(ByVal job As Action, Optional ByVal reply As Action(Of Form) = Nothing, Optional ByVal errors As List(Of Exception) = Nothing) As List(Of Type)
         Dim shown As New List(Of Type)
         Dim seen As New List(Of Form)
         Dim timer As New Timer With {.Interval = 50}
@@ -53,7 +53,7 @@ Friend Module StockScreens
     End Function
 
     ' Lets the background loads and what they post to the form's thread finish.
-    Friend Sub Pump()
+    Protected Shared Sub Pump()
         Dim until As Date = Now.AddMilliseconds(400)
         Do While Now < until
             Application.DoEvents()
@@ -61,22 +61,24 @@ Friend Module StockScreens
         Loop
     End Sub
 
-    Friend Sub Press(ByVal target As Control, ByVal key As Char)
+    Protected Shared Sub Press(ByVal target As Control, ByVal key As Char)
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {New KeyPressEventArgs(key)})
     End Sub
 
-    Friend Sub Click(ByVal target As Control)
+    Protected Shared Sub Click(ByVal target As Control)
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
-    Friend Function Field(ByVal target As Object, ByVal name As String) As Object
+    Protected Shared Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
-End Module
+End Class
 
 ' App.Forms3.MainForm (库存调整) and its document picker GridForms.ReportGridForm. The header, line and
 ' stock queries are hidden, so those jobs run to their query and stop with its error.
 Public Class StockAdjustmentTests
+    Inherits StockScreens
+
     Private Shared Function OpenScreen(ByVal errors As List(Of Exception)) As App.Forms3.MainForm
         SignIn()
         Dim screen As New App.Forms3.MainForm()

@@ -3,6 +3,8 @@ Imports AppCore
 ' App.Browser.MainForm (库存查询). Its category and goods queries are hidden: the category tree's
 ' table comes back unnamed, which stops Load, and a search binds no rows.
 Public Class StockQueryTests
+    Inherits StockScreens
+
     Private Shared Function OpenScreen(ByVal errors As List(Of Exception)) As App.Browser.MainForm
         SignIn()
         Dim screen As New App.Browser.MainForm()
