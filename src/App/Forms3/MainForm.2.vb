@@ -24,14 +24,14 @@ Partial Friend Class MainForm
         If confirmed Then
             Dim record As New db.FileRecord()
             record = DirectCast(ToDisplayValue(GetTextBoxText(ReadMyLineTextBox3(Me))), db.FileRecord)
-            ' An empty nxe is treated as no stored document, and nothing is deleted.
+            ' An empty Code is treated as no stored document, and nothing is deleted.
             Dim isEmpty As Boolean = record.Code = ""
             If isEmpty Then
                 Dim emptyMessage As New TitleDragForm(agff(50556), agff(4188))
                 ShowDialogForm(emptyMessage)
                 Exit Sub
             End If
-            ' A header whose nxh equals agff(50956) cannot be deleted. Saving sets nxh to
+            ' A header whose Text1 equals agff(50956) cannot be deleted. Saving sets Text1 to
             ' agff(41220).
             Dim isLocked As Boolean = record.Text1 = agff(50956)
             If isLocked Then
@@ -184,7 +184,7 @@ Partial Friend Class MainForm
         End If
         Dim selector As New ReportGridForm()
         ShowDialogForm(selector)
-        ' Slot22 is read after the selector closes. An empty nxe means nothing was chosen and the
+        ' Slot22 is read after the selector closes. An empty Code means nothing was chosen and the
         ' screen is left as it was.
         Dim hasSelection As Boolean = DirectCast(Settings2.Slot22, db.FileRecord).Code <> ""
         If hasSelection Then
