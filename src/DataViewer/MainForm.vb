@@ -27,7 +27,7 @@ Friend Class MainForm
             BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
-    Private Sub Initial_DataGrid1(ByVal DT_DataGrid1 As Data.DataTable, ByVal e As System.EventArgs)
+    Private Sub Initial_DataGrid1(ByVal DT_DataGrid1 As System.Data.DataTable, ByVal e As System.EventArgs)
         DataGridView1.DataSource = DT_DataGrid1
         ' Assumes the query returns at least two columns. With fewer, this throws.
         DataGridView1.Columns(0).Width = 100
@@ -36,7 +36,7 @@ Friend Class MainForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' FillFilteredTable is evaluated on the worker thread. Only the binding in
         ' Initial_DataGrid1 is marshalled to the UI thread through Invoke.
-        Me.Invoke(New EventHandler(AddressOf Initial_DataGrid1), New Object() {DataAccess10.QueryHelper.FillFilteredTable(DateTimePicker1, DateTimePicker2, Temp_CustomParamiter1)})
+        Me.Invoke(New EventHandler(AddressOf Initial_DataGrid1), New Object() {DataAccess10.QueryHelper.FillFilteredTable(DateTimePicker1, DateTimePicker2, Temp_CustomParamiter1), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -48,7 +48,6 @@ Friend Class MainForm
         Dim HeaderHeight As Integer
         Dim RowHeight As Integer
         Dim RowNum As Integer
-        Dim i As Integer
         HeaderHeight = DataGridView1.ColumnHeadersHeight
         RowHeight = DataGridView1.RowTemplate.Height
         ' The member names come from ResourceStrings. From here on, the last grid row is treated
@@ -145,11 +144,11 @@ Friend Class MainForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Initial_DataGrid2(ByVal DT_DataGrid2 As Data.DataTable, ByVal e As System.EventArgs)
+    Private Sub Initial_DataGrid2(ByVal DT_DataGrid2 As System.Data.DataTable, ByVal e As System.EventArgs)
         DataGridView2.DataSource = DT_DataGrid2
     End Sub
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Me.Invoke(New EventHandler(AddressOf Initial_DataGrid2), New Object() {Ordering.Data.OrderQueries.LoadDailySales(Temp_CustomParamiter2)})
+        Me.Invoke(New EventHandler(AddressOf Initial_DataGrid2), New Object() {Ordering.Data.OrderQueries.LoadDailySales(Temp_CustomParamiter2), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
@@ -159,7 +158,6 @@ Friend Class MainForm
         Dim HeaderHeight As Integer
         Dim RowHeight As Integer
         Dim RowNum As Integer
-        Dim i As Integer
         HeaderHeight = DataGridView2.ColumnHeadersHeight
         RowHeight = DataGridView2.RowTemplate.Height
         CallByName(CallByName(DataGridView2.DataSource, ResourceStrings.GetString(25320), CallType.Get), ResourceStrings.GetString(8066), CallType.Method, "")

@@ -41,7 +41,7 @@ Partial Friend Class DataBrowserForm
         ' The query runs on the worker thread, but the grid is bound through Invoke on the UI
         ' thread. Invoke waits until binding finishes, so the grid already holds the new table
         ' when RunWorkerCompleted fires.
-        Me.Invoke(New EventHandler(AddressOf Fill_Datagridview_Completed), New Object() {App.Data7.ReportRepository.QueryByDateRangeFiltered(DateTimePicker1, DateTimePicker2, PInterface1)})
+        Me.Invoke(New EventHandler(AddressOf Fill_Datagridview_Completed), New Object() {App.Data7.ReportRepository.QueryByDateRangeFiltered(DateTimePicker1, DateTimePicker2, PInterface1), EventArgs.Empty})
     End Sub
 
     ''' <summary>
@@ -110,7 +110,7 @@ Partial Friend Class DataBrowserForm
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub Write_Happen2(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Me.Invoke(New EventHandler(AddressOf Fill_Datagridview_Completed1), New Object() {DataAccess11.OleDbRecordGateway.LoadTableByCriteria(SelectedKey)})
+        Me.Invoke(New EventHandler(AddressOf Fill_Datagridview_Completed1), New Object() {DataAccess11.OleDbRecordGateway.LoadTableByCriteria(SelectedKey), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted

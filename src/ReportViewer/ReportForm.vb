@@ -17,10 +17,9 @@ Class ReportForm
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Invoke runs the grid binding on the UI thread, while LoadAllRecords itself runs on the
-        ' worker thread. For an EventHandler with one argument, Invoke passes the table as the
-        ' first parameter.
-        Invoke(New EventHandler(AddressOf 进货单加载中央), New Object() {Reporting.DataAccess12.LoadAllRecords()})
-        数据对象集 = hc.ReportQueries.LoadFirstRecord()
+        ' worker thread. The table goes in as the handler's first parameter.
+        Invoke(New EventHandler(AddressOf 进货单加载中央), New Object() {Reporting.DataAccess12.LoadAllRecords(), EventArgs.Empty})
+        数据对象集 = ReportData2.ReportQueries.LoadFirstRecord()
     End Sub
 
     ''' <summary>
@@ -165,7 +164,7 @@ Class ReportForm
         For i As Integer = 0 To Me.DataGridView1.RowCount - 2
             Dim 行 As New Clock.TimestampCache
             行 = 读取行数据(i)
-            合计 += 行.Quantity
+            合计 += 行.Amount
         Next
         Return 合计
     End Function
@@ -186,12 +185,12 @@ Class ReportForm
     ''' </summary>
     Private Function 读取行数据(ByVal 行号 As Integer) As Clock.TimestampCache
         Dim 行 As Clock.TimestampCache = New Clock.TimestampCache
-        行.ItemName = CStr(Me.DataGridView1.Rows(行号).Cells(0).Value)
-        行.EntryDate = CDate(Me.DataGridView1.Rows(行号).Cells(1).Value)
-        行.ItemSpec = CStr(Me.DataGridView1.Rows(行号).Cells(2).Value)
-        行.Quantity = CDbl(Me.DataGridView1.Rows(行号).Cells(3).Value)
+        行.FirstText = CStr(Me.DataGridView1.Rows(行号).Cells(0).Value)
+        行.CurrentDate = CDate(Me.DataGridView1.Rows(行号).Cells(1).Value)
+        行.SecondText = CStr(Me.DataGridView1.Rows(行号).Cells(2).Value)
+        行.Amount = CDbl(Me.DataGridView1.Rows(行号).Cells(3).Value)
         行.Weight = CDbl(Me.DataGridView1.Rows(行号).Cells(4).Value)
-        行.Remark = CStr(Me.DataGridView1.Rows(行号).Cells(5).Value)
+        行.Label = CStr(Me.DataGridView1.Rows(行号).Cells(5).Value)
         Return 行
     End Function
 
@@ -204,6 +203,10 @@ Class ReportForm
 
     Private Sub DataGridView1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SizeChanged
         设置列宽()
+    End Sub
+
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        加载标志 = App.Data3.OleDbHelper.ReadStringColumn(数据集对象)
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
@@ -252,8 +255,8 @@ Class ReportForm
     ''' data.
     ''' </summary>
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        Invoke(New EventHandler(AddressOf 进货单加载中央), New Object() {Reporting.DataAccess12.LoadAllRecords()})
-        数据对象集 = hc.ReportQueries.LoadFirstRecord()
+        Invoke(New EventHandler(AddressOf 进货单加载中央), New Object() {Reporting.DataAccess12.LoadAllRecords(), EventArgs.Empty})
+        数据对象集 = ReportData2.ReportQueries.LoadFirstRecord()
     End Sub
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
@@ -266,18 +269,18 @@ Class ReportForm
         Dim 确认窗 As App.Dialogs2.ConfirmDialog = New App.Dialogs2.ConfirmDialog(ho.ResourceStrings.GetString(80440) & (数据对象集.Balance + 计算重量合计() + Val(Me.MyTextBox3.Text) - Val(Me.MyTextBox4.Text)).ToString() & ho.ResourceStrings.GetString(80412), ho.ResourceStrings.GetString(12512))
         If 确认窗.ShowDialog() = DialogResult.OK Then
             Dim 记录 As Timekeeping.SessionRecord = New Timekeeping.SessionRecord
-            记录.Label = hc.ReportQueries.BuildDateKey()
-            记录.RecordDate = CDate(Format(Now, ho.ResourceStrings.GetString(4084)))
+            记录.Label = ReportData2.ReportQueries.BuildDateKey()
+            记录.Timestamp = CDate(Format(Now, ho.ResourceStrings.GetString(4084)))
             记录.Note = MyComboBox1.Text
-            记录.TotalWeight = 计算重量合计()
+            记录.Amount = 计算重量合计()
             记录.Offset = Val(Me.MyTextBox3.Text)
             记录.Scale = Val(Me.MyTextBox4.Text)
-            记录.PreviousBalance = Val(Me.MyTextBox1.Text)
+            记录.Total = Val(Me.MyTextBox1.Text)
             记录.Balance = 数据对象集.Balance + 计算重量合计() + Val(Me.MyTextBox3.Text) - Val(Me.MyTextBox4.Text)
-            记录.OperatorName = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
+            记录.Remark = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
             ' SaveItem runs only after InsertRecord reports success; on failure nothing else is
             ' written and the inputs are kept.
-            If hc.ReportQueries.InsertRecord(记录) Then
+            If ReportData2.ReportQueries.InsertRecord(记录) Then
                 Reporting.DataAccess12.SaveItem(记录)
                 ' Clearing these fires TextChanged, which recomputes Label8 before the reload
                 ' replaces the balance.

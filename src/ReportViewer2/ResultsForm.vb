@@ -34,7 +34,7 @@ Partial Friend Class ResultsForm
 
         ' DoWork runs off the UI thread, so the query result is handed to BindTable through
         ' Invoke.
-        Invoke(New EventHandler(AddressOf BindTable), New Object() {ReportQueries.GetTableByDateRange(DateTimePicker1, DateTimePicker2)})
+        Invoke(New EventHandler(AddressOf BindTable), New Object() {ReportQueries.GetTableByDateRange(DateTimePicker1, DateTimePicker2), EventArgs.Empty})
 
     End Sub
 

@@ -26,7 +26,7 @@ Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Invoke(New EventHandler(AddressOf showdata), New Object() {ReportData.ReportDataLoader.LoadTableByDateRange(Me.DateTimePicker1, Me.DateTimePicker2)})
+        Invoke(New EventHandler(AddressOf showdata), New Object() {ReportData.ReportDataLoader.LoadTableByDateRange(Me.DateTimePicker1, Me.DateTimePicker2), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -88,7 +88,7 @@ Class ReportForm
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         If al.AccessChecker.edk("定制配货查询", CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi) Then
-            If aa.DataExporter.ExportGridToFile(DataGridView1, "定制配货") Then
+            If DataExport.DataExporter.ExportGridToFile(DataGridView1, "定制配货") Then
                 Dim msg As New Dialogs.TitleDragForm("导出成功", "提示")
                 msg.ShowDialog()
             End If
@@ -140,7 +140,7 @@ Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker2_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-        Invoke(New EventHandler(AddressOf showdata), New Object() {ReportData.ReportDataLoader.LoadFilteredTable(Me.DateTimePicker1, Me.DateTimePicker2, MN5)})
+        Invoke(New EventHandler(AddressOf showdata), New Object() {ReportData.ReportDataLoader.LoadFilteredTable(Me.DateTimePicker1, Me.DateTimePicker2, MyTextBox1.ReadText()), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
