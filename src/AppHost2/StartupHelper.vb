@@ -50,6 +50,10 @@ Namespace AppHost2
         End Sub
         Sub adfn(ByVal instance As Object)
         End Sub
+        Sub ybc(ByVal instance As Object)
+        End Sub
+        Sub sfi(ByVal instance As Object)
+        End Sub
         Sub idq(ByVal instance As Object)
         End Sub
         Sub ofb(ByVal instance As Object)

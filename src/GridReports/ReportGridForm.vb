@@ -189,6 +189,23 @@ Partial Class ReportGridForm
     AdjustDetailGrid()
   End Sub
 
+  Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+    UseCodeList = Global.Data.Access.DatabaseHelper.ReadColumnsInto(CodeList, ReportType)
+    Totals = Global.Data.Access.DatabaseHelper.FetchRecordById()
+  End Sub
+
+  Private Sub PrepareGrids()
+    DataGridView1.Rows.Add()
+    DataGridView1.Rows(0).Height = DataGridView1.Height - ListHeaderHeight - 2
+    ResizeSummaryColumns()
+  End Sub
+
+  Private Sub AddSummaryRow(ByVal record As AppState, ByVal code As String)
+    Dim filler As Integer = DataGridView1.RowCount - 1
+    DataGridView1.Rows.Insert(filler, code, record.oaa, record.nzs, record.nzz, record.oab, record.oac)
+    DataGridView1.Rows(filler + 1).Height = Math.Max(10, DataGridView1.Height - ListHeaderHeight - (filler + 1) * ListRowHeight - 2)
+  End Sub
+
   Private Sub RefreshGrid(ByVal dt As DataTable, ByVal e As EventArgs)
     DataGridView4.DataSource = dt
   End Sub
@@ -297,7 +314,7 @@ Partial Class ReportGridForm
   End Sub
 
   Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-    Me.Invoke(New EventHandler(AddressOf RefreshGrid), New Object() {Global.Data.Access.DatabaseHelper.LoadFilteredTable(ResourceStrings.agff(64278) & ReportType & ResourceStrings.agff(44648) & SelectedCode & ResourceStrings.agff(7972))})
+    Me.Invoke(New EventHandler(AddressOf RefreshGrid), New Object() {DataAccess2.DataAccessHelper.LoadTable(ResourceStrings.agff(64278) & ReportType & ResourceStrings.agff(44648) & SelectedCode & ResourceStrings.agff(7972)), EventArgs.Empty})
   End Sub
 
   Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted

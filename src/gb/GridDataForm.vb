@@ -92,13 +92,13 @@ Partial Class GridDataForm
     End Sub
 
     Private Sub DataWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles DataWorker.DoWork
-        ' DoWork runs off the UI thread, so binding goes through Invoke. For an EventHandler,
-        ' Control.Invoke passes the single argument as the sender, which here is the DataTable.
-        Me.Invoke(New EventHandler(AddressOf ShowSummaryTable), New Object() {DataAccess10.QueryHelper.FillRangeTableChecked(Me.DateTimePicker1, Me.DateTimePicker2)})
+        ' DoWork runs off the UI thread, so binding goes through Invoke, with the DataTable as the
+        ' sender.
+        Me.Invoke(New EventHandler(AddressOf ShowSummaryTable), New Object() {DataAccess10.QueryHelper.FillRangeTableChecked(Me.DateTimePicker1, Me.DateTimePicker2), EventArgs.Empty})
         ' The records are filled here and read later in RunWorkerCompleted on the UI thread.
         sessionRecord = DataAccess10.QueryHelper.ReadRecord(Me.DateTimePicker1, Me.DateTimePicker2)
 
-        Me.Invoke(New EventHandler(AddressOf ShowDetailTable), New Object() {Ordering.Data.OrderQueries.LoadFilteredSales(Me.DateTimePicker1, Me.DateTimePicker2, "")})
+        Me.Invoke(New EventHandler(AddressOf ShowDetailTable), New Object() {Ordering.Data.OrderQueries.LoadFilteredSales(Me.DateTimePicker1, Me.DateTimePicker2, ""), EventArgs.Empty})
         orderRecord = Ordering.Data.OrderQueries.ReadOrder(Me.DateTimePicker1, Me.DateTimePicker2, "")
     End Sub
 
@@ -114,9 +114,9 @@ Partial Class GridDataForm
         End Try
 
         Try
-            Me.DataGridView3.Columns(16).HeaderText = orderRecord.Total.ToString
-            Me.DataGridView3.Columns(15).HeaderText = orderRecord.Average.ToString
-            Me.DataGridView3.Columns(11).HeaderText = orderRecord.Count.ToString
+            Me.DataGridView3.Columns(16).HeaderText = orderRecord.Threshold.ToString
+            Me.DataGridView3.Columns(15).HeaderText = orderRecord.Limit.ToString
+            Me.DataGridView3.Columns(11).HeaderText = orderRecord.Offset.ToString
         Catch ex As Exception
 
         End Try
@@ -134,9 +134,8 @@ Partial Class GridDataForm
 
         columnHearderHeight = Me.DataGridView1.ColumnHeadersHeight
         rowHeight = Me.DataGridView1.RowTemplate.Height
-        ' Every call adds one more column to the bound table, so the data source must be a
-        ' DataTable and the grid shows one extra blank column on the right.
-        Me.DataGridView1.DataSource.Columns.Add("")
+        ' Appends the blank filler row to the bound table, so the data source must be a DataTable.
+        Me.DataGridView1.DataSource.Rows.Add("")
         lastRow = Me.DataGridView1.RowCount - 1
 
         Try
@@ -185,7 +184,7 @@ Partial Class GridDataForm
 
         columnHearderHeight = Me.DataGridView4.ColumnHeadersHeight
         rowHeight = Me.DataGridView4.RowTemplate.Height
-        Me.DataGridView4.DataSource.Columns.Add("")
+        Me.DataGridView4.DataSource.Rows.Add("")
         lastRow = Me.DataGridView4.RowCount - 1
 
         Try
@@ -361,17 +360,15 @@ Partial Class GridDataForm
     Private Sub ReportWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles ReportWorker.DoWork
         ' The filter is the selected key wrapped between two resource strings. The same filter is
         ' used for the grid and the record.
-        Me.Invoke(New EventHandler(AddressOf ShowDetailTable), New Object() {Ordering.Data.OrderQueries.LoadFilteredSales(Me.DateTimePicker1, Me.DateTimePicker2, ho.ResourceStrings.GetString(64308) & selectedKey & ho.ResourceStrings.GetString(64324))})
+        Me.Invoke(New EventHandler(AddressOf ShowDetailTable), New Object() {Ordering.Data.OrderQueries.LoadFilteredSales(Me.DateTimePicker1, Me.DateTimePicker2, ho.ResourceStrings.GetString(64308) & selectedKey & ho.ResourceStrings.GetString(64324)), EventArgs.Empty})
         orderRecord = Ordering.Data.OrderQueries.ReadOrder(Me.DateTimePicker1, Me.DateTimePicker2, ho.ResourceStrings.GetString(64308) & selectedKey & ho.ResourceStrings.GetString(64324))
     End Sub
 
     Private Sub ReportWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ReportWorker.RunWorkerCompleted
         Try
-            ' These column indexes differ from the full load's 16, 15 and 11, so keyed and unkeyed
-            ' figures land in different footer columns.
-            Me.DataGridView3.Columns(13).HeaderText = orderRecord.Total.ToString
-            Me.DataGridView3.Columns(12).HeaderText = orderRecord.Average.ToString
-            Me.DataGridView3.Columns(10).HeaderText = orderRecord.Count.ToString
+            Me.DataGridView3.Columns(16).HeaderText = orderRecord.Threshold.ToString
+            Me.DataGridView3.Columns(15).HeaderText = orderRecord.Limit.ToString
+            Me.DataGridView3.Columns(11).HeaderText = orderRecord.Offset.ToString
         Catch ex As Exception
 
         End Try
@@ -387,7 +384,7 @@ Partial Class GridDataForm
         If allowed Then
             ' The done dialog appears only when the exporter reports success. This button exports
             ' the summary grid, while the other export button exports the detail grid.
-            exported = aa.DataExporter.ExportGridToFile(Me.DataGridView1, ho.ResourceStrings.GetString(64340))
+            exported = DataExport.DataExporter.ExportGridToFile(Me.DataGridView1, ho.ResourceStrings.GetString(64340))
             If exported Then
                 Dim doneDialog As New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(25346), ho.ResourceStrings.GetString(4188))
                 doneDialog.ShowDialog()
@@ -403,7 +400,7 @@ Partial Class GridDataForm
         Dim exported As Boolean
         allowed = al.AccessChecker.HasPermission(ho.ResourceStrings.GetString(4448), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
-            exported = aa.DataExporter.ExportGridToFile(Me.DataGridView4, ho.ResourceStrings.GetString(64360))
+            exported = DataExport.DataExporter.ExportGridToFile(Me.DataGridView4, ho.ResourceStrings.GetString(64360))
             If exported Then
                 Dim doneDialog As New Dialogs.TitleDragForm(ho.ResourceStrings.GetString(25346), ho.ResourceStrings.GetString(4188))
                 doneDialog.ShowDialog()

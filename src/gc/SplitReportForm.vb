@@ -148,11 +148,11 @@ Partial Class SplitReportForm
     Private Sub e_InitConn(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' DoWork runs off the UI thread, so grid updates go through Invoke. The grid must be bound
         ' before FitUpperGridRows runs in the completed handler.
-        Me.Invoke(New EventHandler(AddressOf SetText), New Object() {ReportQueries.FetchPeriodTableByRange(DateTimePicker1, DateTimePicker2)})
+        Me.Invoke(New EventHandler(AddressOf SetText), New Object() {ReportQueries.FetchPeriodTableByRange(DateTimePicker1, DateTimePicker2), EventArgs.Empty})
         ' csdata and dpxx are written here and read in RunWorkerCompleted, which runs after DoWork
         ' has finished.
         csdata = ReportQueries.ReadRecord(DateTimePicker1, DateTimePicker2)
-        Me.Invoke(New EventHandler(AddressOf SetText2), New Object() {ReportDataLoader.LoadTableByDateRangeAndFilter(DateTimePicker1, DateTimePicker2, "")})
+        Me.Invoke(New EventHandler(AddressOf SetText2), New Object() {ReportDataLoader.LoadTableByDateRangeAndFilter(DateTimePicker1, DateTimePicker2, ""), EventArgs.Empty})
         dpxx = ReportDataLoader.ReadRecord(DateTimePicker1, DateTimePicker2, "")
     End Sub
 
@@ -160,9 +160,9 @@ Partial Class SplitReportForm
         Try
             ' The totals are shown as header text of the otherwise empty totals grid. Only columns
             ' 4 to 6 carry values.
-            DataGridView2.Columns(6).HeaderText = csdata.adat.ToString()
-            DataGridView2.Columns(5).HeaderText = csdata.adas.ToString()
-            DataGridView2.Columns(4).HeaderText = csdata.adar.ToString()
+            DataGridView2.Columns(6).HeaderText = csdata.金额.ToString()
+            DataGridView2.Columns(5).HeaderText = csdata.配货数量.ToString()
+            DataGridView2.Columns(4).HeaderText = csdata.数量.ToString()
         Catch ex As Exception
 
         End Try
@@ -183,7 +183,7 @@ Partial Class SplitReportForm
     Private Sub e_InitConnSQL2(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' The detail load is filtered by dpmc, which the double-click handler sets before starting
         ' this worker.
-        Me.Invoke(New EventHandler(AddressOf SetText2), New Object() {ReportDataLoader.LoadTableByDateRangeAndFilter(DateTimePicker1, DateTimePicker2, ResourceStrings.agff(64308) & dpmc & ResourceStrings.agff(64324))})
+        Me.Invoke(New EventHandler(AddressOf SetText2), New Object() {ReportDataLoader.LoadTableByDateRangeAndFilter(DateTimePicker1, DateTimePicker2, ResourceStrings.agff(64308) & dpmc & ResourceStrings.agff(64324)), EventArgs.Empty})
         dpxx = ReportDataLoader.ReadRecord(DateTimePicker1, DateTimePicker2, ResourceStrings.agff(64308) & dpmc & ResourceStrings.agff(64324))
     End Sub
 
