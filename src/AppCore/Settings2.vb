@@ -551,7 +551,7 @@ Namespace AppCore
 
             End Try
             ' Forces a full garbage collection on every call, whatever the result.
-            GC.Collect()
+            System.GC.Collect()
             Return result
         End Function
         ''' <summary>
@@ -1278,7 +1278,7 @@ Namespace AppCore
             GetFileLength = CType(info, FileInfo).Length
         End Function
         Friend Sub CollectGarbage()
-            GC.Collect()
+            System.GC.Collect()
         End Sub
         ''' <summary>
         ''' separators must be a Char array. Adjacent separators produce empty parts.

@@ -203,7 +203,7 @@ Partial Class UpdateForm
         Catch ex As ApplicationException
             result = False
         End Try
-        GC.Collect()
+        System.GC.Collect()
         Return result
     End Function
 
