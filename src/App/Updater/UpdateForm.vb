@@ -18,7 +18,6 @@ Partial Class UpdateForm
     Dim trimageData(100) As DataChunk
     Dim trimgcount As Long = 0
     Dim trup As PackageInfo
-    Private trdata As New UPDataStructure.ImportData()
     Private trshuju As StartupState
 
     Friend Structure PackageInfo
