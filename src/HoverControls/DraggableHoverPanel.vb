@@ -115,7 +115,7 @@ Partial Friend Class DraggableHoverPanel
         End Set
     End Property
 
-    Private Sub 控件_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 控件_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint, True)
     End Sub
 

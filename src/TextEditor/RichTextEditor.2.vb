@@ -6,7 +6,7 @@ Namespace TextEditor
         Private _maxFontSize As Single
         Private _filePath As Object
 
-        Private Sub SaveDocument(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub SaveDocument(ByVal sender As Object, ByVal e As EventArgs) Handles FontSizeComboBox.SelectedIndexChanged
             Dim ok As Boolean = ApplyFontSize(_autoSizeEnabled)
             If ok Then
                 UpdateSelectionState()
@@ -16,13 +16,13 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub RefreshFontList(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshFontList(ByVal sender As Object, ByVal e As EventArgs) Handles FontSizeComboBox.DropDownClosed
             Dim ok As Boolean = ApplyFontSize(_autoFitEnabled)
             ' The caret is moved to the end of the size text after applying.
             SetComboSelectionStart(GetFontSizeComboBox(Me), GetStringLength(GetControlHostText(GetFontSizeComboBox(Me))))
         End Sub
 
-        Private Sub UpdateFontComboBox2(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub UpdateFontComboBox2(ByVal sender As Object, ByVal e As EventArgs) Handles FontSizeComboBox.TextChanged
             ' Setting the combo text below can raise this handler again, and the flag stops that
             ' from recursing.
             Dim canUpdate As Boolean = Not _fontUpdating
@@ -43,7 +43,7 @@ Namespace TextEditor
             _fontUpdating = False
         End Sub
 
-        Private Sub HandleClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        Private Sub HandleClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles FontSizeComboBox.Validating
             Dim ok As Boolean = ApplyFontSize(_autoSizeEnabled)
             ' An invalid size cancels the event, so the size box keeps the invalid value until it
             ' is corrected.
@@ -52,7 +52,7 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub ApplyBoldStyle(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ApplyBoldStyle(ByVal sender As Object, ByVal e As EventArgs) Handles BoldMenuItem.Click
             Dim currentFont As Font = PromptForFont()
             Dim hasFont As Boolean = currentFont IsNot Nothing
             If Not hasFont Then
@@ -78,11 +78,11 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub BoldButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub BoldButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles BoldButton.Click
             ApplyBoldStyle(sender, e)
         End Sub
 
-        Private Sub ApplyItalicStyle(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ApplyItalicStyle(ByVal sender As Object, ByVal e As EventArgs) Handles ItalicMenuItem.Click
             Dim currentFont As Font = PromptForFont()
             Dim hasFont As Boolean = currentFont IsNot Nothing
             If Not hasFont Then
@@ -103,11 +103,11 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub ItalicButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ItalicButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItalicButton.Click
             ApplyItalicStyle(sender, e)
         End Sub
 
-        Private Sub ApplyUnderlineStyle(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ApplyUnderlineStyle(ByVal sender As Object, ByVal e As EventArgs) Handles UnderlineMenuItem.Click
             Dim currentFont As Font = PromptForFont()
             Dim hasFont As Boolean = currentFont IsNot Nothing
             If Not hasFont Then
@@ -128,38 +128,38 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub UnderlineButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub UnderlineButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles UnderlineButton.Click
             ApplyUnderlineStyle(sender, e)
         End Sub
 
-        Private Sub AlignLeft(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignLeft(ByVal sender As Object, ByVal e As EventArgs) Handles LeftAlignMenuItem.Click
             SetSelectionAlignment(GetEditorTextBox(Me), System.Windows.Forms.HorizontalAlignment.Left)
             UpdateSelectionState()
         End Sub
 
-        Private Sub AlignLeftClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignLeftClick(ByVal sender As Object, ByVal e As EventArgs) Handles LeftAlignButton.Click
             AlignLeft(sender, e)
         End Sub
 
-        Private Sub AlignCenter(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignCenter(ByVal sender As Object, ByVal e As EventArgs) Handles CenterAlignMenuItem.Click
             SetSelectionAlignment(GetEditorTextBox(Me), System.Windows.Forms.HorizontalAlignment.Center)
             UpdateSelectionState()
         End Sub
 
-        Private Sub AlignCenterClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignCenterClick(ByVal sender As Object, ByVal e As EventArgs) Handles CenterAlignButton.Click
             AlignCenter(sender, e)
         End Sub
 
-        Private Sub AlignRight(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignRight(ByVal sender As Object, ByVal e As EventArgs) Handles RightAlignMenuItem.Click
             SetSelectionAlignment(GetEditorTextBox(Me), System.Windows.Forms.HorizontalAlignment.Right)
             UpdateSelectionState()
         End Sub
 
-        Private Sub AlignRightClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub AlignRightClick(ByVal sender As Object, ByVal e As EventArgs) Handles RightAlignButton.Click
             AlignRight(sender, e)
         End Sub
 
-        Private Sub ToggleWordWrap(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ToggleWordWrap(ByVal sender As Object, ByVal e As EventArgs) Handles BulletsMenuItem.Click
             ' This toggles bullets on the selection. The button then reads the state back instead
             ' of assuming the toggle took effect.
             SetSelectionBullet(GetEditorTextBox(Me), Not GetSelectionBullet(GetEditorTextBox(Me)))
@@ -168,11 +168,11 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub ToggleWordWrapClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ToggleWordWrapClick(ByVal sender As Object, ByVal e As EventArgs) Handles BulletsButton.Click
             ToggleWordWrap(sender, e)
         End Sub
 
-        Private Sub OpenImage(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OpenImage(ByVal sender As Object, ByVal e As EventArgs) Handles ImageMenuItem.Click
             Dim dialog As New OpenFileDialog()
             SetFileDialogDefaultExt(dialog, Localization.ResourceStrings.GetString(58484))
             SetCheckPathExists(dialog, True)
@@ -200,11 +200,11 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub OpenImageClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OpenImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImageButton.Click
             OpenImage(sender, e)
         End Sub
 
-        Private Sub ShowFindDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ShowFindDialog(ByVal sender As Object, ByVal e As EventArgs) Handles FindMenuItem.Click
             Dim position As Integer = -1
             Dim dialog As New Dialogs.FindReplaceDlg(CStr(_searchText), _findOptions)
             Dim result As DialogResult = ShowFormDialog(dialog)
@@ -233,11 +233,11 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub ShowFindDialogClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ShowFindDialogClick(ByVal sender As Object, ByVal e As EventArgs) Handles FindButton.Click
             ShowFindDialog(sender, e)
         End Sub
 
-        Private Sub FindNext(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub FindNext(ByVal sender As Object, ByVal e As EventArgs) Handles FindNextMenuItem.Click
             Dim position As Integer = -1
             Dim isEmpty As Boolean = IsStringEmpty(_searchText)
             If isEmpty Then
@@ -272,7 +272,7 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub FindNextClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub FindNextClick(ByVal sender As Object, ByVal e As EventArgs) Handles FindNextButton.Click
             FindNext(sender, e)
         End Sub
 

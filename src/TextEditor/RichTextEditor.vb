@@ -13,7 +13,7 @@ Namespace TextEditor
         Private _changeHandler As EventHandler
         Private _editSession As ChangeHandler
 
-        Private Sub UpdateLayout(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub UpdateLayout(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
             ' With the tool strip shown, it spans the top and the editor fills the rest. For
             ' example, height 300 and a strip of 25 give an editor at y 25 with height 275.
             ' Otherwise the editor fills the whole control.
@@ -26,18 +26,18 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub ValidateOnFocus(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ValidateOnFocus(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             ' EnablePreventFocusChange keeps focus here when validation fails.
             SetUserControlAutoValidate(Me, AutoValidate.EnablePreventFocusChange)
             RaiseValueChanged(sender, e)
             FocusControl(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub RefreshLayout(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshLayout(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStrip1.Resize
             UpdateLayout(sender, e)
         End Sub
 
-        Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RichTextBox1.KeyDown
             Dim keyInfo As New fm.KeyPressInfo(e)
             ' The handler is copied to a local before the null check, so it cannot become Nothing
             ' between the check and the call.
@@ -118,7 +118,7 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub ApplyTextFormat(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ApplyTextFormat(ByVal sender As Object, ByVal e As EventArgs) Handles RichTextBox1.SelectionChanged
             ' With no selection font, the name, size and style controls keep their previous state.
             ' Alignment and bullets below are still updated.
             Dim hasFont As Boolean = GetSelectionFont(GetEditorTextBox(Me)) IsNot Nothing
@@ -140,7 +140,7 @@ Namespace TextEditor
             SetToolStripButtonChecked(GetBulletsButton(Me), GetSelectionBullet(GetEditorTextBox(Me)))
         End Sub
 
-        Private Sub RaiseValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RaiseValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RichTextBox1.TextChanged
             ' Find is enabled only when there is text. Find next also needs non-empty search text,
             ' and the search item also needs _enableSpellCheck.
             Dim hasText As Boolean = GetTextLength(GetEditorTextBox(Me)) > 0
@@ -158,31 +158,31 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub HandleBoldClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleBoldClick(ByVal sender As Object, ByVal e As EventArgs) Handles CopyMenuItem.Click
             CopySelectedText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub HandleItalicClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleItalicClick(ByVal sender As Object, ByVal e As EventArgs) Handles SelectAllMenuItem.Click
             SelectAllText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub HandleUnderlineClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleUnderlineClick(ByVal sender As Object, ByVal e As EventArgs) Handles CutMenuItem.Click
             CutText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub HandleStrikeoutClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleStrikeoutClick(ByVal sender As Object, ByVal e As EventArgs) Handles PasteMenuItem.Click
             PasteText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub HandleAlignLeftClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleAlignLeftClick(ByVal sender As Object, ByVal e As EventArgs) Handles UndoMenuItem.Click
             UndoText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub HandleAlignRightClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleAlignRightClick(ByVal sender As Object, ByVal e As EventArgs) Handles RedoMenuItem.Click
             RedoText(GetEditorTextBox(Me))
         End Sub
 
-        Private Sub CommitFontDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub CommitFontDialog(ByVal sender As Object, ByVal e As EventArgs) Handles FontMenuItem.Click
             SetFontDialogFont(GetHiddenComponentOne(Me), PromptForFont())
             ' The colour option is offered, and preset, only when _isReadOnly is true.
             SetFontDialogShowColor(GetHiddenComponentOne(Me), _isReadOnly)
@@ -210,11 +210,11 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub HandleFontDialog(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleFontDialog(ByVal sender As Object, ByVal e As EventArgs) Handles FontButton.Click
             CommitFontDialog(sender, e)
         End Sub
 
-        Private Sub PromptFontChoice(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub PromptFontChoice(ByVal sender As Object, ByVal e As EventArgs) Handles ColorButton.Click
             SetColorDialogColor(BuildEditorState(Me), GetForeColor())
             Dim accepted As Boolean = Not (ShowFontDialog(BuildEditorState(Me)) = DialogResult.Cancel)
             If Not accepted Then
@@ -226,7 +226,7 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub PromptColorChoice(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub PromptColorChoice(ByVal sender As Object, ByVal e As EventArgs) Handles BackColorButton.Click
             SetColorDialogColor(BuildEditorState(Me), GetBackColor())
             Dim accepted As Boolean = Not (ShowFontDialog(BuildEditorState(Me)) = DialogResult.Cancel)
             If Not accepted Then
@@ -237,7 +237,7 @@ Namespace TextEditor
             UpdateSelectionState()
         End Sub
 
-        Private Sub PopulateFontFamilies(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub PopulateFontFamilies(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             Dim items As ComboBox.ObjectCollection = CType(GetComboBoxItems(GetFontNameComboBox(Me)), ComboBox.ObjectCollection)
             ClearComboBoxItems(items)
             For Each family As FontFamily In CType(GetFontFamilies(), FontFamily())
@@ -246,7 +246,7 @@ Namespace TextEditor
             items = Nothing
         End Sub
 
-        Private Sub RefreshFontSize(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshFontSize(ByVal sender As Object, ByVal e As EventArgs) Handles FontNameComboBox.SelectedIndexChanged
             ' On success focus moves on to the size box; otherwise it returns to the name box.
             Dim loaded As Boolean = TryLoadFontFamilies(_autoSizeEnabled)
             If loaded Then
@@ -256,13 +256,13 @@ Namespace TextEditor
             End If
         End Sub
 
-        Private Sub SyncTextState(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub SyncTextState(ByVal sender As Object, ByVal e As EventArgs) Handles FontNameComboBox.DropDownClosed
             Dim loaded As Boolean = TryLoadFontFamilies(_autoFitEnabled)
             ' This places the caret at the end of the font name text.
             SetComboSelectionStart(GetFontNameComboBox(Me), GetStringLength(GetControlHostText(GetFontNameComboBox(Me))))
         End Sub
 
-        Private Sub UpdateFontComboBox(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub UpdateFontComboBox(ByVal sender As Object, ByVal e As EventArgs) Handles FontNameComboBox.TextUpdate
             Dim combo As ToolStripComboBox = CType(GetFontNameComboBox(Me), ToolStripComboBox)
             Dim comboText As String = CStr(GetControlHostText(combo))
             ' The text and selection are captured before loading and restored after it, so the
@@ -275,7 +275,7 @@ Namespace TextEditor
             combo = Nothing
         End Sub
 
-        Private Sub ValidateFontSelection(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        Private Sub ValidateFontSelection(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles FontNameComboBox.Validating
             Dim loaded As Boolean = TryLoadFontFamilies(_autoSizeEnabled)
             ' A failed load cancels validation, so focus does not leave the control.
             If loaded Then

@@ -24,5 +24,11 @@ Namespace System.Data.OleDb
                 Return adapter.Fill(dataSet)
             End Using
         End Function
+
+        Public Function Fill(ByVal dataTable As DataTable) As Integer
+            Using adapter As New SqliteDataAdapter(SelectCommand.ToSqlite())
+                Return adapter.Fill(dataTable)
+            End Using
+        End Function
     End Class
 End Namespace

@@ -6,7 +6,7 @@ Partial Friend Class DashboardControl
 
     Public Event CurrentJob As ImportJob
 
-    Private Sub PaintGrid(ByVal e As Object, ByVal n As System.Windows.Forms.PaintEventArgs)
+    Private Sub PaintGrid(ByVal e As Object, ByVal n As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
         Dim g As Graphics
         g = n.Graphics
         Dim p As New Pen(_borderColor, 1)
@@ -19,7 +19,7 @@ Partial Friend Class DashboardControl
             .InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             .PixelOffsetMode = Drawing2D.PixelOffsetMode.HighSpeed
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            .TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+            .TextRenderingHint = Global.System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
             .FillRectangle(backBrush, rec)
             .DrawRectangle(p, rec)
         End With
@@ -110,19 +110,95 @@ Public Property QueryCondition() As String
         End Set
     End Property
 
+    ''' <summary>
+    ''' The members the other parts read: paging on or off, the page size, the table of the
+    ''' unpaged query, the count refresh and the colours of the pager bar and the busy panel.
+    ''' </summary>
+    Public Property PagingEnabled() As Boolean
+        Get
+            Return Me._isPaused
+        End Get
+        Set(ByVal value As Boolean)
+            Me._isPaused = value
+        End Set
+    End Property
+
+    Public Property PageCount() As Integer
+        Get
+            Return Me._retryCount
+        End Get
+        Set(ByVal value As Integer)
+            Me._retryCount = value
+        End Set
+    End Property
+
+    Public Property TableName() As String
+        Get
+            Return CStr(Me._pendingItem)
+        End Get
+        Set(ByVal value As String)
+            Me._pendingItem = value
+        End Set
+    End Property
+
+    Public Property AutoSumCount() As Boolean
+        Get
+            Return Me._autoSumCount
+        End Get
+        Set(ByVal value As Boolean)
+            Me._autoSumCount = value
+        End Set
+    End Property
+
+    Public Property BottomGradientLeftColor() As Color
+        Get
+            Return Me._bottomGradientLeftColor
+        End Get
+        Set(ByVal value As Color)
+            Me._bottomGradientLeftColor = value
+        End Set
+    End Property
+
+    Public Property BottomGradientRightColor() As Color
+        Get
+            Return Me._bottomGradientRightColor
+        End Get
+        Set(ByVal value As Color)
+            Me._bottomGradientRightColor = value
+        End Set
+    End Property
+
+    Public Property TopGradientLeftColor() As Color
+        Get
+            Return Me._idleColor
+        End Get
+        Set(ByVal value As Color)
+            Me._idleColor = value
+        End Set
+    End Property
+
+    Public Property TopGradientRightColor() As Color
+        Get
+            Return Me._activeColor
+        End Get
+        Set(ByVal value As Color)
+            Me._activeColor = value
+        End Set
+    End Property
+
 #End Region
 
 #Region "事件处理程序函数"
 
     '后台作业
-    Private Sub LoadInBackground(ByVal e As Object, ByVal n As System.ComponentModel.DoWorkEventArgs)
+    Private Sub LoadInBackground(ByVal e As Object, ByVal n As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Me._errorCount = CInt(Me.PageCount)
         '调用主体函数
-        Invoke(New EventHandler(AddressOf Me.BindGridData), New Object() {Me.GetPageTable(CStr(Me._cookie), CStr(Me.SourcePath), CStr(Me._filter), Me._displayOptions, Me._currentPage, Me._errorCount, Me._baseline, Me._itemCount, CStr(Me.TargetPath))})
+        Invoke(New EventHandler(AddressOf Me.BindGridData), New Object() {Me.GetPageTable(CStr(Me._cookie), CStr(Me.SourcePath), CStr(Me._filter), Me._displayOptions, Me._currentPage, Me._errorCount, Me._baseline, Me._itemCount, CStr(Me.TargetPath)), EventArgs.Empty})
     End Sub
 
     '加载数据
-    Private Sub OnLoadCompleted(ByVal e As Object, ByVal n As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnLoadCompleted(ByVal e As Object, ByVal n As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             Dim s As String
             Dim total As String
@@ -176,7 +252,7 @@ Public Property QueryCondition() As String
         Me.DataGridView1.DataSource = e
     End Sub
 
-    Private Sub OnRowsAdded(ByVal e As System.Object, ByVal n As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub OnRowsAdded(ByVal e As System.Object, ByVal n As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         If Me._autoNumber = False Then Return
 
         Dim FirstColumn As New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -189,7 +265,7 @@ Public Property QueryCondition() As String
 
     End Sub
 
-    Private Sub OnRowsRemoved(ByVal e As System.Object, ByVal n As System.Windows.Forms.DataGridViewRowsRemovedEventArgs)
+    Private Sub OnRowsRemoved(ByVal e As System.Object, ByVal n As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         If Me._autoNumber = False Then Return
 
         Dim FirstColumn As New System.Windows.Forms.DataGridViewTextBoxColumn

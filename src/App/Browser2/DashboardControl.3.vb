@@ -5,16 +5,16 @@ Partial Class DashboardControl
     ''' <summary>
     ''' The original MouseEventArgs is passed on, so handlers can cast e back to it.
     ''' </summary>
-    Private Sub RaiseMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub RaiseMouseDown(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseDown
         RaiseEvent ScanCompleted(sender, e)
     End Sub
-    Private Sub RaiseMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub RaiseMouseUp(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseUp
         RaiseEvent ScanProgressed(sender, e)
     End Sub
-    Private Sub RaiseMouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub RaiseMouseMove(sender As Object, e As MouseEventArgs) Handles DataGridView1.MouseMove
         RaiseEvent ScanCancelled(sender, e)
     End Sub
-    Private Sub RaiseColumnClick(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub RaiseColumnClick(sender As Object, e As DataGridViewColumnEventArgs) Handles DataGridView1.ColumnWidthChanged
         RaiseEvent SelectionChanged(sender, e)
     End Sub
 
@@ -100,7 +100,7 @@ Partial Class DashboardControl
         Panel1.Enabled = True
     End Sub
 
-    Private Sub MoveNext(sender As Object, e As EventArgs)
+    Private Sub MoveNext(sender As Object, e As EventArgs) Handles Button1.Click
         ' The page number changes even when the worker is busy and no run starts, so the next run
         ' loads the shifted page.
         _currentPage += 1
@@ -114,7 +114,7 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub MovePrevious(sender As Object, e As EventArgs)
+    Private Sub MovePrevious(sender As Object, e As EventArgs) Handles Button4.Click
         _currentPage -= 1
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
@@ -126,7 +126,7 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub ApplyChanges(sender As Object, e As EventArgs)
+    Private Sub ApplyChanges(sender As Object, e As EventArgs) Handles Button6.Click
         ' Returns to page 1 but, unlike LoadRecords, keeps _itemCount and _baseline.
         _currentPage = 1
         BackgroundWorker1.WorkerReportsProgress = True
@@ -139,7 +139,7 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub MoveFirst(sender As Object, e As EventArgs)
+    Private Sub MoveFirst(sender As Object, e As EventArgs) Handles Button3.Click
         ' Jumps to _baseline, which LoadRecords and SaveRecords reset to 0.
         _currentPage = _baseline
         BackgroundWorker1.WorkerReportsProgress = True
@@ -152,7 +152,7 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub RetreatPosition(sender As Object, e As EventArgs)
+    Private Sub RetreatPosition(sender As Object, e As EventArgs) Handles Button5.Click
         ' Steps back three pages but never below 1: page 5 goes to 2, and page 2 goes to 1.
         _currentPage = CInt(IIf(_currentPage - 3 >= 1, _currentPage - 3, 1))
         BackgroundWorker1.WorkerReportsProgress = True
@@ -165,7 +165,7 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub AdvancePosition(sender As Object, e As EventArgs)
+    Private Sub AdvancePosition(sender As Object, e As EventArgs) Handles Button2.Click
         ' Steps forward three pages, capped at _baseline: with _baseline 10, page 4 goes to 7 and
         ' page 9 goes to 10.
         _currentPage = CInt(IIf(_currentPage + 3 > _baseline, _baseline, _currentPage + 3))

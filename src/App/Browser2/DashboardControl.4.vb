@@ -6,12 +6,12 @@ Namespace App.Browser2
 Partial Friend Class DashboardControl
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub HandleStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleStopClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.Click
         SetEnabled2(GetComponentState(Me), False)
         ProgressIndicator1.Stop()
         Panel5.Visible = False
     End Sub
-    Private Sub OnLayoutResize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLayoutResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         '重新定位 Panel5
         Panel5.Left = CInt((DataGridView1.Width - Panel5.Width) / 2)
         ' Centres over the grid. For example, a 600x400 grid at Top 30 with a 200x100 panel gives
@@ -20,12 +20,12 @@ Partial Friend Class DashboardControl
         Call Panel1.Refresh()
         Call Panel2.Refresh()
     End Sub
-    Private Sub OnPaintPanel(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        Dim Graphics1 As Drawing.Graphics
+    Private Sub OnPaintPanel(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel5.Paint
+        Dim Graphics1 As Global.System.Drawing.Graphics
         Dim Pen1 As Pen
         Dim r As Rectangle
         Dim LinearGradientBrush1 As LinearGradientBrush
-        Dim Button3p As Drawing.Graphics
+        Dim Button3p As Global.System.Drawing.Graphics
         Graphics1 = e.Graphics
         Pen1 = New Pen(BorderColor, 1)
         ' Width and height are reduced by one because DrawRectangle covers one extra pixel; this
@@ -56,13 +56,13 @@ Partial Friend Class DashboardControl
         LinearGradientBrush1.Dispose()
         Pen1.Dispose()
     End Sub
-    Private Sub OnDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' ReadTable is evaluated on the worker thread before Invoke is called, so the query runs
         ' in the background. Only BindGridData runs on the UI thread, and Invoke blocks until it
         ' finishes.
-        Me.Invoke(New EventHandler(AddressOf BindGridData), New Object() {ReadTable(Localization.ResourceStrings.GetString(60160) & CStr(SourcePath) & Localization.ResourceStrings.GetString(60178) & TableName & Localization.ResourceStrings.GetString(7978) & CStr(TargetPath))})
+        Me.Invoke(New EventHandler(AddressOf BindGridData), New Object() {ReadTable(Localization.ResourceStrings.GetString(60160) & CStr(SourcePath) & Localization.ResourceStrings.GetString(60178) & TableName & Localization.ResourceStrings.GetString(7978) & CStr(TargetPath)), EventArgs.Empty})
     End Sub
-    Private Sub OnWorkCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnWorkCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         Label7.Text = Localization.ResourceStrings.GetString(59748) & DataGridView1.Rows.Count.ToString
         RaiseEvent CurrentJob()
         ' This undoes the disabling done when loading is stopped.
@@ -96,7 +96,7 @@ Partial Friend Class DashboardControl
             Return Data_Query
         End Try
     End Function
-    Private Sub OnStatusTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStatusTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim Button3Enabled As Boolean
         ' The count is refreshed only while AutoSumCount is true.
         Button3Enabled = AutoSumCount

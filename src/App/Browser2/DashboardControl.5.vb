@@ -48,7 +48,7 @@ Namespace App.Browser2
 
         <MethodImpl(MethodImplOptions.NoInlining)>
         Friend Shared Function ReadInstanceValue(e As Object) As Object
-            Return DirectCast(e, DashboardControl).Worker
+            Return DirectCast(e, DashboardControl).BackgroundWorker1
         End Function
 
         <MethodImpl(MethodImplOptions.NoInlining)>
@@ -82,7 +82,7 @@ Namespace App.Browser2
 
         <MethodImpl(MethodImplOptions.NoInlining)>
         Friend Shared Function ReadGeneratedValue(e As Object) As Object
-            Return DirectCast(e, DashboardControl).GetLoadWorker
+            Return DirectCast(e, DashboardControl).BackgroundWorker2
         End Function
 
         <MethodImpl(MethodImplOptions.NoInlining)>
@@ -156,6 +156,17 @@ Namespace App.Browser2
             ' Returns Nothing when no table has that name.
             Return DirectCast(e, DataTableCollection)(DirectCast(n, String))
         End Function
+
+        ''' <summary>
+        ''' The busy panel's stop link, which Stop disables and the end of an unpaged load enables.
+        ''' </summary>
+        Friend Shared Function GetComponentState(e As Object) As Object
+            Return DirectCast(e, DashboardControl).Label6
+        End Function
+
+        Friend Shared Sub SetEnabled2(e As Object, n As Boolean)
+            DirectCast(e, Control).Enabled = n
+        End Sub
 
         Friend Delegate Sub ImportJob()
 

@@ -23,40 +23,6 @@ Namespace App.Browser2
         'Windows 窗体设计器所必需的
         Private _resource As Object
 
-        ''' <summary>
-        ''' With WithEvents, Handles clauses attach handlers to these fields, and assigning a new
-        ''' object to a field moves those handlers to it.
-        ''' </summary>
-        Private WithEvents TopPanel As System.Windows.Forms.Panel
-        ''' <summary>
-        ''' MiddlePanel and FooterPanel are Friend, unlike the other controls, so other code in the
-        ''' assembly can reach them, and making them Private could break those callers.
-        ''' </summary>
-        Friend WithEvents MiddlePanel As System.Windows.Forms.Panel
-        Private WithEvents BottomPanel As System.Windows.Forms.Panel
-        Private WithEvents ResultsGrid As System.Windows.Forms.DataGridView
-        Private WithEvents TitleLabel As System.Windows.Forms.Label
-        Private WithEvents StartButton As System.Windows.Forms.Button
-        Private WithEvents IconList As System.Windows.Forms.ImageList
-        Private WithEvents ProgressPanel As System.Windows.Forms.Panel
-        Private WithEvents StatusLabel As System.Windows.Forms.Label
-        Private WithEvents CancelButton As System.Windows.Forms.Button
-        Private WithEvents DetailLabel As System.Windows.Forms.Label
-        Private WithEvents ReloadButton As System.Windows.Forms.Button
-        Private WithEvents CountLabel As System.Windows.Forms.Label
-        Private WithEvents SaveButton As System.Windows.Forms.Button
-        Private WithEvents PathLabel As System.Windows.Forms.Label
-        Private WithEvents BrowseButton As System.Windows.Forms.Button
-        Private WithEvents NameLabel As System.Windows.Forms.Label
-        Private WithEvents StopButton As System.Windows.Forms.Button
-        Private WithEvents FooterLabel As System.Windows.Forms.Label
-        Private WithEvents ScanWorker As System.ComponentModel.BackgroundWorker
-        Private WithEvents HintTip As System.Windows.Forms.ToolTip
-        Private WithEvents RefreshTimer2 As System.Windows.Forms.Timer
-        Private WithEvents Indicator As ProgressControls.ProgressIndicator
-        Friend WithEvents FooterPanel As System.Windows.Forms.Panel
-        Private WithEvents LoadWorker As System.ComponentModel.BackgroundWorker
-
         Private _connection As Object
         Private BorderColor As System.Drawing.Color
         Private _borderColor As System.Drawing.Color
