@@ -3,6 +3,8 @@ Imports AppCore
 
 ' The start: the login window aq.QuickLoginForm as My.Application opens it.
 Public Class LoginTests
+    Inherits ScreenDriver
+
     <Fact>
     Public Sub StartSequenceRunsToTheCodesOwnRefusal()
         Settings2.Slot01 = ""
@@ -33,46 +35,35 @@ Public Class LoginTests
     End Function
 
     <Fact>
-    Public Sub WrongCaptchaIsRefusedBeforeAnySignInAndTheRightOneTriesTheServer()
-        ' The server account stored as the password window stores it.
-        Settings2.WriteRegistryValueC(Settings2.EncryptValue("13800000000", ""))
-        Settings2.WriteRegistryValueD(Settings2.EncryptValue("secret", ""))
-        Try
-            Using login As aq.QuickLoginForm = LoginWindow("13800000000")
-                Dim attempts As Integer = 0
-                AddHandler login.BackgroundWorker2.RunWorkerCompleted, Sub() attempts += 1
-                Dim shown As String = aq.QuickLoginForm.CaptchaCode
-                login.MyTextBox2.Text = "#" & shown
-                Click(login.CrystalButton1)
-                Pump(300)
-                Assert.Equal(0, attempts)
-                Assert.NotEqual(shown, aq.QuickLoginForm.CaptchaCode)
-                login.MyTextBox2.Text = aq.QuickLoginForm.CaptchaCode.ToLower()
-                shown = aq.QuickLoginForm.CaptchaCode
-                Click(login.CrystalButton1)
-                Assert.False(login.CrystalButton1.Enabled)
-                ' No server takes the account, so the login is refused and may be tried again.
-                Assert.True(PumpUntil(Function() login.CrystalButton1.Enabled))
-                Assert.Equal(1, attempts)
-                Assert.NotEqual(shown, aq.QuickLoginForm.CaptchaCode)
-            End Using
-        Finally
-            Settings2.WriteRegistryValueC("")
-            Settings2.WriteRegistryValueD("")
-        End Try
+    Public Sub CaptchaIsDrawnFromTheOneListAndAClickMakesANewOne()
+        Using login As aq.QuickLoginForm = LoginWindow("")
+            Dim picture As PictureBox = CType(GetType(aq.QuickLoginForm).GetProperty("pictureBox2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(login), PictureBox)
+            Dim shown As String = aq.QuickLoginForm.CaptchaCode
+            Click(picture)
+            Dim code As String = aq.QuickLoginForm.CaptchaCode
+            Assert.NotEqual(shown, code)
+            Assert.Equal(4, code.Length)
+            Assert.All(code, Sub(c) Assert.Contains(c.ToString(), CaptchaForms.CaptchaForm.CaptchaChars.Split(","c)))
+            Assert.Equal(New Size(56, 21), picture.Image.Size)
+        End Using
     End Sub
 
     <Fact>
-    Public Sub EmptyPhoneGetsTheCodesOwnMessageAndNothingStarts()
+    Public Sub PhoneGetsTheCodesOwnMessageWhenEmptyOrWrongAndNothingStarts()
         Using login As aq.QuickLoginForm = LoginWindow("")
             Dim attempts As Integer = 0
             AddHandler login.BackgroundWorker2.DoWork, Sub() attempts += 1
-            Click(login.CrystalButton1)
             Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
             Dim validator As Object = GetType(aq.QuickLoginForm).GetProperty("validator1", flags).GetValue(login)
             Dim errors As ErrorProvider = CType(validator.GetType().GetField("_errors", flags).GetValue(validator), ErrorProvider)
+            Click(login.CrystalButton1)
             Assert.Equal("手机号码不能为空", errors.GetError(login.MyTextBox1))
+            ' The phone pattern was emptied in the source, so every number is refused by it.
+            login.MyTextBox1.Text = "13800000000"
+            Click(login.CrystalButton1)
+            Assert.Equal("手机号码不符合国家规定，请输入11位数手机号码", errors.GetError(login.MyTextBox1))
             Assert.Equal(0, attempts)
+            Assert.Empty(Application.OpenForms.OfType(Of PasswordDialogs.PasswordForm)())
         End Using
     End Sub
 End Class

@@ -1,10 +1,21 @@
 Imports System.Reflection
 
 ' Drives the program's forms as a user would under Xvfb: pumps their messages, clicks, and
-' answers or stops at the modal windows they open.
-Friend Module ScreenDriver
+' answers or stops at the modal windows they open. The base class of the login, account and
+' main-window tests.
+Public MustInherit Class ScreenDriver
+    Implements IDisposable
+
+    ''' <summary>
+    ''' The forms leave fonts and drawings to their finalizers; Mono's libgdiplus is not safe to
+    ''' finalize them while another test draws, so each test's are finalized as it ends.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        System.GC.Collect()
+        System.GC.WaitForPendingFinalizers()
+    End Sub
     ''' <summary>Thrown at a window that would end the program, to stop the test there.</summary>
-    Friend Class StopHere
+    Protected Class StopHere
         Inherits Exception
     End Class
 
@@ -12,7 +23,7 @@ Friend Module ScreenDriver
     ''' While it lives, each window of type T that opens is handed to answer (which closes it, or
     ''' throws StopHere) and kept in Seen.
     ''' </summary>
-    Friend Class Watcher(Of T As Form)
+    Protected Class Watcher(Of T As Form)
         Implements IDisposable
         Friend ReadOnly Seen As New List(Of T)
         Private WithEvents _timer As New Timer With {.Interval = 50, .Enabled = True}
@@ -39,10 +50,11 @@ Friend Module ScreenDriver
     ''' <summary>
     ''' Closes a modal window whose loop StopHere unwound. Closing it posts the end of a modal
     ''' loop that no longer runs, so one short modal loop spends it here rather than the next
-    ''' window's.
+    ''' window's. Mono keeps the unwound loop's window as its thread's main form (drop-downs
+    ''' take it as their owner), so it is closed but not disposed.
     ''' </summary>
-    Friend Sub CloseUnwound(ByVal dialog As Form)
-        dialog.Dispose()
+    Protected Shared Sub CloseUnwound(ByVal dialog As Form)
+        dialog.Close()
         Using spend As New Form()
             Using fallback As New Timer With {.Interval = 500, .Enabled = True}
                 AddHandler fallback.Tick, Sub() spend.Close()
@@ -51,7 +63,7 @@ Friend Module ScreenDriver
         End Using
     End Sub
 
-    Friend Sub Pump(ByVal milliseconds As Integer)
+    Protected Shared Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)
         While Now < until
             Application.DoEvents()
@@ -59,7 +71,7 @@ Friend Module ScreenDriver
         End While
     End Sub
 
-    Friend Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
+    Protected Shared Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
         Dim until As Date = Now.AddMilliseconds(milliseconds)
         While Not done() AndAlso Now < until
             Application.DoEvents()
@@ -69,17 +81,17 @@ Friend Module ScreenDriver
     End Function
 
     ''' <summary>A left click: Click, then MouseClick, as a mouse press and release raise them.</summary>
-    Friend Sub Click(ByVal target As Control)
+    Protected Shared Sub Click(ByVal target As Control)
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         GetType(Control).GetMethod("OnClick", flags).Invoke(target, New Object() {EventArgs.Empty})
         GetType(Control).GetMethod("OnMouseClick", flags).Invoke(target, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
-    Friend Function NewOperator(ByVal role As String, ByVal rights As String) As bi.AppSettings
+    Friend Shared Function NewOperator(ByVal role As String, ByVal rights As String) As bi.AppSettings
         Dim row As New bi.AppSettings()
         row.gwf = "操作员"
         row.gwi = role
         row.gwk = rights
         Return row
     End Function
-End Module
+End Class

@@ -91,7 +91,7 @@ Namespace Itboy.Components
         ''' <summary>The failing check's message, or Nothing when the text passes.</summary>
         Private Shared Function Check(ByVal text As String, ByVal r As Rule) As String
             If (r.Type And ValidationType.Required) <> 0 AndAlso text.Trim() = "" Then Return r.RequiredMessage
-            If (r.Type And ValidationType.RegularExpression) <> 0 AndAlso text <> "" AndAlso r.Pattern <> "" AndAlso Not Regex.IsMatch(text, "^(?:" & r.Pattern & ")$") Then Return r.PatternMessage
+            If (r.Type And ValidationType.RegularExpression) <> 0 AndAlso text <> "" AndAlso Not Regex.IsMatch(text, "^(?:" & r.Pattern & ")$") Then Return r.PatternMessage
             If (r.Type And ValidationType.Compare) <> 0 AndAlso r.Compared IsNot Nothing AndAlso text <> r.Compared.Text Then Return r.CompareMessage
             Return Nothing
         End Function
