@@ -6,6 +6,13 @@ Imports System.Reflection
 Public MustInherit Class ScreenDriver
     Implements IDisposable
 
+    ''' <summary>What reached Application.OnThreadException: under Mono, a screen's Load that throws.</summary>
+    Protected Shared ReadOnly ThreadFailures As New List(Of Exception)
+
+    Shared Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) ThreadFailures.Add(e.Exception)
+    End Sub
+
     ''' <summary>
     ''' The forms leave fonts and drawings to their finalizers; Mono's libgdiplus is not safe to
     ''' finalize them while another test draws, so each test's are finalized as it ends.
