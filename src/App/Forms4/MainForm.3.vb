@@ -1162,6 +1162,9 @@ Namespace App.Forms4
             DirectCast(target, Buttons.ImageButton).DisabledImage = DirectCast(value, System.Drawing.Image)
         End Sub
 
+        ' The tab host's settings, each mapped to the property in its place in the list the other tab
+        ' hosts' designers set (App.Ui2, TabbedDialogs); this one also sets the control's Enabled and
+        ' AutoSize, and ImageSize, Wrap and MaxWidth, which the others leave alone.
         Friend Shared Sub SetIdPrimaryColor(ByVal target As Object, ByVal value As System.Drawing.Color)
             DirectCast(target, i.TabControlHost).HeaderColor = value
         End Sub
