@@ -1,21 +1,14 @@
 Imports System.Reflection
 Imports AppCore
-Imports Mono.Data.Sqlite
 
 ' The main window App.Forms4.MainForm, made as the login makes it (My.Forms.BSForm) behind the
-' login: the operator in Settings2.Slot09, the local database on a SQLite file, no server.
+' login: the operator in Settings2.Slot09, the local database on a SQLite file (RecordScreens),
+' no server.
 Public Class MainWindowTests
     Inherits ScreenDriver
 
     Private Shared Function OpenMainWindow(ByVal role As String) As App.Forms4.MainForm
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase()
         Settings2.Slot09 = NewOperator(role, "")
         Dim main As App.Forms4.MainForm = d.AppContext.Current.BSForm
         main.Show()
