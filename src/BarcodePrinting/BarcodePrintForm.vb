@@ -5,9 +5,26 @@ Partial Class BarcodePrintForm
     Dim tdd As Long
     Dim StartupData As Object
     Dim AppData As Object
-    Dim ExcelFileSytem As Object
+    Dim ExcelFileSytem As Object = New SideSingleTemplate.MDImportData
     Dim MyPages As AppCore.Settings2.LayoutInfo
     Dim BarCodeObj0 As Object '二维码或者条形码对象
+
+    ''' <summary>
+    ''' A tag for a goods record: the label is filled from its StartupState fields.
+    ''' </summary>
+    Public Sub New(ByVal data As Startup.StartupState)
+        tdd = 1
+        StartupData = data
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' A tag for a stock row, as the stock query passes it.
+    ''' </summary>
+    Public Sub New(ByVal data As dd.AppState)
+        AppData = data
+        InitializeComponent()
+    End Sub
 
     Private Sub BarcodePrintForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

@@ -2,12 +2,7 @@ Namespace TagPrinting
 Partial Friend Class DataBrowserForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents TagWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents PrintWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
-    Friend WithEvents 打印吊牌ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-
-    Private Sub HandleTreeNodeAction(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleTreeNodeAction(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PopulateTree(GetTreeView1(Me))
         PopulateDataViews()
         ' Progress reporting and cancellation are switched on every time, before the busy check,

@@ -110,7 +110,7 @@ Partial Class DataBrowserForm
         End Try
     End Sub
 
-    Private Sub OnTreeViewAfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub OnTreeViewAfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim dt As New DataTable
         Dim s As Integer
         ' Level 0 is the single root node, and the deepest nodes added are at level 4.

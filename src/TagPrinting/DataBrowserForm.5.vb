@@ -7,7 +7,7 @@ Namespace TagPrinting
     Partial Friend Class DataBrowserForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
             ' Every handler repeats this check on its own, so a denied operator gets the same
             ' message whichever control was used.
             Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
@@ -49,7 +49,7 @@ Namespace TagPrinting
             End If
         End Sub
 
-        Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel2.Click
             Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -72,7 +72,7 @@ Namespace TagPrinting
             End If
         End Sub
 
-        Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
             Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -91,7 +91,7 @@ Namespace TagPrinting
             ApplySettings(CType(_dataSource, StartupState))
         End Sub
 
-        Private Sub HandleValidate(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleValidate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
             Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -117,7 +117,7 @@ Namespace TagPrinting
             End If
         End Sub
 
-        Private Sub HandleSubmit(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleSubmit(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
             Dim permitted As Boolean = IsEdkMatch(ResourceStrings.GetString(4268), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not permitted Then
                 Dim deniedDialog As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))

@@ -20,7 +20,7 @@ Namespace TagPrinting
         ''' stored row entries are used, and only in read-only mode. Otherwise the entries come from
         ''' the settings named by the notes.
         ''' </summary>
-        Private Sub ImportRows(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ImportRows(ByVal sender As Object, ByVal e As EventArgs) Handles MyComboBox1.TextChanged
             Dim record As Record
             Dim rowIndex As Integer
             Dim parts As String()
@@ -87,11 +87,11 @@ Namespace TagPrinting
         ''' Runs on the worker thread. Invoke moves the lookup result to the UI thread, because the
         ''' grid may only be changed there.
         ''' </summary>
-        Private Sub OnLoadDataWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
-            Me.Invoke(New EventHandler(AddressOf HandleDataTableChanged), New Object() {LookupItem(DirectCast(_loadRequest, StartupState).Prefix)})
+        Private Sub OnLoadDataWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+            Me.Invoke(New EventHandler(AddressOf HandleDataTableChanged), New Object() {LookupItem(DirectCast(_loadRequest, StartupState).Prefix), EventArgs.Empty})
         End Sub
 
-        Private Sub OnLoadDataCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+        Private Sub OnLoadDataCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
             Dim headerHeight As Integer
             Dim rowHeight As Integer
             Dim lastRow As Integer
@@ -153,14 +153,14 @@ Namespace TagPrinting
         ''' <summary>
         ''' Same as the load work: the grid update is moved onto the UI thread.
         ''' </summary>
-        Private Sub OnSaveDataWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
-            Me.Invoke(New EventHandler(AddressOf ForwardTableEvent), New Object() {LookupGroup(_saveRequest)})
+        Private Sub OnSaveDataWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+            Me.Invoke(New EventHandler(AddressOf HandleDataTableChanged), New Object() {LookupGroup(_saveRequest), EventArgs.Empty})
         End Sub
 
         ''' <summary>
         ''' Same layout as after loading, except that selection and scroll position are kept.
         ''' </summary>
-        Private Sub OnSaveDataCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+        Private Sub OnSaveDataCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
             Dim headerHeight As Integer
             Dim rowHeight As Integer
             Dim lastRow As Integer
@@ -201,7 +201,7 @@ Namespace TagPrinting
             End Try
         End Sub
 
-        Private Sub OnRefreshStatus(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton1.CheckedChanged
             If Me.RadioButton1.Checked Then
                 Me.MyTextBox4.Text = GetIfpValue()
             End If
@@ -211,7 +211,7 @@ Namespace TagPrinting
         ''' With the second option chosen, the key is rebuilt each time one of its inputs changes.
         ''' The handlers below do the same for the other inputs.
         ''' </summary>
-        Private Sub OnUpdateStatusBar(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnUpdateStatusBar(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton2.CheckedChanged
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If
@@ -220,7 +220,7 @@ Namespace TagPrinting
         ''' <summary>
         ''' Only the third option lets the user type the value by hand.
         ''' </summary>
-        Private Sub OnSetControlsEnabled(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnSetControlsEnabled(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton3.CheckedChanged
             If Me.RadioButton3.Checked Then
                 Me.MyTextBox4.ReadOnly = False
             Else
@@ -228,25 +228,25 @@ Namespace TagPrinting
             End If
         End Sub
 
-        Private Sub OnRefreshCounts(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRefreshCounts(ByVal sender As Object, ByVal e As EventArgs) Handles MyTextBox1.TextChanged
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If
         End Sub
 
-        Private Sub OnUpdateSelection(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnUpdateSelection(ByVal sender As Object, ByVal e As EventArgs) Handles MyComboBox2.TextChanged
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If
         End Sub
 
-        Private Sub OnValidateInput(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnValidateInput(ByVal sender As Object, ByVal e As EventArgs) Handles MyComboBox5.TextChanged
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If
         End Sub
 
-        Private Sub OnToggleEditMode(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnToggleEditMode(ByVal sender As Object, ByVal e As EventArgs) Handles MyComboBox6.TextChanged
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If
@@ -275,26 +275,26 @@ Namespace TagPrinting
             Return key
         End Function
 
-        Private Sub OnTotalChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnTotalChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyTextBox14.TextChanged
             ' Total = amount × price. For example, 3 × 12.5 gives 37.5.
             Me.MyTextBox15.Text = (ParseDouble(Me.MyTextBox13.Text) * ParseDouble(Me.MyTextBox14.Text)).ToString()
         End Sub
 
-        Private Sub OnRecalculateTotals(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRecalculateTotals(ByVal sender As Object, ByVal e As EventArgs) Handles MyTextBox13.TextChanged
             ' The total is filled in only while it is zero, so a total typed by the user is kept.
             If ParseDouble(Me.MyTextBox15.Text) = 0 Then
                 Me.MyTextBox15.Text = (ParseDouble(Me.MyTextBox13.Text) * ParseDouble(Me.MyTextBox14.Text)).ToString()
             End If
         End Sub
 
-        Private Sub OnUpdateFooter(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnUpdateFooter(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox2.CheckedChanged
             ' A checked CheckBox2 stops the first option from overwriting the text.
             If Not Me.CheckBox2.Checked And Me.RadioButton1.Checked Then
                 Me.MyTextBox4.Text = GetIfpValue()
             End If
         End Sub
 
-        Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click
             Dim printForm As BarcodePrintForm
             Dim noticeForm As TitleDragForm
 
@@ -309,10 +309,9 @@ Namespace TagPrinting
         End Sub
 
         ''' <summary>
-        ''' Activated is raised each time the window gains focus, so this choice and dialog run
-        ''' again every time.
+        ''' The grid's menu item prints the same tag as the toolbar button.
         ''' </summary>
-        Private Sub OnFormActivated(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnFormActivated(ByVal sender As Object, ByVal e As EventArgs) Handles PrintTagMenuItem.Click
             Dim printForm As BarcodePrintForm
             Dim noticeForm As TitleDragForm
 
@@ -325,7 +324,7 @@ Namespace TagPrinting
             End If
         End Sub
 
-        Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
             ' Turns off the customer-display flag on the main form when this window closes.
             CType(GetBindingForm(GetUiContext()), MainForm).IsCustomerDisplayOn = False
         End Sub
