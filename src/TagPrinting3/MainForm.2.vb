@@ -9,7 +9,7 @@ Namespace TagPrinting3
         ''' unchanged. A leading blank item allows an empty selection. Each cached value must be an
         ''' Object array for the casts to succeed.
         ''' </summary>
-        Private Sub FillListViews(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub FillListViews(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
             If Me._cachedFlagTwo Then
                 ClearComboItems(GetComboItems(GetComboBox1(Me)))
                 AddComboItem(GetComboItems(GetComboBox1(Me)), "")
@@ -58,40 +58,40 @@ Namespace TagPrinting3
         ''' </summary>
         Private Function BuildRecord() As ge.OrderRecord
             Dim record As ge.OrderRecord = New ge.OrderRecord()
-            record.Prefix = GetTextBoxText(GetTextBoxOne(Me))
-            record.Name = GetTextBoxText(GetTextBoxTwo(Me))
-            record.Code = GetTextBoxText(GetTextBoxFour(Me))
-            record.Category = GetComboText(GetComboBox1(Me))
-            record.Season = GetComboText(GetComboBoxThree(Me))
-            record.SizeGroup = GetComboText(GetComboBoxNine(Me))
-            record.Brand = GetComboText(GetComboBoxTwo(Me))
-            record.Unit = GetComboText(GetComboBoxFour(Me))
-            record.Color = GetComboText(GetComboBoxFive(Me))
-            record.Size = GetComboText(GetComboBoxSix(Me))
-            record.Price = ParseNumber(GetTextBoxText(GetTextBoxThirteen(Me)))
-            record.Quantity = ParseNumber(GetTextBoxText(GetTextBoxFourteen(Me)))
-            record.Amount = ParseNumber(GetTextBoxText(GetTextBoxFifteen(Me)))
-            record.Cost = ParseNumber(GetTextBoxText(GetTextBoxSixteen(Me)))
+            record.Header = GetTextBoxText(GetTextBoxOne(Me))
+            record.Suffix = GetTextBoxText(GetTextBoxTwo(Me))
+            record.Prefix = GetTextBoxText(GetTextBoxFour(Me))
+            record.Subtitle = GetComboText(GetComboBox1(Me))
+            record.Tag = GetComboText(GetComboBoxThree(Me))
+            record.Footer = GetComboText(GetComboBoxNine(Me))
+            record.Alias = GetComboText(GetComboBoxTwo(Me))
+            record.Description = GetComboText(GetComboBoxFour(Me))
+            record.Message = GetComboText(GetComboBoxFive(Me))
+            record.Comment = GetComboText(GetComboBoxSix(Me))
+            record.Scale = ParseNumber(GetTextBoxText(GetTextBoxThirteen(Me)))
+            record.Weight = ParseNumber(GetTextBoxText(GetTextBoxFourteen(Me)))
+            record.Offset = ParseNumber(GetTextBoxText(GetTextBoxFifteen(Me)))
+            record.Rate = ParseNumber(GetTextBoxText(GetTextBoxSixteen(Me)))
             Return record
         End Function
 
         Private Sub ApplyRecord(ByVal record As ge.OrderRecord)
-            SetTextBoxText(GetTextBoxOne(Me), record.Prefix)
-            SetTextBoxText(GetTextBoxTwo(Me), record.Name)
-            SetTextBoxText(GetTextBoxFour(Me), record.Code)
-            SetComboText(GetComboBoxThree(Me), record.Season)
-            SetComboText(GetComboBoxNine(Me), record.SizeGroup)
-            SetComboText(GetComboBoxTwo(Me), record.Brand)
-            SetComboText(GetComboBoxFour(Me), record.Unit)
-            SetComboText(GetComboBoxFive(Me), record.Color)
-            SetComboText(GetComboBoxSix(Me), record.Size)
-            SetTextBoxText(GetTextBoxThirteen(Me), NumberToString(record.Price))
-            SetTextBoxText(GetTextBoxFourteen(Me), NumberToString(record.Quantity))
-            SetTextBoxText(GetTextBoxFifteen(Me), NumberToString(record.Amount))
-            SetTextBoxText(GetTextBoxSixteen(Me), NumberToString(record.Cost))
+            SetTextBoxText(GetTextBoxOne(Me), record.Header)
+            SetTextBoxText(GetTextBoxTwo(Me), record.Suffix)
+            SetTextBoxText(GetTextBoxFour(Me), record.Prefix)
+            SetComboText(GetComboBoxThree(Me), record.Tag)
+            SetComboText(GetComboBoxNine(Me), record.Footer)
+            SetComboText(GetComboBoxTwo(Me), record.Alias)
+            SetComboText(GetComboBoxFour(Me), record.Description)
+            SetComboText(GetComboBoxFive(Me), record.Message)
+            SetComboText(GetComboBoxSix(Me), record.Comment)
+            SetTextBoxText(GetTextBoxThirteen(Me), NumberToString(record.Scale))
+            SetTextBoxText(GetTextBoxFourteen(Me), NumberToString(record.Weight))
+            SetTextBoxText(GetTextBoxFifteen(Me), NumberToString(record.Offset))
+            SetTextBoxText(GetTextBoxSixteen(Me), NumberToString(record.Rate))
         End Sub
 
-        Private Sub MarkBusy(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub MarkBusy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox9.MouseDown
             Me._nodeClickPending = True
         End Sub
 
@@ -100,7 +100,7 @@ Namespace TagPrinting3
         ''' SyncTreeSelection or this handler. It closes combo nine's dropdown and moves focus to
         ''' the tree combo.
         ''' </summary>
-        Private Sub HandleMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub HandleMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyComboBox9.MouseUp
             If Me._nodeClickPending Then
                 SetComboDroppedDown(GetComboBoxNine(Me), False)
                 FocusControl(GetTreeViewComboBoxOne(Me))
@@ -109,7 +109,7 @@ Namespace TagPrinting3
             End If
         End Sub
 
-        Private Sub ClearBusy(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ClearBusy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox9.DropDownClosed
             Me._nodeClickPending = False
         End Sub
 
@@ -117,13 +117,13 @@ Namespace TagPrinting3
         ''' Copies the chosen tree item into combo nine, which drives LoadEntries, and then returns
         ''' focus to combo nine.
         ''' </summary>
-        Private Sub SyncTreeSelection(ByVal node As System.Windows.Forms.TreeNode)
+        Private Sub SyncTreeSelection(ByVal node As System.Windows.Forms.TreeNode) Handles TreeViewComboBox1.NodeAction
             Me._nodeClickPending = False
             SetComboText(GetComboBoxNine(Me), GetListItemText(GetTreeViewComboBoxOne(Me)))
             FocusControl(GetComboBoxNine(Me))
         End Sub
 
-        Private Sub ShowDetailsOnMouse(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub ShowDetailsOnMouse(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PngButton3.MouseClick
             Dim dialog As ClientUi.MainForm = New ClientUi.MainForm(Localization.ResourceStrings.GetString(28888))
             ShowFormDialog(dialog)
             ' The tree nodes are rebuilt after the dialog call, so changes made there show up in
@@ -136,7 +136,7 @@ Namespace TagPrinting3
         ''' the cached size list is used, but only while _isBusy is set. Otherwise the sizes come
         ''' from the settings parsed out of the Notes.
         ''' </summary>
-        Private Sub LoadEntries(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub LoadEntries(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox9.TextChanged
             Dim record As App.Entities.Record = New App.Entities.Record()
             record = CType(LookupItemIndex(GetComboText(GetComboBoxNine(Me))), App.Entities.Record)
             If CompareStrings(record.Notes, "", False) = 0 Then
@@ -186,19 +186,19 @@ Namespace TagPrinting3
         ''' Radio one fills the code from the config value, and radio two builds the code from the
         ''' selections. ToggleEnabled makes the code editable only when radio three is checked.
         ''' </summary>
-        Private Sub UpdateStatus(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateStatus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
             If IsRadioChecked(GetRadioButtonOne(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), GetConfigValue())
             End If
         End Sub
 
-        Private Sub UpdateTitle(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
         End Sub
 
-        Private Sub ToggleEnabled(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ToggleEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
             If IsRadioChecked(GetRadioButtonThree(Me)) Then
                 SetTextBoxReadOnly(GetTextBoxFour(Me), False)
                 Return
@@ -210,25 +210,25 @@ Namespace TagPrinting3
         ''' Like UpdateTitle, UpdateDetail, UpdateTotals and UpdateLabel, this regenerates the code
         ''' whenever an input changes, but only while radio two is checked.
         ''' </summary>
-        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox1.TextChanged
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
         End Sub
 
-        Private Sub UpdateDetail(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateDetail(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox2.TextChanged
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
         End Sub
 
-        Private Sub UpdateTotals(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateTotals(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox5.TextChanged
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
         End Sub
 
-        Private Sub UpdateLabel(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox6.TextChanged
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
@@ -248,7 +248,7 @@ Namespace TagPrinting3
             Return DirectCast(ConcatFour(GetTextBoxText(GetTextBoxOne(Me)), state.Description, page.Url, account.Email), String)
         End Function
 
-        Private Sub UpdateArea(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateArea(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox13.TextChanged, MyTextBox14.TextChanged
             ' A nonzero amount is kept, so an amount typed by hand is never overwritten. Only a
             ' zero amount is recalculated as price times quantity, e.g. 12.5 × 4 gives 50.
             If ParseNumber(GetTextBoxText(GetTextBoxFifteen(Me))) <> 0 Then
@@ -257,7 +257,7 @@ Namespace TagPrinting3
             SetTextBoxText(GetTextBoxFifteen(Me), (ParseNumber(GetTextBoxText(GetTextBoxThirteen(Me))) * ParseNumber(GetTextBoxText(GetTextBoxFourteen(Me)))).ToString)
         End Sub
 
-        Private Sub UpdateValidity(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateValidity(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
             ' With radio one checked, the code field is refilled from the config value only while
             ' check box two is unchecked. Both conditions are always evaluated, because And does
             ' not short-circuit.

@@ -9,7 +9,7 @@ Namespace TagPrinting3
     Partial Friend Class MainForm
         Inherits Form
 
-        Private Sub HandleMouseClick(sender As Object, e As MouseEventArgs)
+        Private Sub HandleMouseClick(sender As Object, e As MouseEventArgs) Handles CrystalButton1.MouseClick
             ' Every handler checks rights first and returns before any dialog, grid change or
             ' save.
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
@@ -22,19 +22,19 @@ Namespace TagPrinting3
             Dim order As New ge.OrderRecord()
             order = BuildRecord()
 
-            If CompareStrings(TrimText(order.Code), "", False) = 0 Then
+            If CompareStrings(TrimText(order.Suffix), "", False) = 0 Then
                 Dim missingCode As New TitleDragForm(ResourceStrings.GetString(28740), ResourceStrings.GetString(4188))
                 ShowFormDialog(missingCode)
                 Return
             End If
 
-            If CompareStrings(TrimText(order.Name), "", False) = 0 Then
+            If CompareStrings(TrimText(order.Header), "", False) = 0 Then
                 Dim missingName As New TitleDragForm(ResourceStrings.GetString(28762), ResourceStrings.GetString(4188))
                 ShowFormDialog(missingName)
                 Return
             End If
 
-            If CompareStrings(TrimText(order.ItemKey), "", False) = 0 Then
+            If CompareStrings(TrimText(order.Footer), "", False) = 0 Then
                 Dim missingItem As New TitleDragForm(ResourceStrings.GetString(28782), ResourceStrings.GetString(4188))
                 ShowFormDialog(missingItem)
                 Return
@@ -42,13 +42,13 @@ Namespace TagPrinting3
 
             ' Zero and negative quantities are both refused; Price is never checked, so a zero
             ' price still passes.
-            If order.Quantity <= 0 Then
+            If order.Offset <= 0 Then
                 Dim badQuantity As New TitleDragForm(ResourceStrings.GetString(71780), ResourceStrings.GetString(4188))
                 ShowFormDialog(badQuantity)
                 Return
             End If
 
-            If order.Cost <= 0 Then
+            If order.Scale <= 0 Then
                 Dim badCost As New TitleDragForm(ResourceStrings.GetString(71800), ResourceStrings.GetString(4188))
                 ShowFormDialog(badCost)
                 Return
@@ -56,7 +56,7 @@ Namespace TagPrinting3
 
             ' A non-empty key is not enough; the item must also resolve to a record with a
             ' non-empty Title.
-            If CompareStrings(CType(LookupItemIndex(TrimText(order.ItemKey)), Record).Title, "", False) = 0 Then
+            If CompareStrings(CType(LookupItemIndex(TrimText(order.Footer)), Record).Title, "", False) = 0 Then
                 Dim unknownItem As New TitleDragForm(ResourceStrings.GetString(28800), ResourceStrings.GetString(4188))
                 ShowFormDialog(unknownItem)
                 Return
@@ -64,8 +64,8 @@ Namespace TagPrinting3
 
             ' Amount ignores Ratio while CostAmount includes it: price 99.5, cost 40, quantity 2,
             ' ratio 0.5 gives Amount 199 and CostAmount 40.
-            order.Amount = order.Price * order.Quantity
-            order.CostAmount = order.Cost * order.Quantity * order.Ratio
+            order.Limit = order.Rate * order.Offset
+            order.Threshold = order.Scale * order.Offset * order.Weight
             AddOrderRecord(order)
             RefreshConfig()
 
@@ -82,7 +82,7 @@ Namespace TagPrinting3
             End If
         End Sub
 
-        Private Sub HandleCommandSetup(sender As Object, e As EventArgs)
+        Private Sub HandleCommandSetup(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -94,7 +94,7 @@ Namespace TagPrinting3
             SetTextBoxText(GetLineTextBox4(Me), FormatValue(GetDatePickerValue(GetDateTimePicker1(Me)), ResourceStrings.GetString(50408)))
         End Sub
 
-        Private Sub RunDialogFlow(sender As Object, e As EventArgs)
+        Private Sub RunDialogFlow(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -110,7 +110,7 @@ Namespace TagPrinting3
             End If
         End Sub
 
-        Private Sub ProcessSubmit(sender As Object, e As EventArgs)
+        Private Sub ProcessSubmit(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -158,7 +158,7 @@ Namespace TagPrinting3
             ApplyRecord(New ge.OrderRecord())
         End Sub
 
-        Private Sub HandleCancel(sender As Object, e As EventArgs)
+        Private Sub HandleCancel(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -181,7 +181,7 @@ Namespace TagPrinting3
             End If
         End Sub
 
-        Private Sub ExportRecords(sender As Object, e As EventArgs)
+        Private Sub ExportRecords(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
             Dim allowed As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(AppCore.Settings2.Slot09, bi.AppSettings).gwk, CType(AppCore.Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -216,12 +216,12 @@ Namespace TagPrinting3
                 item = ReadRecord(i)
                 ' Quantity is a Double but the total is a Long, so CLng brings the running sum
                 ' back to a whole number after every row rather than once at the end.
-                totalQuantity = CLng(RoundValue(totalQuantity + item.Quantity))
-                amountSum += item.Quantity * item.Price
+                totalQuantity = CLng(RoundValue(totalQuantity + item.Offset))
+                amountSum += item.Offset * item.Rate
                 ' Sums are rebuilt from Quantity, Price and Cost, not read from the Amount and
                 ' CostAmount columns, and Ratio is not applied here: quantity 3, cost 40, ratio
                 ' 0.5 gives CostAmount 60 on the line but adds 120 to costSum.
-                costSum += item.Quantity * item.Cost
+                costSum += item.Offset * item.Scale
             Next
 
             Dim record As New SessionRecord()
@@ -257,10 +257,10 @@ Namespace TagPrinting3
                 line = ReadRecord(j)
                 ' The same picker value is used for every line, so all lines carry exactly the
                 ' header's CreatedAt instead of a fresh clock reading each.
-                line.OrderDate = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
-                line.OrderNo = GetTextBoxText(GetLineTextBox3(Me))
-                line.Customer = GetComboText(GetComboBox1(Me))
-                line.Store = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
+                line.LastUpdated = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
+                line.Title = GetTextBoxText(GetLineTextBox3(Me))
+                line.Subtitle = GetComboText(GetComboBox1(Me))
+                line.Summary = CType(AppCore.Settings2.Slot09, bi.AppSettings).gwf
                 IsFlagSetB(line)
             Next
 
@@ -276,21 +276,21 @@ Namespace TagPrinting3
         ''' </summary>
         Private Function ReadRecord(rowIndex As Integer) As ge.OrderRecord
             Dim o As New ge.OrderRecord()
-            o.Code = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 0)))
-            o.SerialNo = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 1)))
-            o.Name = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 2)))
-            o.ItemKey = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 3)))
-            o.Color = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 4)))
-            o.Size = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 5)))
-            o.Unit = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 6)))
-            o.Spec = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 7)))
-            o.Price = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 8)))
-            o.Cost = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 9)))
-            o.Quantity = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 10)))
-            o.Remark = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 11)))
-            o.Ratio = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 12)))
-            o.Amount = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 13)))
-            o.CostAmount = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 14)))
+            o.Suffix = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 0)))
+            o.Prefix = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 1)))
+            o.Header = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 2)))
+            o.Footer = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 3)))
+            o.Tag = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 4)))
+            o.Alias = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 5)))
+            o.Message = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 6)))
+            o.Comment = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 7)))
+            o.Rate = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 8)))
+            o.Scale = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 9)))
+            o.Offset = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 10)))
+            o.Description = ToStringValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 11)))
+            o.Weight = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 12)))
+            o.Limit = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 13)))
+            o.Threshold = ToDoubleValue(GetCellValue(GetCellAt(GetRowCells(GetGridRow(GetGridRows(GetDataGridViewOne(Me)), rowIndex)), 14)))
             Return o
         End Function
 

@@ -5,12 +5,17 @@ Imports App.DataBrowser
 Imports App.Dialogs2
 Imports Dialogs
 Imports Startup
+Imports ge
+Imports dd
+Imports bi
+Imports Localization
+Imports Reporting2
 
 Namespace TagPrinting3
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton6.Click
         Dim exportForm As DataExportForm
         Dim canEdit As Boolean
         Dim notice As TitleDragForm
@@ -55,10 +60,10 @@ Partial Class MainForm
         StartWorker(GetFormInstanceValue(Me))
     End Sub
 
-    Private Sub BeginBackgroundLoad(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BeginBackgroundLoad(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' The table is fetched on the worker thread and passed through InvokeOnControl, with the
-        ' form as target, to OnDataTableChanged.
-        InvokeOnControl(Me, New EventHandler(AddressOf OnDataTableChanged), New Object() {GetDefaultSettings(CType(Settings2.Slot20, SessionRecord).Label)})
+        ' form as target, to LoadRowsFromTable.
+        InvokeOnControl(Me, New EventHandler(AddressOf LoadRowsFromTable), New Object() {GetDefaultSettings(CType(Settings2.Slot20, SessionRecord).Label), EventArgs.Empty})
     End Sub
 
     Private Sub LoadRowsFromTable(ByVal table As DataTable, ByVal e As EventArgs)
@@ -71,27 +76,27 @@ Partial Class MainForm
                 record = New OrderRecord()
                 ' Columns are read by position 0 to 20, so the table's column order must match
                 ' these assignments.
-                record.ItemDate = ToDateValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 0))
-                record.BatchLabel = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 1))
-                record.Category = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 2))
-                record.ItemCode = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 3))
-                record.Summary = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 4))
-                record.Subtitle = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 5))
-                record.Title = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 6))
-                record.Prefix = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 7))
-                record.Separator = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 8))
-                record.Header = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 9))
-                record.Tooltip = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 10))
-                record.Hint = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 11))
-                record.RetailPrice = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 12))
-                record.Quantity = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 13))
-                record.Caption = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 14))
-                record.Discount = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 15))
-                record.CostPrice = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 16))
-                record.ExtraValue1 = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 17))
-                record.ExtraValue2 = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 18))
-                record.Status = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 19))
-                record.OperatorName = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 20))
+                record.LastUpdated = ToDateValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 0))
+                record.Title = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 1))
+                record.Subtitle = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 2))
+                record.Notes = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 3))
+                record.Prefix = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 4))
+                record.Suffix = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 5))
+                record.Header = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 6))
+                record.Footer = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 7))
+                record.Tag = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 8))
+                record.Alias = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 9))
+                record.Message = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 10))
+                record.Comment = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 11))
+                record.Scale = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 12))
+                record.Offset = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 13))
+                record.Description = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 14))
+                record.Weight = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 15))
+                record.Rate = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 16))
+                record.Limit = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 17))
+                record.Threshold = ToDoubleValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 18))
+                record.Caption = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 19))
+                record.Summary = ToStringValue(GetRowValue(GetRowAt(GetTableRows(table), rowIndex), 20))
                 AddRecordRow(record)
             Next
         Catch ex As Exception
@@ -99,7 +104,7 @@ Partial Class MainForm
         SetControlEnabled2(Me, True)
     End Sub
 
-    Private Sub OnKeyPressEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnKeyPressEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox3.KeyPress
         Dim isEnter As Boolean
         Dim hasText As Boolean
 
@@ -118,7 +123,7 @@ Partial Class MainForm
         RefreshSettingsView()
     End Sub
 
-    Private Sub OnMouseUpRefresh(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnMouseUpRefresh(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CrystalButton2.MouseClick
         RefreshSettingsView()
     End Sub
 
@@ -156,7 +161,7 @@ Partial Class MainForm
         FocusControl(GetTextBoxFifteen(Me))
     End Sub
 
-    Private Sub ProcessSelectedRecord(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub ProcessSelectedRecord(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CrystalButton3.MouseClick
         Dim existingSession As SessionRecord
         Dim confirm As ConfirmDialog
         Dim totalQuantity As Long
@@ -232,11 +237,11 @@ Partial Class MainForm
             sumItem = ReadRecord(sumIndex)
             ' The running quantity is converted to a whole number after every row, so fractional
             ' quantities are rounded per row, not once over the sum.
-            totalQuantity = CLng(RoundValue(totalQuantity + sumItem.Quantity))
+            totalQuantity = CLng(RoundValue(totalQuantity + sumItem.Offset))
             ' Totals are quantity times unit price, e.g. 3 items at cost 12.5 and retail 20 add
             ' 37.5 to totalCost and 60 to totalAmount.
-            totalCost += sumItem.Quantity * sumItem.CostPrice
-            totalAmount += sumItem.Quantity * sumItem.RetailPrice
+            totalCost += sumItem.Offset * sumItem.Rate
+            totalAmount += sumItem.Offset * sumItem.Scale
         Next
 
         session = New SessionRecord()
@@ -278,11 +283,11 @@ Partial Class MainForm
         For saveIndex = 0 To lastSaveIndex
             item = New OrderRecord()
             item = ReadRecord(saveIndex)
-            item.ItemDate = ParseDate(FormatValue(GetDatePickerValue(entryPicker), ResourceStrings.GetString(4084)))
-            item.BatchLabel = GetTextBoxText(GetLineTextBox3(Me))
-            item.Category = GetComboText(GetComboBox1(Me))
-            item.OperatorName = CType(Settings2.Slot09, AppSettings).gwf
-            item.Status = ResourceStrings.GetString(71560)
+            item.LastUpdated = ParseDate(FormatValue(GetDatePickerValue(entryPicker), ResourceStrings.GetString(4084)))
+            item.Title = GetTextBoxText(GetLineTextBox3(Me))
+            item.Subtitle = GetComboText(GetComboBox1(Me))
+            item.Summary = CType(Settings2.Slot09, AppSettings).gwf
+            item.Caption = ResourceStrings.GetString(71560)
 
             ' A tag is built only for non-blank items, but the stock step below runs for every
             ' row.
@@ -297,10 +302,10 @@ Partial Class MainForm
             stock = CType(GetRecordValue(item), AppState)
             ' An empty ItemCode from the lookup means no stock entry exists for this item, so one
             ' is created from the item instead.
-            hasStock = CompareStrings(stock.ItemCode, "", False) <> 0
+            hasStock = CompareStrings(stock.nzh, "", False) <> 0
             If hasStock Then
                 ' Adds to the existing stock, e.g. 10 in stock plus 5 received gives 15.
-                stock.StockQuantity = stock.StockQuantity + item.Quantity
+                stock.nzs = stock.nzs + item.Offset
                 stockUpdated = IsRecordEmpty(stock)
                 If stockUpdated Then
                     ' IsFlagSetB runs only when the stock write reports success.
@@ -335,23 +340,23 @@ Partial Class MainForm
         Dim tag As StartupState
 
         tag = New StartupState()
-        tag.Title = item.Title
-        tag.Subtitle = item.Subtitle
-        tag.Notes = ToStringValue(Settings2.ExecuteSteps(TrimText(item.Subtitle), 2L))
-        tag.Summary = item.Summary
-        tag.Footer = item.Category
-        tag.Separator = item.Separator
-        tag.Prefix = item.Prefix
-        tag.Suffix = CType(LookupItemIndex(item.Prefix), Record).Title
-        tag.Header = item.Header
-        tag.Caption = item.Caption
-        tag.Tooltip = item.Tooltip
-        tag.Hint = item.Hint
-        tag.Height = item.RetailPrice
-        tag.Depth = item.Discount
+        tag.Title = item.Header
+        tag.Subtitle = item.Suffix
+        tag.Notes = ToStringValue(Settings2.ExecuteSteps(TrimText(item.Suffix), 2L))
+        tag.Summary = item.Prefix
+        tag.Footer = item.Subtitle
+        tag.Separator = item.Tag
+        tag.Prefix = item.Footer
+        tag.Suffix = CType(LookupItemIndex(item.Footer), Record).Title
+        tag.Header = item.Alias
+        tag.Caption = item.Description
+        tag.Tooltip = item.Message
+        tag.Hint = item.Comment
+        tag.Height = item.Scale
+        tag.Depth = item.Weight
         ' Product of retail price and discount, e.g. 200 and 0.1 give 20.
-        tag.Scale = item.RetailPrice * item.Discount
-        tag.Offset = item.CostPrice
+        tag.Scale = item.Scale * item.Weight
+        tag.Offset = item.Rate
         ' Every tag gets a Width of 1.
         tag.Width = 1
         tag.Target = ResourceStrings.GetString(20648)

@@ -10,31 +10,31 @@ Partial Friend Class MainForm
     Private Function ConvertToRecord(ByVal e As ge.OrderRecord) As dd.AppState
         Dim result As New dd.AppState
         With result
-            .Code = e.Code
-            .Name = e.Name
+            .nzh = e.Suffix
+            .nzi = e.Prefix
             ' Code is trimmed before encoding but stored untrimmed in .Code.
-            .EncodedCode = CStr(Settings2.ExecuteSteps(Trim(e.Code), 2))
-            .Location = e.Location
-            .Color = e.Color
-            .SizeCode = e.SizeCode
-            .SizeTitle = CType(LookupItemIndex(e.SizeCode), App.Entities.Record).Title
-            .Style = e.Style
-            .Brand = e.Brand
-            .Category = e.Category
-            .Grade = e.Grade
-            .Quantity = e.Quantity
-            .Remark = e.Remark
-            .SalePrice = e.SalePrice
-            .CostPrice = e.CostPrice
+            .nzj = CStr(Settings2.ExecuteSteps(Trim(e.Suffix), 2))
+            .nzk = e.Subtitle
+            .nzl = e.Header
+            .nzm = e.Footer
+            .nzn = CType(LookupItemIndex(e.Footer), App.Entities.Record).Title
+            .nzo = e.Tag
+            .nzp = e.Alias
+            .nzq = e.Message
+            .nzr = e.Comment
+            .nzs = e.Offset
+            .nzt = e.Description
+            .nzu = e.Rate
+            .nzx = e.Scale
             ' The imported row carries no Factor or Note, so fixed defaults are used.
-            .Factor = 1.0
-            .Note = ""
+            .nzw = 1.0
+            .nzv = ""
         End With
         Return result
     End Function
 #End Region
 
-    Private Sub SaveRecord(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveRecord(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintTagMenuItem.Click
         Dim Bgc As Boolean = CType(_currentRecord, Startup.StartupState).Subtitle <> ""
         If Not Bgc Then Return
 
@@ -42,7 +42,7 @@ Partial Friend Class MainForm
         printForm.ShowDialog()
     End Sub
 
-    Private Sub LoadRecordOnClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub LoadRecordOnClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseClick
         Dim state As Startup.StartupState
         Try
             Dim NetRow As Long = -1
@@ -75,7 +75,7 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub CheckSettings(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         ' Export requires the same edit permission check as import.
         Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If Not Bgc Then
@@ -91,7 +91,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub ImportFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ImportFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
         Dim Bgc As Boolean = CheckEdit(ResourceStrings.GetString(4316), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If Not Bgc Then
             Dim deniedForm As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
@@ -134,11 +134,11 @@ Partial Friend Class MainForm
             row = ReadRow(I)
             ' Totals include every row read, including rows with an empty Code that the save loop
             ' below skips.
-            totalQuantity = CLng(totalQuantity + row.Quantity)
+            totalQuantity = CLng(totalQuantity + row.Offset)
             ' Each row adds quantity times unit price. For example, 3 at 49.5 adds 148.5 to
             ' totalSale.
-            totalSale += row.Quantity * row.SalePrice
-            totalCost += row.Quantity * row.CostPrice
+            totalSale += row.Offset * row.Rate
+            totalCost += row.Offset * row.Scale
         Next
 
         Dim session As New App.Sessions.SessionRecord
@@ -173,12 +173,12 @@ Partial Friend Class MainForm
             Dim item As New ge.OrderRecord
             item = ReadRow(J)
             ' Rows with an empty Code are neither saved nor counted.
-            If item.Code <> "" Then
-                item.ImportedAt = CDate(Format(datePicker.Value, ResourceStrings.GetString(4084)))
-                item.BatchLabel = GetLineTextBox3(Me).Text
-                item.Location = GetComboBox1(Me).Text
-                item.EnteredBy = CType(Settings2.Slot09, bi.AppSettings).gwf
-                SetPrinterDevice(GetProgressOne(Me), ResourceStrings.GetString(50862) & item.Code)
+            If item.Suffix <> "" Then
+                item.LastUpdated = CDate(Format(datePicker.Value, ResourceStrings.GetString(4084)))
+                item.Title = GetLineTextBox3(Me).Text
+                item.Subtitle = GetComboBox1(Me).Text
+                item.Summary = CType(Settings2.Slot09, bi.AppSettings).gwf
+                SetPrinterDevice(GetProgressOne(Me), ResourceStrings.GetString(50862) & item.Suffix)
                 ' Only items for which IsFlagSetB returns True are counted, so the final message
                 ' can show fewer than the rows read.
                 If IsFlagSetB(item) Then
@@ -222,21 +222,21 @@ Partial Friend Class MainForm
     Private Function ReadRow(ByVal rowIndex As Integer) As ge.OrderRecord
         Dim row As New ge.OrderRecord
         Try
-            row.Code = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(0).Value)
-            row.Name = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(1).Value)
-            row.Color = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(2).Value)
-            row.SizeCode = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(3).Value)
-            row.Style = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(4).Value)
-            row.Brand = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(5).Value)
-            row.Category = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(6).Value)
-            row.Grade = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(7).Value)
-            row.SalePrice = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(8).Value)
-            row.CostPrice = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(9).Value)
-            row.Quantity = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(10).Value)
-            row.Remark = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(11).Value)
-            row.ExtraValue1 = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(12).Value)
-            row.ExtraValue2 = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(13).Value)
-            row.ExtraValue3 = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(14).Value)
+            row.Suffix = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(0).Value)
+            row.Prefix = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(1).Value)
+            row.Header = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(2).Value)
+            row.Footer = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(3).Value)
+            row.Tag = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(4).Value)
+            row.Alias = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(5).Value)
+            row.Message = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(6).Value)
+            row.Comment = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(7).Value)
+            row.Rate = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(8).Value)
+            row.Scale = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(9).Value)
+            row.Offset = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(10).Value)
+            row.Description = CStr(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(11).Value)
+            row.Weight = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(12).Value)
+            row.Limit = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(13).Value)
+            row.Threshold = ParseValue(GetDataGridViewTwo(Me).Rows(rowIndex).Cells(14).Value)
         Catch ex As Exception
         End Try
         Return row

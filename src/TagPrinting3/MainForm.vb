@@ -25,8 +25,8 @@ Partial Friend Class MainForm
 
     Private Sub InitializeForm(sender As Object, e As EventArgs)
         Me.KeyPreview = True
-        LineTextBox4.Text = Format(DateTimePicker1.Value, Localization.ResourceStrings.GetString(50408))
-        LineTextBox3.Text = GetSessionState()
+        MyLineTextBox4.Text = Format(DateTimePicker1.Value, Localization.ResourceStrings.GetString(50408))
+        MyLineTextBox3.Text = GetSessionState()
         ConfigureGridColumns()
         _loadCount = DataGridView1.ColumnHeadersHeight
         _columnCount = DataGridView1.RowTemplate.Height
@@ -122,7 +122,7 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub HandleRowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs)
+    Private Sub HandleRowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded
         Dim rowNumber As Integer
         ' Numbering is 1-based and leaves the last row blank, so with 5 rows the first 4 show 1 to
         ' 4.
@@ -135,7 +135,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Every row is renumbered after a removal, so the numbers stay consecutive.
     ''' </summary>
-    Private Sub HandleRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs)
+    Private Sub HandleRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
         Dim rowNumber As Integer
         For i As Integer = 0 To DataGridView1.Rows.Count - 2
             rowNumber = i + 1
@@ -143,7 +143,7 @@ Partial Friend Class MainForm
         Next
     End Sub
 
-    Private Sub ValidateSelection(sender As Object, e As EventArgs)
+    Private Sub ValidateSelection(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
         Try
             ' With no row selected, SelectedRows(0) throws and the empty Catch ignores it.
             If DataGridView1.SelectedRows(0).Index = DataGridView1.Rows.Count - 1 Then
@@ -153,9 +153,9 @@ Partial Friend Class MainForm
         End Try
     End Sub
 
-    Private Sub HandleMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub HandleMouseUp(sender As Object, e As MouseEventArgs) Handles MyLineTextBox4.MouseUp
         ' The key is sent only while _cachedFlagOne is clear, meaning outside the span between the
-        ' MouseEnter and MouseLeave handled below.
+        ' picker's DropDown and CloseUp handled below.
         If Not _cachedFlagOne Then
             ' SendKeys goes to the focused control, so the focus must move to the date picker
             ' first.
@@ -164,18 +164,18 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub HandleMouseEnter(sender As Object, e As EventArgs)
+    Private Sub HandleMouseEnter(sender As Object, e As EventArgs) Handles DateTimePicker1.DropDown
         _cachedFlagOne = True
     End Sub
 
-    Private Sub HandleMouseLeave(sender As Object, e As EventArgs)
+    Private Sub HandleMouseLeave(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp
         _cachedFlagOne = False
     End Sub
 
-    Private Sub UpdateStatusText(sender As Object, e As EventArgs)
+    Private Sub UpdateStatusText(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
         ' This uses the same format resource as InitializeForm, so both show the date the same
         ' way.
-        LineTextBox4.Text = Format(DateTimePicker1.Value, Localization.ResourceStrings.GetString(50408))
+        MyLineTextBox4.Text = Format(DateTimePicker1.Value, Localization.ResourceStrings.GetString(50408))
     End Sub
 
 End Class
