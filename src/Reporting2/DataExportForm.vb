@@ -28,8 +28,7 @@ Partial Friend Class DataExportForm
     End Sub
 
     ''' <summary>
-    ''' The signature matches EventHandler so Control.Invoke can call it. With a one-element
-    ''' argument array, Invoke passes that element as dt and EventArgs.Empty as e.
+    ''' The signature matches EventHandler so Control.Invoke can call it with the table as dt.
     ''' </summary>
     Private Sub ShowData(ByVal dt As DataTable, ByVal e As System.EventArgs)
         DataGridView1.DataSource = dt
@@ -44,7 +43,7 @@ Partial Friend Class DataExportForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The query runs on the worker thread. Invoke then binds the table on the UI thread and
         ' waits, so the rows exist before RunWorkerCompleted runs.
-        Me.Invoke(New EventHandler(AddressOf ShowData), New Object() {QueryHelper.FillRangeTable(DateTimePicker1, DateTimePicker2)})
+        Me.Invoke(New EventHandler(AddressOf ShowData), New Object() {QueryHelper.FillRangeTable(DateTimePicker1, DateTimePicker2), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -160,7 +159,7 @@ Partial Friend Class DataExportForm
 
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Me.Invoke(New EventHandler(AddressOf ShowData) _
-                           , New Object() {QueryHelper.FillFilteredTable(DateTimePicker1, DateTimePicker2, sjsj)})
+                           , New Object() {QueryHelper.FillFilteredTable(DateTimePicker1, DateTimePicker2, sjsj), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted

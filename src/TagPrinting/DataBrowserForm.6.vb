@@ -201,7 +201,7 @@ Namespace TagPrinting
             End Try
         End Sub
 
-        Private Sub OnRefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton1.CheckedChanged
+        Private Sub OnRefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton1.Click
             If Me.RadioButton1.Checked Then
                 Me.MyTextBox4.Text = GetIfpValue()
             End If
@@ -211,7 +211,7 @@ Namespace TagPrinting
         ''' With the second option chosen, the key is rebuilt each time one of its inputs changes.
         ''' The handlers below do the same for the other inputs.
         ''' </summary>
-        Private Sub OnUpdateStatusBar(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton2.CheckedChanged
+        Private Sub OnUpdateStatusBar(ByVal sender As Object, ByVal e As EventArgs) Handles RadioButton2.Click
             If Me.RadioButton2.Checked Then
                 Me.MyTextBox4.Text = BuildKey()
             End If

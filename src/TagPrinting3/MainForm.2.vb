@@ -186,13 +186,13 @@ Namespace TagPrinting3
         ''' Radio one fills the code from the config value, and radio two builds the code from the
         ''' selections. ToggleEnabled makes the code editable only when radio three is checked.
         ''' </summary>
-        Private Sub UpdateStatus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
+        Private Sub UpdateStatus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.Click
             If IsRadioChecked(GetRadioButtonOne(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), GetConfigValue())
             End If
         End Sub
 
-        Private Sub UpdateTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
+        Private Sub UpdateTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
             If IsRadioChecked(GetRadioButtonTwo(Me)) Then
                 SetTextBoxText(GetTextBoxFour(Me), BuildDisplayText())
             End If
