@@ -14,6 +14,11 @@ Partial Class DataBrowserForm
     Dim classId As String
     Dim isEditing As Boolean
 
+    Public Sub New(ByVal text As String)
+        InitializeComponent()
+        searchText = text
+    End Sub
+
     Private Sub BaseForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.HiddenBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.KeyPreview = True
@@ -146,8 +151,8 @@ Partial Class DataBrowserForm
     End Sub
 
     ''' <summary>
-    ''' Shaped like EventHandler so Invoke can call it. The single argument from DoWork arrives as
-    ''' the table.
+    ''' Shaped like EventHandler so Invoke can call it. DoWork passes the table as the sender and
+    ''' EventArgs.Empty.
     ''' </summary>
     Private Sub BindTable(ByVal table As DataTable, ByVal e As System.EventArgs)
         Me.DataGridView1.DataSource = table
@@ -157,7 +162,7 @@ Partial Class DataBrowserForm
         ' Controls may only be touched on their own thread, so the query runs here and the binding
         ' is marshalled to the UI thread. Invoke waits for the binding, so RunWorkerCompleted sees
         ' the new rows. cmdstring is read when the work starts.
-        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(cmdstring)})
+        Me.Invoke(New EventHandler(AddressOf BindTable), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(cmdstring), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -279,7 +284,7 @@ Partial Class DataBrowserForm
         Try
             ' Sorting stays off so the filler row stays last, which the numbering, selection and
             ' sizing code rely on.
-            For i As Integer = 0 To Me.DataGridView1.Columns.Count - 1
+            For i = 0 To Me.DataGridView1.Columns.Count - 1
                 Me.DataGridView1.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
         Catch ex As Exception
