@@ -4,9 +4,8 @@ Imports AppCore
 ' (BarcodePrinting.BarcodePrintForm) and the printer settings page (PrinterSetup.PrinterSettingsForm),
 ' behind the login as in PurchasesTests.
 Public Class GoodsTests
-    Private Shared Function OpenScreen(ByVal errors As List(Of Exception)) As TagPrinting.DataBrowserForm
+    Private Shared Function OpenScreen() As TagPrinting.DataBrowserForm
         PurchasesTests.NewDatabase()
-        AddHandler Application.ThreadException, Sub(s, e) errors.Add(e.Exception)
         Dim screen As New TagPrinting.DataBrowserForm()
         screen.Show()
         PurchasesTests.Pump()
@@ -15,16 +14,15 @@ Public Class GoodsTests
 
     <Fact>
     Public Sub OpeningStopsAtTheCategoryTreeWhoseSqlIsHidden()
-        Dim errors As New List(Of Exception)
-        Using screen As TagPrinting.DataBrowserForm = OpenScreen(errors)
-            Assert.IsType(Of DataException)(Assert.Single(errors))
+        Using errors As New ScreenErrors(), screen As TagPrinting.DataBrowserForm = OpenScreen()
+            Assert.IsType(Of DataException)(Assert.Single(errors.Caught))
             Assert.Equal(1, screen.TreeView1.Nodes.Count)
         End Using
     End Sub
 
     <Fact>
     Public Sub NewUnlocksABlankFormAndCancelLocksItAgain()
-        Using screen As TagPrinting.DataBrowserForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting.DataBrowserForm = OpenScreen()
             screen.CheckBox1.Checked = False
             screen.MyTextBox1.Text = "旧名称"
             ' The last step asks the code counter for the next goods code; its SQL is hidden.
@@ -42,7 +40,7 @@ Public Class GoodsTests
 
     <Fact>
     Public Sub EditSaveAndDeleteStopWhereTheRecordsCodeIsEncoded()
-        Using screen As TagPrinting.DataBrowserForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting.DataBrowserForm = OpenScreen()
             screen.MyTextBox2.Text = "K001"
             ' Each first reads the form into a record, whose second code comes from a COM object
             ' named by a hidden ProgId, which CreateObject cannot make here.
@@ -55,7 +53,7 @@ Public Class GoodsTests
 
     <Fact>
     Public Sub TheDiscountedPriceFollowsPriceTimesDiscount()
-        Using screen As TagPrinting.DataBrowserForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting.DataBrowserForm = OpenScreen()
             screen.MyTextBox13.Text = "12.5"
             screen.MyTextBox14.Text = "0.8"
             Assert.Equal("10", screen.MyTextBox15.Text)
@@ -64,7 +62,7 @@ Public Class GoodsTests
 
     <Fact>
     Public Sub PrintingATagOpensTheTagWindowFromTheToolbarAndTheGridMenu()
-        Using screen As TagPrinting.DataBrowserForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting.DataBrowserForm = OpenScreen()
             For Each item As ToolStripItem In {screen.ToolStripButton5, screen.PrintTagMenuItem}
                 Using answers As New ScreenAnswers()
                     item.PerformClick()

@@ -51,8 +51,7 @@ Public Class PurchasesTests
         Raise(target, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
     End Sub
 
-    Private Shared Function OpenScreen(ByVal errors As List(Of Exception)) As TagPrinting3.MainForm
-        AddHandler Application.ThreadException, Sub(s, e) errors.Add(e.Exception)
+    Private Shared Function OpenScreen() As TagPrinting3.MainForm
         Dim screen As New TagPrinting3.MainForm()
         screen.Show()
         Pump()
@@ -68,21 +67,20 @@ Public Class PurchasesTests
     Public Sub OpensWithTheNextFreeBatchNumberAndAnEmptyGrid()
         Dim today As String = Format(Now, "yyyyMMdd")
         NewDatabase("INSERT INTO 配置基本信息 (icngtm, gicod, 手提条码) VALUES ('2024-05-01', '" & today & "001', '" & today & "001')")
-        Dim errors As New List(Of Exception)
-        Using screen As TagPrinting3.MainForm = OpenScreen(errors)
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             Assert.Equal(today & "002", screen.MyLineTextBox3.Text)
             Assert.Equal(15, screen.DataGridView1.Columns.Count)
             Assert.Equal(1, screen.DataGridView1.Rows.Count)
             ' The category tree's SQL is hidden: the empty table it gets cannot be viewed, and the
             ' load stops there.
-            Assert.IsType(Of DataException)(Assert.Single(errors))
+            Assert.IsType(Of DataException)(Assert.Single(errors.Caught))
         End Using
     End Sub
 
     <Fact>
     Public Sub AddingALineWithItsCategoryGoesOnToTheCategoryLookup()
         NewDatabase()
-        Using screen As TagPrinting3.MainForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             screen.MyTextBox2.Text = "K001"
             screen.MyTextBox1.Text = "衬衫"
             screen.MyTextBox13.Text = "99"
@@ -101,7 +99,7 @@ Public Class PurchasesTests
     <Fact>
     Public Sub PostingIsRefusedAsAlreadyPostedWhileItsStatusWordIsHidden()
         Dim path As String = NewDatabase()
-        Using screen As TagPrinting3.MainForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             AddLine(screen, "K001", 2)
             AddLine(screen, "K002", 3)
             Assert.Equal(3, screen.DataGridView1.Rows.Count)
@@ -119,7 +117,7 @@ Public Class PurchasesTests
     <Fact>
     Public Sub ClearingEmptiesTheGridAfterConfirming()
         NewDatabase()
-        Using screen As TagPrinting3.MainForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             AddLine(screen, "K001", 2)
             Using answers As New ScreenAnswers()
                 screen.ToolStripButton2.PerformClick()
@@ -134,8 +132,7 @@ Public Class PurchasesTests
         Dim today As String = Format(Now, "yyyy-MM-dd")
         NewDatabase("INSERT INTO 采购单 (手提条码, 单据日期) VALUES ('B01', '" & today & "')",
                     "INSERT INTO 配置基本信息 (id, icngtm, gicod, gibar, gipc, gidxj, girjj, gifzk, gipdg, girmk, 手提条码) VALUES (7, '" & today & "', 'B01', '供应商甲', 5, 200, 495, '', '张三', '店员甲', 'B01')")
-        Dim errors As New List(Of Exception)
-        Using screen As TagPrinting3.MainForm = OpenScreen(errors)
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             Using answers As New ScreenAnswers(Sub(picker)
                                                     Dim grid As DataGridView = CType(picker, Reporting2.DataExportForm).DataGridView1
                                                     Pump(Function() grid.Rows.Count > 0)
@@ -154,7 +151,7 @@ Public Class PurchasesTests
     <Fact>
     Public Sub PrintingATagOpensTheTagWindowForTheClickedLine()
         NewDatabase()
-        Using screen As TagPrinting3.MainForm = OpenScreen(New List(Of Exception))
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
             AddLine(screen, "K001", 2)
             screen.DataGridView1.CurrentCell = screen.DataGridView1.Rows(0).Cells(0)
             Click(screen.DataGridView1)
@@ -163,6 +160,22 @@ Public Class PurchasesTests
                 Assert.Contains(answers.Shown, Function(f) TypeOf f Is BarcodePrinting.BarcodePrintForm)
             End Using
         End Using
+    End Sub
+End Class
+
+' Collects what the screens' message loop raises while it lives (a Load or a worker's completion
+' that fails), so that no error window stops the run.
+Friend Class ScreenErrors
+    Implements IDisposable
+    Public ReadOnly Caught As New List(Of Exception)
+    Private ReadOnly _handler As Threading.ThreadExceptionEventHandler = Sub(sender, e) Caught.Add(e.Exception)
+
+    Public Sub New()
+        AddHandler Application.ThreadException, _handler
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, _handler
     End Sub
 End Class
 
