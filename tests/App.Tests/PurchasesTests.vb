@@ -149,6 +149,34 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
+    Public Sub BrowsingForAnItemFillsTheEntryFieldsFromThePickedGoods()
+        NewDatabase()
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
+            Using answers As New ScreenAnswers(Sub(browser)
+                                                    Settings2.Slot23 = New Startup.StartupState() With {.Subtitle = "K009", .Title = "衬衫", .Summary = "1009", .Height = 99, .Offset = 40}
+                                                    browser.Close()
+                                                End Sub)
+                Click(screen.CrystalButton2)
+                Assert.Contains(answers.Shown, Function(f) TypeOf f Is App.DataBrowser.DataBrowserForm)
+            End Using
+            Assert.Equal({"衬衫", "K009", "1009", "99", "40"}, {screen.MyTextBox1.Text, screen.MyTextBox2.Text, screen.MyTextBox4.Text, screen.MyTextBox13.Text, screen.MyTextBox16.Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingABatchThatWasNeverSavedIsRefused()
+        Dim path As String = NewDatabase()
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
+            Using answers As New ScreenAnswers()
+                screen.ToolStripButton3.PerformClick()
+                ' The question, then the notice that no such batch exists.
+                Assert.Equal(2, answers.Shown.Count)
+            End Using
+            Assert.Equal(0L, CLng(Query(path, "SELECT COUNT(*) FROM 配置基本信息")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintingATagOpensTheTagWindowForTheClickedLine()
         NewDatabase()
         Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
