@@ -6,12 +6,10 @@ Partial Friend Class MainForm
 
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents 删除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 打印吊牌ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Private _headerHeight As Integer
 
-    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim notBusy As Boolean
 
         Call SetFormKeyPreview(Me, True)
@@ -22,7 +20,7 @@ Partial Friend Class MainForm
         ' data is loaded.
         _headerHeight = GetGridColumnHeadersHeight(GetDataGridView1(Me))
         _savedColumnIndex = GetRowHeight(GetGridRowTemplate(GetDataGridView1(Me)))
-        Call InitializeData()
+        Call RefreshGrid()
         Call BuildTreeNodes()
         ' Progress reporting and cancellation must be switched on before the worker starts.
         Call SetBackgroundWorkerReportsProgress(GetHiddenRecordValue(Me), True)
@@ -192,7 +190,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub HandleMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyLineTextBox4.MouseUp
         Dim result As Boolean
 
         ' While the context menu is open, _isPrinting is true, so mouse-up does nothing. This
@@ -207,16 +205,16 @@ Partial Friend Class MainForm
         Call SendKeysText(GetKeyboard(GetPrimaryState()), ResourceStrings.GetString(50482))
     End Sub
 
-    Private Sub HandleMenuOpened(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleMenuOpened(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.DropDown
         ' Set on open and reset on close, so the flag is true only while the menu is shown.
         _isPrinting = True
     End Sub
 
-    Private Sub HandleMenuClosed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleMenuClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.CloseUp
         _isPrinting = False
     End Sub
 
-    Private Sub HandleRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
         ' Uses the same format string as HandleLoad, so the text box matches the picker after a
         ' refresh.
         Call SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDateTimePickerValue(GetDateTimePicker1(Me)), ResourceStrings.GetString(50408)))

@@ -14,7 +14,7 @@ Namespace TagPrinting2
         ''' Each list is refilled only when its flag is set, and an empty first entry is added so
         ''' the user can pick a blank value.
         ''' </summary>
-        Private Sub OnWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs)
+        Private Sub OnWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
             If _isPageCached Then
                 MyComboBox1.Items.Clear()
                 MyComboBox1.Items.Add("")
@@ -98,11 +98,11 @@ Namespace TagPrinting2
             MyTextBox16.Text = NumberToText(settings.Rate)
         End Sub
 
-        Private Sub BeginDrag(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub BeginDrag(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox9.DropDown
             _isDragging = True
         End Sub
 
-        Private Sub OnMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyComboBox9.MouseUp
             ' The drop-down is closed only if the mouse-up ends a press that BeginDrag flagged;
             ' the flag is cleared last so it is still set while the item refreshes.
             If _isDragging Then
@@ -113,11 +113,11 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub EndDrag(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub EndDrag(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox9.DropDownClosed
             _isDragging = False
         End Sub
 
-        Private Sub SelectTreeNode(ByVal node As System.Windows.Forms.TreeNode)
+        Private Sub SelectTreeNode(ByVal node As System.Windows.Forms.TreeNode) Handles TreeViewComboBox1.NodeAction
             ' The flag is cleared first so the mouse-up that follows a node choice does not close
             ' the list and refresh the tree again.
             _isDragging = False
@@ -125,14 +125,14 @@ Namespace TagPrinting2
             MyComboBox9.Focus()
         End Sub
 
-        Private Sub OnMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnMouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PngButton3.MouseClick
             Dim dialog As New ClientUi.MainForm(Localization.ResourceStrings.GetString(28888))
             dialog.ShowDialog()
             ' The tree is rebuilt after the dialog closes, so entries changed there show up.
             BuildTreeNodes()
         End Sub
 
-        Private Sub LoadItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub LoadItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyComboBox9.TextChanged
             Dim record As New Record()
             record = CType(GetIndexValue(MyComboBox9.Text), Record)
             ' With no Notes, the choices come from _dataSource; otherwise they come from the
@@ -173,19 +173,19 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub UpdateOutput(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateOutput(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
             If RadioButton1.Checked Then
                 MyTextBox4.Text = GetCbValue()
             End If
         End Sub
 
-        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If
         End Sub
 
-        Private Sub SetPanelVisible(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub SetPanelVisible(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.CheckedChanged
             ' MyTextBox4 can be edited by hand only in the RadioButton3 mode. The other two modes
             ' overwrite it from the chosen entries.
             If RadioButton3.Checked Then
@@ -195,13 +195,13 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub RefreshTotals(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshTotals(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox1.TextChanged
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If
         End Sub
 
-        Private Sub UpdateProduct(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub UpdateProduct(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyTextBox15.Enter
             ' The product is filled in only while MyTextBox15 reads as zero, so a value the user
             ' typed is kept. For example, 3 and 20 give 60.
             If ParseNumber(MyTextBox15.Text) = 0 Then
@@ -209,7 +209,7 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub RefreshStatusText(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshStatusText(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
             ' When CheckBox2 is checked, the text in MyTextBox4 is left as it is even in the
             ' RadioButton1 mode.
             If Not CheckBox2.Checked And RadioButton1.Checked Then
@@ -217,19 +217,19 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub RefreshSummaryLine(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshSummaryLine(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox2.TextChanged
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If
         End Sub
 
-        Private Sub RefreshTotalLabel(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshTotalLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox5.TextChanged
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If
         End Sub
 
-        Private Sub RefreshCounts(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshCounts(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyComboBox6.TextChanged
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If

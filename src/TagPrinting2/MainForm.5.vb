@@ -14,7 +14,7 @@ Namespace TagPrinting2
         ''' Every handler repeats this permission check and returns before any field or record
         ''' changes when it fails.
         ''' </summary>
-        Private Sub HandleMouseAction(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Private Sub HandleMouseAction(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CrystalButton1.MouseClick
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
@@ -65,7 +65,7 @@ Namespace TagPrinting2
             ' Threshold is Scale times Offset times Weight, so Scale 10, Offset -2 and Weight 0.8
             ' give -16.
             item.Threshold = item.Scale * item.Offset * item.Weight
-            zjo(item)
+            AddRecordToGrid(item)
             ResetCbState()
 
             ' With check box 1 ticked the fields keep their values for the next entry; otherwise
@@ -80,7 +80,7 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub RefreshStatus(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton6.Click
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
@@ -92,7 +92,7 @@ Namespace TagPrinting2
             SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDateTimePickerValue(GetDateTimePicker1(Me)), ResourceStrings.agff(50408)))
         End Sub
 
-        Private Sub ConfirmAndSave(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ConfirmAndSave(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton5.Click
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
@@ -103,11 +103,11 @@ Namespace TagPrinting2
             Dim confirm As New ConfirmDialog(ResourceStrings.agff(50682), ResourceStrings.agff(12512))
             If ShowFormDialog(confirm) = DialogResult.OK Then
                 ConfigureColumns()
-                zjp()
+                RefreshGrid()
             End If
         End Sub
 
-        Private Sub HandleRecalculate(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleRecalculate(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton3.Click
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
@@ -141,14 +141,14 @@ Namespace TagPrinting2
                 ShowFormDialog(done)
 
                 ConfigureColumns()
-                zjp()
+                RefreshGrid()
                 SetTextBoxText(GetMyLineTextBox3(Me), LoadYtrValue())
                 SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDateTimePickerValue(GetDateTimePicker1(Me)), ResourceStrings.agff(50408)))
                 ApplySettings(New TimingState)
             End If
         End Sub
 
-        Private Sub HandleDialogClose(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleDialogClose(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton1.Click
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
@@ -159,7 +159,7 @@ Namespace TagPrinting2
             Dim confirm As New ConfirmDialog(ResourceStrings.agff(50500), ResourceStrings.agff(12512))
             If ShowFormDialog(confirm) = DialogResult.OK Then
                 ConfigureColumns()
-                zjp()
+                RefreshGrid()
                 SetTextBoxText(GetMyLineTextBox3(Me), LoadYtrValue())
                 SetTextBoxText(GetMyLineTextBox4(Me), FormatValue(GetDateTimePickerValue(GetDateTimePicker1(Me)), ResourceStrings.agff(50408)))
                 SetTextBoxText(GetMyLineTextBox2(Me), "")
@@ -168,7 +168,7 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub BuildReportRows(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub BuildReportRows(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton4.Click
             Dim allowed As Boolean = CheckAlValues(ResourceStrings.agff(4340), DirectCast(Settings2.Slot09, bi.AppSettings).gwk, DirectCast(Settings2.Slot09, bi.AppSettings).gwi)
             If Not allowed Then
                 Dim denied As New TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))

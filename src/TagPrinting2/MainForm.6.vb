@@ -13,7 +13,7 @@ Partial Class MainForm
     ''' Needs the permission checked by CheckAlValues. Otherwise it shows the denied dialog and does
     ''' nothing else.
     ''' </summary>
-    Private Sub SelectSession_Click(ByVal e As System.Object, ByVal n As System.EventArgs)
+    Private Sub SelectSession_Click(ByVal e As System.Object, ByVal n As System.EventArgs) Handles ToolStripButton2.Click
         Dim report As go.ReportForm
         Dim deniedForm As Dialogs.TitleDragForm
 
@@ -49,10 +49,10 @@ Partial Class MainForm
 #End Region
 
 #Region "LoadWorker_DoWork"
-    Private Sub LoadWorker_DoWork(ByVal e As System.Object, ByVal n As System.ComponentModel.DoWorkEventArgs)
+    Private Sub LoadWorker_DoWork(ByVal e As System.Object, ByVal n As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' The lookup runs on the worker thread. Only the resulting table is passed to the UI
         ' thread through InvokeControl.
-        InvokeControl(Me, New System.EventHandler(AddressOf OnDataTableChanged), New Object() {GetGjYriValue(CType(AppCore.Settings2.Destination, Sessions.Session).Prefix)})
+        InvokeControl(Me, New System.EventHandler(AddressOf LoadRecords), New Object() {GetGjYriValue(CType(AppCore.Settings2.Destination, Sessions.Session).Prefix), System.EventArgs.Empty})
     End Sub
 #End Region
 
@@ -100,7 +100,7 @@ Partial Class MainForm
 #End Region
 
 #Region "BarcodeTextBox_KeyPress"
-    Private Sub BarcodeTextBox_KeyPress(ByVal e As System.Object, ByVal n As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub BarcodeTextBox_KeyPress(ByVal e As System.Object, ByVal n As System.Windows.Forms.KeyPressEventArgs) Handles MyTextBox3.KeyPress
         Dim 按下回车键 As Boolean
 
         按下回车键 = (GetKeyChar(n) = Chr(13))
@@ -118,7 +118,7 @@ Partial Class MainForm
 #End Region
 
 #Region "BarcodeTextBox_MouseClick"
-    Private Sub BarcodeTextBox_MouseClick(ByVal e As System.Object, ByVal n As System.Windows.Forms.MouseEventArgs)
+    Private Sub BarcodeTextBox_MouseClick(ByVal e As System.Object, ByVal n As System.Windows.Forms.MouseEventArgs) Handles CrystalButton2.MouseClick
         ShowItemBrowser()
     End Sub
 #End Region
@@ -159,7 +159,7 @@ Partial Class MainForm
 #End Region
 
 #Region "SaveSession_MouseClick"
-    Private Sub SaveSession_MouseClick(ByVal e As System.Object, ByVal n As System.Windows.Forms.MouseEventArgs)
+    Private Sub SaveSession_MouseClick(ByVal e As System.Object, ByVal n As System.Windows.Forms.MouseEventArgs) Handles CrystalButton3.MouseClick
         Dim existingSession As Sessions.Session
         Dim confirm As App.Dialogs2.ConfirmDialog
         Dim totalQuantity As Long
@@ -280,8 +280,8 @@ Partial Class MainForm
 
             ' A non-empty Code means an existing row came back, and the line quantity is added to
             ' it. Otherwise a new row is built from the line.
-            If CompareTexts(appState.Code, "", False) <> 0 Then
-                appState.Quantity = appState.Quantity + record.Offset
+            If CompareTexts(appState.nzj, "", False) <> 0 Then
+                appState.nzs = appState.nzs + record.Offset
                 ' The line is passed to IsGjYrnValid only when the preceding call returns True.
                 If IsNbObbValid(appState) Then
                     IsGjYrnValid(record)

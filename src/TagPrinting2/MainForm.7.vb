@@ -4,31 +4,30 @@ Partial Class MainForm
 
     Private Function BuildRow(ByVal timing As Scheduling.TimingState) As dd.AppState
         Dim state As New dd.AppState
-        state.Suffix = timing.Suffix
-        state.Prefix = timing.Prefix
-        state.Code = CStr(AppCore.Settings2.ExecuteSteps(Trim(timing.Suffix), 2))
-        state.Subtitle = timing.Subtitle
-        state.Header = timing.Header
-        state.Footer = timing.Footer
-        ' Footer must hold a Record: any other type throws InvalidCastException, and Nothing
-        ' throws on reading Title.
-        state.RecordTitle = CType(timing.Footer, App.Entities.Record).Title
-        state.Tag = timing.Tag
-        state.[Alias] = timing.[Alias]
-        state.Message = timing.Message
-        state.Comment = timing.Comment
-        state.Offset = timing.Offset
-        state.Description = timing.Description
-        state.Rate = timing.Rate
-        state.Scale = timing.Scale
-        state.Quantity = 1
-        state.Remark = ""
+        state.nzh = timing.Suffix
+        state.nzi = timing.Prefix
+        state.nzj = CStr(AppCore.Settings2.ExecuteSteps(Trim(timing.Suffix), 2))
+        state.nzk = timing.Subtitle
+        state.nzl = timing.Header
+        state.nzm = timing.Footer
+        ' Footer holds the category name; its Record gives the title, as in ToStartupState.
+        state.nzn = CType(GetIndexValue(timing.Footer), App.Entities.Record).Title
+        state.nzo = timing.Tag
+        state.nzp = timing.[Alias]
+        state.nzq = timing.Message
+        state.nzr = timing.Comment
+        state.nzs = timing.Offset
+        state.nzt = timing.Description
+        state.nzu = timing.Rate
+        state.nzw = timing.Scale
+        state.nzx = 1
+        state.nzv = ""
 
         Return state
     End Function
 
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintTagMenuItem.Click
 
         ' _currentTag must already hold a StartupState; before any row has been loaded it is
         ' Nothing, and reading Subtitle throws.
@@ -38,7 +37,7 @@ Partial Class MainForm
         End If
     End Sub
 
-    Private Sub LoadCurrentRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub LoadCurrentRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseClick
 
         Try
             Dim rowIndex As Long = -1
@@ -71,7 +70,7 @@ Partial Class MainForm
         End Try
     End Sub
 
-    Private Sub OnFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         App.Forms4.MainForm.IsPaymentEnabled = False
     End Sub
 End Class

@@ -29,7 +29,6 @@ Partial Friend Class MainForm
     Friend WithEvents MyPanel2 As FormControls.HoverTrackingPanel
     Friend WithEvents MyTextBox3 As InputControls.CustomTextBox
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
-    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents PngButton7 As App.Ui4.ImageButton
     Friend WithEvents PngButton6 As App.Ui4.ImageButton
     Friend WithEvents PngButton5 As App.Ui4.ImageButton
@@ -40,48 +39,30 @@ Partial Friend Class MainForm
     Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
-    Friend WithEvents ComboBox6 As SelectionControls.SearchComboBox
-    Friend WithEvents ComboBox5 As SelectionControls.SearchComboBox
-    Friend WithEvents ComboBox4 As SelectionControls.SearchComboBox
-    Friend WithEvents ComboBox3 As SelectionControls.SearchComboBox
-    Friend WithEvents ComboBox2 As SelectionControls.SearchComboBox
-    Friend WithEvents ComboBox9 As SelectionControls.SearchComboBox
-    Friend WithEvents TreeViewComboBox As TreeEditor.TreeEditorPanel
-    Friend WithEvents TextBox16 As InputControls.CustomTextBox
-    Friend WithEvents TextBox15 As InputControls.CustomTextBox
-    Friend WithEvents TextBox14 As InputControls.CustomTextBox
-    Friend WithEvents TextBox13 As InputControls.CustomTextBox
-    Friend WithEvents TextBox4 As InputControls.CustomTextBox
-    Friend WithEvents TextBox2 As InputControls.CustomTextBox
-    Friend WithEvents TextBox1 As InputControls.CustomTextBox
-    Friend WithEvents Panel1 As FormControls.HoverTrackingPanel
-    Friend WithEvents ComboBox1 As SelectionControls.SearchComboBox
-    Friend WithEvents FourthLineTextBox As TextControls.UnderlinedTextBox
-    Friend WithEvents DatePickerControl As System.Windows.Forms.DateTimePicker
-    Friend WithEvents FifthLabel As System.Windows.Forms.Label
-    Friend WithEvents FourthLabel As System.Windows.Forms.Label
-    Friend WithEvents LineTextBox3 As TextControls.UnderlinedTextBox
+    Friend WithEvents MyLineTextBox4 As TextControls.UnderlinedTextBox
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents MyLineTextBox3 As TextControls.UnderlinedTextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents LineTextBox2 As TextControls.UnderlinedTextBox
-    Friend WithEvents FourthToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ThirdToolSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ThirdToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SecondToolSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SecondToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents FirstToolSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents FirstToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents FourthToolSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
-    Friend WithEvents FifthToolButton As System.Windows.Forms.ToolStripButton
-    Friend WithEvents FifthToolSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SixthToolButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MyLineTextBox2 As TextControls.UnderlinedTextBox
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
     Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents SecondSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents FirstSplitter As System.Windows.Forms.Splitter
-    Friend WithEvents Panel3 As FormControls.HoverTrackingPanel
-    Friend WithEvents DataGridView As System.Windows.Forms.DataGridView
-    Friend WithEvents ContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents MyPanel3 As FormControls.HoverTrackingPanel
     Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintTagMenuItem As System.Windows.Forms.ToolStripMenuItem
 
