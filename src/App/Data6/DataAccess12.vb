@@ -45,8 +45,8 @@ Class DataAccess12
         End If
     End Function
 
-    Public Shared Function ReadRecord(ByVal sort As Object) As Storage.LookupState
-        Dim Info As New Storage.LookupState
+    Public Shared Function ReadRecord(ByVal sort As Object) As Global.Storage.LookupState
+        Dim Info As New Global.Storage.LookupState
         Dim Conn As OleDb.OleDbConnection = CType(AppCore.Settings2.Slot12, DataAccess9.DatabaseConnector).GetOleDbConnection()
         Dim sql As String = Localization.ResourceStrings.agff(32652) & CStr(sort) & Localization.ResourceStrings.agff(7972)
 
@@ -83,8 +83,8 @@ Class DataAccess12
         If PARAMETER Then
             Command.Parameters.AddRange(sqlparameter)
         End If
-        sqlparameter(0).Value = CType(e, Storage.LookupState).Title
-        sqlparameter(1).Value = CType(e, Storage.LookupState).Caption
+        sqlparameter(0).Value = CType(e, Global.Storage.LookupState).Title
+        sqlparameter(1).Value = CType(e, Global.Storage.LookupState).Caption
         If Command.ExecuteNonQuery() > 0 Then
             Return True
         Else
@@ -98,7 +98,7 @@ Class DataAccess12
         Dim Conn As OleDb.OleDbConnection
         Dim Command As OleDb.OleDbCommand
         Dim PARAMETER As Boolean
-        sql = Localization.ResourceStrings.agff(32830) & CStr(CType(e, Storage.LookupState).Title) & Localization.ResourceStrings.agff(7972)
+        sql = Localization.ResourceStrings.agff(32830) & CStr(CType(e, Global.Storage.LookupState).Title) & Localization.ResourceStrings.agff(7972)
         sqlparameter = New OleDb.OleDbParameter() {New OleDb.OleDbParameter("?", OleDb.OleDbType.VarChar), New OleDb.OleDbParameter("?", OleDb.OleDbType.VarChar)}
         Conn = CType(AppCore.Settings2.Slot12, DataAccess9.DatabaseConnector).GetOleDbConnection()
         Command = New OleDb.OleDbCommand(sql, Conn)
@@ -106,8 +106,8 @@ Class DataAccess12
         If PARAMETER Then
             Command.Parameters.AddRange(sqlparameter)
         End If
-        sqlparameter(0).Value = CType(e, Storage.LookupState).Title
-        sqlparameter(1).Value = CType(e, Storage.LookupState).Caption
+        sqlparameter(0).Value = CType(e, Global.Storage.LookupState).Title
+        sqlparameter(1).Value = CType(e, Global.Storage.LookupState).Caption
         If Command.ExecuteNonQuery() > 0 Then
             Return True
         Else
@@ -130,9 +130,9 @@ Class DataAccess12
     End Function
 
     Public Shared Function NextCode() As String
-        Dim Info As Storage.LookupState
+        Dim Info As Global.Storage.LookupState
         Dim Code As Double
-        Info = New Storage.LookupState
+        Info = New Global.Storage.LookupState
         Info = ReadRecord(Localization.ResourceStrings.agff(27592))
         If CStr(Info.Title) = "" Then
             Info.Title = Localization.ResourceStrings.agff(27592)
@@ -150,8 +150,8 @@ Class DataAccess12
     End Function
 
     Public Shared Sub BumpVersion()
-        Dim Info As Storage.LookupState
-        Info = New Storage.LookupState
+        Dim Info As Global.Storage.LookupState
+        Info = New Global.Storage.LookupState
         Info = ReadRecord(Localization.ResourceStrings.agff(27592))
         If CStr(Info.Title) = "" Then
             Info.Title = Localization.ResourceStrings.agff(27592)
