@@ -173,13 +173,13 @@ Namespace TagPrinting2
             End If
         End Sub
 
-        Private Sub UpdateOutput(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
+        Private Sub UpdateOutput(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.Click
             If RadioButton1.Checked Then
                 MyTextBox4.Text = GetCbValue()
             End If
         End Sub
 
-        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
+        Private Sub UpdateSummary(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
             If RadioButton2.Checked Then
                 MyTextBox4.Text = BuildSummaryText()
             End If

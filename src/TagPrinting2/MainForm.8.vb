@@ -31,17 +31,17 @@ Partial Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Reads the brand list and the size lists for OnWorkerCompleted and LoadItems, from the data
-    ''' classes whose records BuildSummaryText and LoadItems look up. A list whose read fails
-    ''' keeps its flag False, so its combo is left as it is.
+    ''' Reads the lists that OnWorkerCompleted puts into combos 1, 3, 2, 4 and 5, and the size lists
+    ''' that LoadItems falls back on, from the data classes TagPrinting3's list worker reads. Each
+    ''' flag is its reader's result, so a list that reads no rows leaves its combo as it is.
     ''' </summary>
     Private Sub ListWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim brands As String() = Nothing
-        Dim sizes As String() = Nothing
-        _hasSortKey = App.Data3.OleDbHelper.ReadStringColumn(brands)
-        _columnItems = brands
-        _checkOnLoad = Global.DataAccess.DatabaseReader.TryFillRows(sizes)
-        _dataSource = sizes
+        _isPageCached = Persistence.OleDbHelpers.FillStringArray(_lineItems)
+        _isLocked = App.Data5.DatabaseHelper.ReadRecords(_pageItems)
+        _hasSortKey = App.Data4.OleDbQueries.FillStringArray(_columnItems)
+        _hasChanges = App.Data3.OleDbHelper.ReadStringColumn(_gridState)
+        _hasSettingsSnapshot = App.Data2.DataAccess12.ReadStringColumn(_itemValues)
+        _checkOnLoad = Global.DataAccess.DatabaseReader.TryFillRows(_dataSource)
     End Sub
 
     ''' <summary>
@@ -1645,7 +1645,7 @@ Partial Class MainForm
     End Function
 
     Friend Shared Function GetBuValue(ByVal key As Object) As Object
-        Return App.Data3.OleDbHelper.ReadRecord(key)
+        Return App.Data4.OleDbQueries.ReadPageRecord(key)
     End Function
 
     Friend Shared Function GetCgValue(ByVal key As Object) As Object

@@ -34,7 +34,7 @@ Partial Class ReportForm
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' The query runs on the worker thread. Binding the result is sent to the UI thread with
         ' Invoke, which returns only after binding, so RunWorkerCompleted sees the new rows.
-        Me.Invoke(New EventHandler(AddressOf BackgroundWorker1_PerDoWork), New Object() {App.Data7.ReportRepository.QueryByDateRange(Me.DateTimePicker1, Me.DateTimePicker2)})
+        Me.Invoke(New EventHandler(AddressOf BackgroundWorker1_PerDoWork), New Object() {App.Data7.ReportRepository.QueryByDateRange(Me.DateTimePicker1, Me.DateTimePicker2), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -94,7 +94,7 @@ Partial Class ReportForm
     Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         ' Uses the same binding routine as BackgroundWorker1. sens is set before RunWorkerAsync so
         ' the worker reads the chosen filter.
-        Me.Invoke(New EventHandler(AddressOf BackgroundWorker1_PerDoWork), New Object() {App.Data7.ReportRepository.QueryByDateRangeFiltered(Me.DateTimePicker1, Me.DateTimePicker2, sens)})
+        Me.Invoke(New EventHandler(AddressOf BackgroundWorker1_PerDoWork), New Object() {App.Data7.ReportRepository.QueryByDateRangeFiltered(Me.DateTimePicker1, Me.DateTimePicker2, sens), EventArgs.Empty})
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
