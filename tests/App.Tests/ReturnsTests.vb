@@ -251,6 +251,9 @@ Public Class ReturnsTests
     Public Sub DateBoxFollowsThePicker()
         _screen.DateTimePicker1.Value = #5/1/2024#
         Assert.Equal(Format(#5/1/2024#, ""), _screen.MyLineTextBox4.Text)
+        ' A click on the box opens the picker by keys (their text is hidden, so none are sent).
+        Raise(_screen.MyLineTextBox4, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Empty(_errors.Skip(1))
     End Sub
 
     <Fact>
