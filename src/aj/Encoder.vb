@@ -11,11 +11,7 @@ Friend Class Encoder
         Return Convert.ToBase64String(Encoding.Default.GetBytes(CStr(text)))
     End Function
 
-    ''' <summary>
-    ''' A path that names no file (a folder, or nothing there) has no text: it gives "".
-    ''' </summary>
     Public Shared Function DecodeFile(ByVal path As Object) As String
-        If Not File.Exists(CStr(path)) Then Return ""
         Return Encoding.Default.GetString(Convert.FromBase64String(File.ReadAllText(CStr(path), Encoding.Default)))
     End Function
 End Class

@@ -6,17 +6,39 @@ Public Class LoginTests
     Inherits ScreenDriver
 
     <Fact>
-    Public Sub StartSequenceRunsToTheCodesOwnRefusal()
+    Public Sub StartStopsAtTheIntegrityGateItsHiddenFileCannotPass()
         Settings2.Slot01 = ""
+        Settings2.Slot08 = ""
+        Using login As New aq.QuickLoginForm()
+            login.Show()
+            ' The licence file's name is hidden, so the gate reads the program folder and fails
+            ' there: no machine id is made and no server is asked.
+            Dim failure As Exception = Nothing
+            Try
+                PumpUntil(Function() Not login.Timer1.Enabled, 10000)
+            Catch ex As Exception
+                failure = ex
+            End Try
+            Assert.IsType(Of UnauthorizedAccessException)(failure)
+            Assert.Contains("aj.Encoder.DecodeFile", failure.StackTrace)
+            Assert.Equal("", Settings2.Slot01)
+            Assert.Equal("", Settings2.Slot08)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BehindTheGateTheHandshakeIsRefusedAndTheStartEndsAtItsOwnRefusal()
+        Settings2.Slot01 = "123456789"
         Using service = SignInServer.SignInService.Open(SignInServer.SignInService.Address)
             Using refusals As New Watcher(Of Dialogs.TitleDragForm)(Sub(notice) Throw New StopHere())
                 Using login As New aq.QuickLoginForm()
                     login.Show()
+                    login.Timer1.Enabled = False
+                    login.BackgroundWorker1.RunWorkerAsync()
                     ' The local database's name is hidden, so the sequence ends at its refusal,
                     ' whose OK would end the program: the test stops there.
                     Assert.True(PumpUntil(Function() refusals.Seen.Count > 0, 60000))
                     CloseUnwound(refusals.Seen(0))
-                    Assert.NotEqual("", Settings2.Slot01)
                     Assert.Equal(SignInServer.SignInService.Refusal, Settings2.Slot08)
                     Assert.False(login.ImagedComboBox1.Visible)
                     Assert.False(login.LinkLabel1.Enabled)
