@@ -53,6 +53,29 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AScreenClosedOnItsTabIsMadeAgainByItsMenu()
+        Dim main As App.Forms4.MainForm = OpenMainWindow("")
+        Try
+            Using notices As New Watcher(Of Form)(Sub(w) If TypeOf w Is App.Dialogs2.ConfirmDialog OrElse w.GetType().Name = "MessageBoxForm" Then w.Close())
+                For Each item As ToolStripMenuItem In {main.VIP管理ToolStripMenuItem, main.商品信息维护ToolStripMenuItem, main.采购进货ToolStripMenuItem, main.采购退货ToolStripMenuItem, main.进货记录ToolStripMenuItem, main.退货记录ToolStripMenuItem, main.前台销售ToolStripMenuItem, main.销售记录ToolStripMenuItem, main.交班管理ToolStripMenuItem, main.库存调整ToolStripMenuItem, main.库存盘存ToolStripMenuItem, main.库存查询ToolStripMenuItem, main.销售统计ToolStripMenuItem, main.进货统计ToolStripMenuItem, main.库存统计ToolStripMenuItem}
+                    item.PerformClick()
+                    Pump(200)
+                    Dim first As Form = Front(main)
+                    ' Its closing clears the main window's flag for it, so the menu makes a new one.
+                    first.Close()
+                    Pump(200)
+                    item.PerformClick()
+                    Pump(200)
+                    Assert.IsType(first.GetType(), Front(main))
+                    Assert.NotSame(first, Front(main))
+                Next
+            End Using
+        Finally
+            Leave(main)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NavigationButtonOpensTheSameTabAsItsMenuItem()
         Dim main As App.Forms4.MainForm = OpenMainWindow("")
         Try
