@@ -14,14 +14,7 @@ Public Class BaseInfoTests
     Private ReadOnly _window As ClientUi.MainForm
 
     Public Sub New()
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(AppCore.Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase()
         AppCore.Settings2.Slot09 = New bi.AppSettings()
         AddHandler Application.ThreadException, AddressOf OnThreadException
         AddHandler _timer.Tick, AddressOf AnswerDialogs

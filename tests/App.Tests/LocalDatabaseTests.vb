@@ -1,21 +1,8 @@
-Imports Mono.Data.Sqlite
-
 ' The local database (Settings2.Slot12, OleDb in the program) on a SQLite file made from the shipped schema.
 Public Class LocalDatabaseTests
-    Private Shared Function NewDatabase() As String
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Return path
-    End Function
-
     <Fact>
     Public Sub CustomerRowsAreWrittenAndReadThroughSlot12()
-        Assert.True(AppCore.Settings2.Slot12.TryConnect(NewDatabase(), ""))
+        UseDatabase()
         Dim record As New App.Timing2.SessionInfo() With {.Label = "张三", .Timestamp = #5/1/2024#, .Rate = 1.5, .Amount = 2, .Total = 3.25, .Title = "K01", .Note = "备注", .Description = "东街"}
         Assert.True(DataAccess6.QueryHelper.InsertRecord(record))
         record.Total = 4.5

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Reflection
-Imports Mono.Data.Sqlite
 
 ' The parts of the program that no screen opens (issue 23), each through what it is for.
 Public Class PartsTests
@@ -93,14 +92,7 @@ Public Class PartsTests
     ' code's empty table.
     <Fact>
     Public Sub DashboardLoadsPagedOrWholeIntoTheGridAndShowsAnEmptyTableWhenItsSqlFails()
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(AppCore.Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase()
         Dim grid As New App.Browser2.DashboardControl With {.Dock = DockStyle.Fill, .PagingEnabled = True, .TableName = "clkh"}
         Dim jobs As Integer
         AddHandler grid.CurrentJob, Sub() jobs += 1

@@ -7,16 +7,7 @@ Imports AppCore
 ' Slot12 on a SQLite file made from the shipped schema.
 Public Class PurchasesTests
     Friend Shared Function NewDatabase(ParamArray rows As String()) As String
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            For Each sql As String In {IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql"))}.Concat(rows)
-                Using command As New SqliteCommand(sql, connection)
-                    command.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
-        Assert.True(Settings2.Slot12.TryConnect(path, ""))
+        Dim path As String = UseDatabase(rows)
         Settings2.Slot09 = New bi.AppSettings()
         Return path
     End Function

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Mono.Data.Sqlite
 Imports AppCore
 
 ' Purchase returns (TagPrinting2.MainForm) and its batch picker (go.ReportForm), behind the login:
@@ -17,14 +16,7 @@ Public Class ReturnsTests
 
     Public Sub New()
         Settings2.Slot09 = New bi.AppSettings() With {.gwf = "店员甲"}
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase()
         AddHandler Application.ThreadException, _onError
         Dim host As New i.TabControlHost With {.Dock = DockStyle.Fill}
         _window.Controls.Add(host)

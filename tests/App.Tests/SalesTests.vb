@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports AppCore
-Imports Mono.Data.Sqlite
 
 ' The sales till (前台销售, Sales.MainForm) and the dialogs it opens, created as the main window
 ' creates it, behind the login: an operator in Settings2.Slot09 and the local database (Slot12) on
@@ -16,14 +15,7 @@ Public Class SalesTests
     Public Sub New()
         AddHandler Application.ThreadException, AddressOf OnFailure
         Settings2.Slot09 = New bi.AppSettings() With {.gwf = "店员甲"}
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Settings2.Slot12.TryConnect(path, "")
+        UseDatabase()
         Till = New Sales.MainForm()
         Till.Show()
     End Sub

@@ -7,14 +7,7 @@ Imports Mono.Data.Sqlite
 Public MustInherit Class StockScreens
     Protected Shared Sub SignIn()
         Settings2.Slot09 = New bi.AppSettings With {.gwf = "店员甲", .gwi = "店员"}
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Using command As New SqliteCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql")), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase()
     End Sub
 
     ' Runs a job on the form's thread and answers each window it opens modally: OK to a message or

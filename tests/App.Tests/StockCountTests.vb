@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Mono.Data.Sqlite
 
 ' The stock count screen (App.Records2.MainForm, 库存盘存) as the main window makes it, behind the
 ' login: the local database on Settings2.Slot12 and an operator in Slot09. Its dialogs are answered
@@ -14,15 +13,7 @@ Public Class StockCountTests
     End Sub
 
     Private Shared Function NewScreen(ParamArray rows As String()) As App.Records2.MainForm
-        Dim path As String = IO.Path.GetTempFileName()
-        Using connection As New SqliteConnection("Data Source=" & path)
-            connection.Open()
-            Dim schema As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "schema.sqlite.sql"))
-            Using command As New SqliteCommand(schema & String.Join(";", rows), connection)
-                command.ExecuteNonQuery()
-            End Using
-        End Using
-        Assert.True(AppCore.Settings2.Slot12.TryConnect(path, ""))
+        UseDatabase(rows)
         Dim clerk As New bi.AppSettings()
         clerk.gwf = "店员甲"
         AppCore.Settings2.Slot09 = clerk
