@@ -11,8 +11,9 @@ CREATE TABLE clkh (id INTEGER PRIMARY KEY, khmc TEXT, clrq DATETIME, yj DOUBLE, 
 CREATE TABLE 采购单 (手提条码 TEXT, 单据日期 DATETIME);
 CREATE TABLE 配置基本信息 (id INTEGER PRIMARY KEY, icngtm DATETIME, gicod TEXT, gibar TEXT, gipc DOUBLE, gidxj DOUBLE, girjj DOUBLE, gifzk TEXT, gipdg TEXT, girmk TEXT, 单据日期 DATETIME, 手提条码 TEXT);
 
--- ReportData.ReportDataLoader (Sales, hm.ReportForm, gc.SplitReportForm)
-CREATE TABLE charge (billdate DATETIME, billidentity TEXT, customerid TEXT, totalamount DOUBLE, realcash DOUBLE, debt DOUBLE);
+-- ReportData.ReportDataLoader (Sales, hm.ReportForm, gc.SplitReportForm); the bill list's blank filler row
+-- puts text into the first column of charge.*
+CREATE TABLE charge (billidentity TEXT, billdate DATETIME, customerid TEXT, totalamount DOUBLE, realcash DOUBLE, debt DOUBLE);
 CREATE TABLE chargedetail (billidentity TEXT, billdate DATETIME, goodsid TEXT);
 CREATE TABLE base_goodsinfo (goodsid TEXT, goodsname TEXT);
 

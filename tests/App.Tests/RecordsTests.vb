@@ -37,8 +37,8 @@ Friend Module RecordScreens
     End Sub
 
     ' Hosts a tab screen in a tab host, as the main window does.
-    Friend Function Open(ByVal screen As Form) As Form
-        Dim window As New Form() With {.Size = New Size(1100, 700)}
+    Friend Function Open(ByVal screen As Form, Optional ByVal width As Integer = 1100) As Form
+        Dim window As New Form() With {.Size = New Size(width, 700)}
         Dim tabs As New i.TabControlHost() With {.Dock = DockStyle.Fill}
         window.Controls.Add(tabs)
         Present(window)
@@ -48,11 +48,31 @@ Friend Module RecordScreens
 
     ' Shows a window; its workers report back through the UI thread's context, as in the program.
     Friend Function Present(ByVal window As Form) As Form
-        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        ' Mono installs its own context as a control is made, unless told not to.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(New RecordingContext())
         Failures.Clear()
         window.Show()
+        WindowsFormsSynchronizationContext.AutoInstall = True
         Return window
     End Function
+
+    ' The UI thread's context, recording what a posted callback throws: Mono drops an exception of a
+    ' worker's RunWorkerCompleted without a word, where .NET hands it on to the user.
+    Private Class RecordingContext
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly _loop As New WindowsFormsSynchronizationContext()
+
+        Public Overrides Sub Post(ByVal callback As Threading.SendOrPostCallback, ByVal state As Object)
+            _loop.Post(Sub(value)
+                           Try
+                               callback(value)
+                           Catch ex As Exception
+                               Failures.Add(ex)
+                           End Try
+                       End Sub, state)
+        End Sub
+    End Class
 
     Friend Sub WaitFor(ByVal worker As BackgroundWorker)
         Dim until As Date = Now.AddSeconds(20)
@@ -118,6 +138,10 @@ End Module
 
 Public Class RecordsTests
     Private Shared ReadOnly Today As String = Format(Now, "yyyy-MM-dd")
+    ' Mono's DataGridView rounds its Fill columns up, past the grid's width, and once the rows fill
+    ' its height (as the sales records' filler row does) it shows and hides its scroll bars for
+    ' ever. At this width the bill list's six columns and the bill lines' four fit.
+    Private Const FillingWidth As Integer = 1098
 
     <Fact>
     Public Sub SalesRecordsListTheDaysBillsAndASearchShowsOneBillsLines()
@@ -126,10 +150,12 @@ Public Class RecordsTests
                     "INSERT INTO base_goodsinfo VALUES ('G1', '长袖衬衫'), ('G2', '牛仔裤')")
         SignIn("定制配货查询")
         Dim screen As New hm.ReportForm()
-        Using Open(screen)
+        Using Open(screen, FillingWidth)
             WaitFor(screen.BackgroundWorker1)
-            ' Today's two bills; the filler row fails on the bill table's date column.
-            Assert.Equal({"XS001", "XS002"}, Column(screen.DataGridView1, "billidentity"))
+            ' Today's two bills, the blank filler row, and the columns made unsortable.
+            Assert.Empty(Failures)
+            Assert.Equal({"XS001", "XS002", ""}, Column(screen.DataGridView1, "billidentity"))
+            Assert.Equal(DataGridViewColumnSortMode.NotSortable, screen.DataGridView1.Columns(0).SortMode)
             Type(screen.MyTextBox1, "XS001")
             Click(screen.CrystalButton1)
             WaitFor(screen.BackgroundWorker2)
@@ -140,7 +166,7 @@ Public Class RecordsTests
             ' 取消 reloads the day's bills.
             screen.ToolStripButton2.PerformClick()
             WaitFor(screen.BackgroundWorker1)
-            Assert.Equal({"XS001", "XS002"}, Column(screen.DataGridView1, "billidentity"))
+            Assert.Equal({"XS001", "XS002", ""}, Column(screen.DataGridView1, "billidentity"))
         End Using
     End Sub
 
@@ -149,7 +175,7 @@ Public Class RecordsTests
         UseDatabase("INSERT INTO charge (billdate, billidentity) VALUES ('" & Today & "', 'XS001')")
         SignIn("商品资料")
         Dim screen As New hm.ReportForm()
-        Using Open(screen)
+        Using Open(screen, FillingWidth)
             WaitFor(screen.BackgroundWorker1)
             Type(screen.MyTextBox1, "XS001")
             Assert.Equal({"TitleDragForm", "TitleDragForm", "TitleDragForm"}, Answering(Sub()
@@ -158,7 +184,7 @@ Public Class RecordsTests
                 screen.ToolStripButton2.PerformClick()
             End Sub))
             Assert.False(screen.BackgroundWorker2.IsBusy)
-            Assert.Equal({"XS001"}, Column(screen.DataGridView1, "billidentity"))
+            Assert.Equal({"XS001", ""}, Column(screen.DataGridView1, "billidentity"))
         End Using
     End Sub
 
