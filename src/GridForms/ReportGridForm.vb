@@ -33,9 +33,8 @@ Namespace GridForms
         End Sub
 
         Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-            ' Control.Invoke passes a lone argument to an EventHandler as sender, so the table
-            ' reaches the handler's first parameter on the UI thread.
-            Invoke(New EventHandler(AddressOf DataGridView1_GEVEN), DataAccess4.DataGateway.QueryTable(DateTimePicker1, DateTimePicker2))
+            ' The table reaches the handler's first parameter, as sender, on the UI thread.
+            Invoke(New EventHandler(AddressOf DataGridView1_GEVEN), New Object() {DataAccess4.DataGateway.QueryTable(DateTimePicker1, DateTimePicker2), EventArgs.Empty})
         End Sub
 
         Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
@@ -151,7 +150,7 @@ Namespace GridForms
         End Sub
 
         Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
-            Invoke(New EventHandler(AddressOf DataGridView1_GEVEN), DataAccess4.DataGateway.QueryTableFiltered(DateTimePicker1, DateTimePicker2, queryMode))
+            Invoke(New EventHandler(AddressOf DataGridView1_GEVEN), New Object() {DataAccess4.DataGateway.QueryTableFiltered(DateTimePicker1, DateTimePicker2, queryMode), EventArgs.Empty})
         End Sub
 
         Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted

@@ -23,7 +23,8 @@ Public Class MembersTests
             Assert.Equal({True, True, True, True, False, False}, Modes(screen))
             Assert.False(screen.SearchComboBox1.Enabled)
             Assert.False(screen.BackgroundWorker1.IsBusy)
-            Assert.Equal(0, screen.DataGridView2.RowCount)
+            ' The list is bound, and empty.
+            Assert.Equal(0, Assert.IsType(Of DataTable)(screen.DataGridView2.DataSource).Rows.Count)
         End Using
     End Sub
 

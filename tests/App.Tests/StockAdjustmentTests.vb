@@ -163,9 +163,14 @@ Public Class StockAdjustmentTests
         Using screen As App.Forms3.MainForm = OpenScreen(New List(Of Exception))
             Pick(screen, "A01")
             Settings2.Slot22 = New db.FileRecord With {.Code = "TZ000"}
-            Dim stayed As Boolean
+            Dim stayed, bound As Boolean
             Dim shown As List(Of Type) = Run(Sub() screen.ToolStripButton2.PerformClick(), Sub(picker)
                                                                                                Dim list As DataGridView = DirectCast(picker, GridForms.ReportGridForm).DataGridView1
+                                                                                               ' Its list of the period's documents is bound (empty: its query is hidden).
+                                                                                               Do While DirectCast(picker, GridForms.ReportGridForm).BackgroundWorker1.IsBusy
+                                                                                                   Application.DoEvents()
+                                                                                               Loop
+                                                                                               bound = TypeOf list.DataSource Is DataTable
                                                                                                Dim documents As New DataTable("documents")
                                                                                                documents.Columns.Add("单号")
                                                                                                documents.Rows.Add("TZ001")
@@ -177,9 +182,26 @@ Public Class StockAdjustmentTests
                                                                                                picker.Close()
                                                                                            End Sub)
             Assert.Equal({GetType(GridForms.ReportGridForm)}, shown)
+            Assert.True(bound)
             Assert.True(stayed)
             Assert.Equal("", DirectCast(Settings2.Slot22, db.FileRecord).Code)
             Assert.Equal(2, screen.DataGridView1.RowCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnOpenedDocumentReplacesTheLinesAndTheScreenIsUsableAgain()
+        Using screen As App.Forms3.MainForm = OpenScreen(New List(Of Exception))
+            Pick(screen, "A01")
+            ' The picker hands on its pick as its hidden query would; the lines' query is hidden
+            ' too, so the document comes in with no lines, and the screen is enabled again.
+            Run(Sub() screen.ToolStripButton2.PerformClick(), Sub(picker)
+                                                                  Settings2.Slot22 = New db.FileRecord With {.Code = "TZ001"}
+                                                                  picker.Close()
+                                                              End Sub)
+            Assert.Equal("TZ001", screen.MyLineTextBox3.Text)
+            Assert.Equal(1, screen.DataGridView1.RowCount)
+            Assert.True(screen.Enabled)
         End Using
     End Sub
 End Class

@@ -39,7 +39,14 @@ Public Class StockQueryTests
             Run(Sub() Press(screen.MyTextBox3, ChrW(13)))
             Assert.Equal("A01", Field(screen, "_filterText"))
             Assert.False(screen.BackgroundWorker1.IsBusy)
-            Assert.Equal(0, screen.DataGridView1.RowCount)
+            Assert.Equal(0, Assert.IsType(Of DataTable)(screen.DataGridView1.DataSource).Rows.Count)
+            ' The totals query is hidden, so the typed text is the whole of it: one that gives two
+            ' figures gives the totals record for the totals row (which the completion does not
+            ' reach here: it stops first at the filler row's hidden member names).
+            screen.MyTextBox3.Text = "SELECT 12, 59.5"
+            Run(Sub() Press(screen.MyTextBox3, ChrW(13)))
+            Dim totals As dd.AppState = DirectCast(Field(screen, "_viewState"), dd.AppState)
+            Assert.Equal({12.0, 59.5}, {totals.nzs, totals.nzx})
         End Using
     End Sub
 

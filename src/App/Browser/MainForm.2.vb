@@ -141,8 +141,8 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub OnWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(_filterText)})
-        _viewState = _filterText
+        Invoke(New EventHandler(AddressOf OnDataSourceChanged), New Object() {Global.Data.OleDbDataAccess.GetTableByFilter(_filterText), EventArgs.Empty})
+        _viewState = Global.Data.Access.DatabaseHelper.FetchRecordWithDetails(_filterText)
     End Sub
 
     Private Sub OnWorkerRunCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

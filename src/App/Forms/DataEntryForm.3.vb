@@ -135,7 +135,7 @@ Namespace App.Forms
         End Sub
 
         Private Sub RunBackgroundLoad(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-            InvokeOnControl(Me, New EventHandler(AddressOf BindDataTable), New Object() {LoadTableData()})
+            InvokeOnControl(Me, New EventHandler(AddressOf BindDataTable), New Object() {LoadTableData(), EventArgs.Empty})
         End Sub
 
         Private Sub OnLoadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

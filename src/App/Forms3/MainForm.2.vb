@@ -208,7 +208,7 @@ Partial Friend Class MainForm
     Private Sub StartBackgroundLoad(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' DoWork runs off the UI thread, so the load is handed to HandleTableEvent through
         ' InvokeOnControl with the selected document number.
-        InvokeOnControl(Me, New EventHandler(AddressOf ImportRows), New Object() {GetTextValue(DirectCast(Settings2.Slot22, db.FileRecord).Code)})
+        InvokeOnControl(Me, New EventHandler(AddressOf ImportRows), New Object() {GetTextValue(DirectCast(Settings2.Slot22, db.FileRecord).Code), EventArgs.Empty})
     End Sub
 
     ''' <summary>
