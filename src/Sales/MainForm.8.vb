@@ -69,6 +69,7 @@ Partial Friend Class MainForm
                 ' Catch, and the row is kept.
                 If firstCell <> "" Then
                     DataGridView1.Rows.RemoveAt(CInt(row))
+                    WriteTotals()
                 End If
             Catch ex As Exception
             End Try
@@ -218,6 +219,10 @@ Partial Friend Class MainForm
                 Exit Sub
             End If
         End If
+    End Sub
+
+    Private Sub DeleteRowMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteRowMenuItem.Click
+        HandleKeyDown(sender, New System.Windows.Forms.KeyEventArgs(Keys.Delete))
     End Sub
 #End Region
 
