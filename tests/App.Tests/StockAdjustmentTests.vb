@@ -125,6 +125,24 @@ Public Class StockAdjustmentTests
     End Sub
 
     <Fact>
+    Public Sub MenuDeleteRemovesTheCurrentLineButNeverTheBlankRow()
+        Using screen As App.Forms3.MainForm = OpenScreen(New List(Of Exception))
+            Pick(screen, "A01")
+            Pick(screen, "B02")
+            Pick(screen, "C03")
+            Dim grid As DataGridView = screen.DataGridView1
+            grid.CurrentCell = grid(0, 1)
+            screen.DeleteToolStripMenuItem.PerformClick()
+            grid.CurrentCell = grid(0, 2)
+            screen.DeleteToolStripMenuItem.PerformClick()
+            Assert.Equal(3, grid.RowCount)
+            Assert.Equal({"A01", "C03"}, {grid(0, 0).Value, grid(0, 1).Value})
+            Assert.Equal({"1", "2"}, {grid.Rows(0).HeaderCell.Value, grid.Rows(1).HeaderCell.Value})
+            Assert.Null(grid(0, 2).Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub QuantityCellTakesDigitsOnly()
         Using screen As App.Forms3.MainForm = OpenScreen(New List(Of Exception))
             Pick(screen, "A01")

@@ -205,6 +205,14 @@ Partial Friend Class MainForm
         pxe(line)
     End Sub
 
+    Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteToolStripMenuItem.Click
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+        ' The blank last row stays.
+        If row < DataGridView1.Rows.Count - 1 Then
+            DataGridView1.Rows.RemoveAt(row)
+        End If
+    End Sub
+
     Friend Sub SetWorker(ByVal worker As System.ComponentModel.BackgroundWorker)
         BackgroundWorker1 = worker
     End Sub
