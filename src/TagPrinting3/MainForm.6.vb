@@ -50,6 +50,15 @@ Namespace TagPrinting3
             AddOrderRecord(record)
         End Sub
 
+        Private Sub DeleteMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteMenuItem.Click
+            Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+            ' The filler row stays.
+            If row < DataGridView1.Rows.Count - 1 Then
+                DataGridView1.Rows.RemoveAt(row)
+                FitFillerRow()
+            End If
+        End Sub
+
         ''' <summary>
         ''' The filler row keeps the height under the header and the lines, and 10 pixels when the
         ''' lines already fill the grid. It cannot be selected or edited.

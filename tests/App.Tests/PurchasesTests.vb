@@ -106,6 +106,26 @@ Public Class PurchasesTests
     End Sub
 
     <Fact>
+    Public Sub MenuDeleteRemovesTheCurrentLineAndTheFillerRowTakesItsPlace()
+        NewDatabase()
+        Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
+            AddLine(screen, "K001", 2)
+            AddLine(screen, "K002", 3)
+            AddLine(screen, "K003", 4)
+            Dim grid As DataGridView = screen.DataGridView1
+            Dim filler As Integer = grid.Rows(3).Height
+            grid.CurrentCell = grid.Rows(1).Cells(0)
+            screen.DeleteMenuItem.PerformClick()
+            grid.CurrentCell = grid.Rows(2).Cells(0)
+            screen.DeleteMenuItem.PerformClick()
+            Assert.Equal(3, grid.Rows.Count)
+            Assert.Equal({"K001", "K003", "1", "2"}, {grid.Rows(0).Cells(0).Value, grid.Rows(1).Cells(0).Value, grid.Rows(0).HeaderCell.Value, grid.Rows(1).HeaderCell.Value})
+            Assert.Equal({2.0, 4.0}, {grid.Rows(0).Cells(10).Value, grid.Rows(1).Cells(10).Value})
+            Assert.Equal(filler + grid.RowTemplate.Height, grid.Rows(2).Height)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClearingEmptiesTheGridAfterConfirming()
         NewDatabase()
         Using errors As New ScreenErrors(), screen As TagPrinting3.MainForm = OpenScreen()
