@@ -30,6 +30,15 @@ Partial Class MainForm
         DataGridView1.Rows(DataGridView1.RowCount - 1).ReadOnly = True
     End Sub
 
+    Private Sub DeleteMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteMenuItem.Click
+        Dim row As Integer = DataGridView1.CurrentCell.RowIndex
+        ' The last row stays.
+        If row < DataGridView1.RowCount - 1 Then
+            DataGridView1.Rows.RemoveAt(row)
+            FitLastRow()
+        End If
+    End Sub
+
     ''' <summary>
     ''' Reads the lists that OnWorkerCompleted puts into combos 1, 3, 2, 4 and 5, and the size lists
     ''' that LoadItems falls back on, from the data classes TagPrinting3's list worker reads. Each

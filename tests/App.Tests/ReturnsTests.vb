@@ -75,15 +75,18 @@ Public Class ReturnsTests
         Raise(target, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
     End Sub
 
-    ' The grid as "clear" leaves it, with one line as an opened batch's worker hands it to
-    ' LoadRecords (21 columns in the gateway's order).
-    Private Sub LoadOneLine()
+    ' The grid as "clear" leaves it, with a line for each code (the n-th from 0 returns n + 1
+    ' pieces, stored negative) as an opened batch's worker hands them to LoadRecords (21 columns
+    ' in the gateway's order).
+    Private Sub LoadLines(ParamArray codes As String())
         Assert.Null(Run(Sub() _screen.ToolStripButton5.PerformClick()))
         Dim table As New DataTable()
         For column As Integer = 0 To 20
             table.Columns.Add("c" & column, If(column = 0, GetType(Date), GetType(Object)))
         Next
-        table.Rows.Add(#5/1/2024#, "TH001", "供货商甲", "", "", "A001", "T恤", "上衣", "夏", "牌甲", "红", "L", 30.0, -2.0, "备注", 1.0, 59.0, -118.0, -60.0, "", "店员甲")
+        For n As Integer = 0 To codes.Length - 1
+            table.Rows.Add(#5/1/2024#, "TH001", "供货商甲", "", "", codes(n), "T恤", "上衣", "夏", "牌甲", "红", "L", 30.0, -1.0 - n, "备注", 1.0, 59.0, -59.0 - 59 * n, -30.0 - 30 * n, "", "店员甲")
+        Next
         GetType(TagPrinting2.MainForm).GetMethod("LoadRecords", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_screen, New Object() {table, EventArgs.Empty})
     End Sub
 
@@ -133,13 +136,26 @@ Public Class ReturnsTests
         Assert.Null(Run(Sub() _screen.ToolStripButton5.PerformClick()))
         Assert.Null(Run(Sub() Click(_screen.CrystalButton3)))
         Assert.Equal("TitleDragForm", _answered.Last())
-        LoadOneLine()
+        LoadLines("A001")
         Assert.Equal(2, _screen.DataGridView1.RowCount)
         Assert.Equal("A001", _screen.DataGridView1.Rows(0).Cells(0).Value)
         StoppedAt("ReportRepository.ReadRecord", Run(Sub() Click(_screen.CrystalButton3)))
         StoppedAt("BuildReportRows", Run(Sub() _screen.ToolStripButton4.PerformClick()))
         StoppedAt("HandleRecalculate", Run(Sub() _screen.ToolStripButton3.PerformClick()))
         Assert.Equal("ConfirmDialog", _answered.Last())
+    End Sub
+
+    <Fact>
+    Public Sub MenuDeleteRemovesTheCurrentLineButNeverTheLastRow()
+        LoadLines("A001", "A002", "A003")
+        Dim grid As DataGridView = _screen.DataGridView1
+        grid.CurrentCell = grid.Rows(1).Cells(0)
+        _screen.DeleteMenuItem.PerformClick()
+        grid.CurrentCell = grid.Rows(2).Cells(0)
+        _screen.DeleteMenuItem.PerformClick()
+        Assert.Equal(3, grid.RowCount)
+        Assert.Equal({"A001", "A003", "1", "2"}, {grid.Rows(0).Cells(0).Value, grid.Rows(1).Cells(0).Value, grid.Rows(0).HeaderCell.Value, grid.Rows(1).HeaderCell.Value})
+        Assert.Equal({-1.0, -3.0}, {grid.Rows(0).Cells(10).Value, grid.Rows(1).Cells(10).Value})
     End Sub
 
     <Fact>
@@ -208,7 +224,7 @@ Public Class ReturnsTests
 
     <Fact>
     Public Sub PrintTagPrintsTheClickedLine()
-        LoadOneLine()
+        LoadLines("A001")
         Assert.Null(Run(Sub() _screen.PrintTagMenuItem.PerformClick()))
         Assert.Equal({"ConfirmDialog"}, _answered)
         _screen.DataGridView1.CurrentCell = _screen.DataGridView1.Rows(0).Cells(0)
