@@ -125,17 +125,33 @@ Public Class StockCountTests
         End Using
     End Sub
 
+    ' Book 5 of each of three items, the first picked twice (counted 6): the totals row follows
+    ' the repeated pick and the context-menu delete, which keeps the blank last row.
     <Fact>
-    Public Sub DeleteRowRemovesTheLineAndKeepsTheBlankRow()
+    Public Sub RepeatedPickAndDeleteRowLeaveTotalsThatAgreeWithTheLines()
         Using screen = NewScreen()
-            Run(screen, "AppendRecord", Item())
-            screen.DataGridView1.CurrentCell = screen.DataGridView1.Rows(1).Cells(0)
+            For Each code As String In {"010001", "010002", "010003", "010001"}
+                Dim picked As dd.AppState = Item()
+                picked.nzh = code
+                screen.MyTextBox3.Text = code
+                WhenShown(Of RecordBrowser.RecordBrowserForm)(Sub(list)
+                                                                  Pump(list.BackgroundWorker1)
+                                                                  AppCore.Settings2.Slot24 = picked
+                                                                  list.Close()
+                                                              End Sub)
+                Run(screen, "OnKeyPressed", screen.MyTextBox3, New KeyPressEventArgs(ChrW(13)))
+            Next
+            Dim grid As DataGridView = screen.DataGridView1
+            Dim totals As Func(Of String()) = Function() {screen.DataGridView2.Columns(9).HeaderText, screen.DataGridView2.Columns(10).HeaderText, screen.DataGridView2.Columns(11).HeaderText}
+            Assert.Equal(4, grid.RowCount)
+            Assert.Equal({"15", "16", "1"}, totals())
+            grid.CurrentCell = grid.Rows(1).Cells(0)
             screen.DeleteToolStripMenuItem.PerformClick()
-            Assert.Equal(2, screen.DataGridView1.RowCount)
-            screen.DataGridView1.CurrentCell = screen.DataGridView1.Rows(0).Cells(0)
+            grid.CurrentCell = grid.Rows(2).Cells(0)
             screen.DeleteToolStripMenuItem.PerformClick()
-            Assert.Equal(1, screen.DataGridView1.RowCount)
-            Assert.Equal("0", screen.DataGridView2.Columns(9).HeaderText)
+            Assert.Equal(3, grid.RowCount)
+            Assert.Equal({"010001", "010003", "1", "2"}, {grid.Rows(0).Cells(0).Value, grid.Rows(1).Cells(0).Value, grid.Rows(0).HeaderCell.Value, grid.Rows(1).HeaderCell.Value})
+            Assert.Equal({"10", "11", "1"}, totals())
         End Using
     End Sub
 

@@ -203,6 +203,7 @@ Partial Class MainForm
                 ' column 9 at 5 gives 4 in column 10 and -1 in column 11.
                 SetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 10), ParseNumber(GetObjectCopy(GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 10)))) + 1)
                 SetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 11), ParseNumber(GetObjectCopy(GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 10)))) - ParseNumber(GetObjectCopy(GetGridCellValue(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row)), 9)))))
+                ShowRecordDetails()
                 ClearGridSelection(GetDataGridView1(Me))
                 SetGridCellSelected(GetGridCellAt(GetGridRowCells(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), 0)), 0), False)
                 SetRowSelected(GetGridRowAt(GetGridRows(GetDataGridView1(Me)), row), True)
