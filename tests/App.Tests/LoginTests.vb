@@ -47,6 +47,37 @@ Public Class LoginTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ShopBoxPaintsItsItemsWithTheirBlankPreviews()
+        UseDatabase()
+        Using login As New aq.QuickLoginForm()
+            login.Show()
+            login.Timer1.Enabled = False
+            ' Where the start ends behind the gate: the administrator entry, then the shop list,
+            ' whose query is hidden (its reader shows the error, answered here); its rows are
+            ' handed to the list's completion as the query would give them, a manager and a clerk.
+            Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            GetType(aq.QuickLoginForm).GetMethod("StartLoginAnimation", flags).Invoke(login, Nothing)
+            Answering(Sub() PumpUntil(Function() Not login.BackgroundWorker3.IsBusy))
+            Pump(100)
+            Dim shops As New DataTable()
+            For i As Integer = 0 To 8
+                shops.Columns.Add()
+            Next
+            shops.Rows.Add("1", "", "一店", "", "", "", "", "", "")
+            shops.Rows.Add("2", "", "二店", "", "", "店员", "", "", "")
+            GetType(aq.QuickLoginForm).GetField("shopTable", flags).SetValue(login, shops)
+            GetType(aq.QuickLoginForm).GetMethod("BackgroundWorker3_RunWorkerCompleted", flags).Invoke(login, {login.BackgroundWorker3, New ComponentModel.RunWorkerCompletedEventArgs(Nothing, Nothing, False)})
+            Dim box As ComboBox = login.ImagedComboBox1
+            Assert.Equal({"管理员", "一店", "二店"}, box.Items.Cast(Of Object).Select(Function(item) item.ToString()))
+            Using canvas As New Bitmap(200, 100), g As Graphics = Graphics.FromImage(canvas)
+                For index As Integer = 0 To box.Items.Count - 1
+                    GetType(ComboBox).GetMethod("OnDrawItem", flags).Invoke(box, {New DrawItemEventArgs(g, box.Font, New Rectangle(0, 0, 200, box.ItemHeight), index, DrawItemState.None)})
+                Next
+            End Using
+        End Using
+    End Sub
+
     ' The login fields as the start leaves them revealed: the administrator entry chosen, a phone.
     Private Shared Function LoginWindow(ByVal phone As String) As aq.QuickLoginForm
         Dim login As New aq.QuickLoginForm()
