@@ -185,9 +185,7 @@ Public Class StockAdjustmentTests
             Dim shown As List(Of Type) = Run(Sub() screen.ToolStripButton2.PerformClick(), Sub(picker)
                                                                                                Dim list As DataGridView = DirectCast(picker, GridForms.ReportGridForm).DataGridView1
                                                                                                ' Its list of the period's documents is bound (empty: its query is hidden).
-                                                                                               Do While DirectCast(picker, GridForms.ReportGridForm).BackgroundWorker1.IsBusy
-                                                                                                   Application.DoEvents()
-                                                                                               Loop
+                                                                                               WaitFor(DirectCast(picker, GridForms.ReportGridForm).BackgroundWorker1)
                                                                                                bound = TypeOf list.DataSource Is DataTable
                                                                                                Dim documents As New DataTable("documents")
                                                                                                documents.Columns.Add("单号")
