@@ -121,7 +121,7 @@ Partial Friend Class MainForm
         Try
             Dim rowIndex As Long = -1
             ' A missing current cell, or an empty or non-numeric value in cell 8 or 10, throws
-            ' here. The row is then dropped and the earlier _pendingRow stays.
+            ' here. The row is then dropped and _pendingRow is reset to an empty row.
             rowIndex = DataGridView1.CurrentCell.RowIndex
             row = New dd.AppState
             row.nzh = CStr(DataGridView1.Rows(rowIndex).Cells(0).Value)
@@ -140,6 +140,7 @@ Partial Friend Class MainForm
                 _pendingRow = row
             End If
         Catch ex As Exception
+            _pendingRow = New dd.AppState
         End Try
     End Sub
 
