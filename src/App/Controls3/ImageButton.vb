@@ -13,8 +13,10 @@ Friend Class ImageButton
         Set(ByVal value As Image)
             Me.m_Image = value
             Me.Refresh()
-            ' This replaces the background even while IsActive is true.
-            Me.BackgroundImage = Me.m_Image
+            ' This replaces the background only while IsActive is false.
+            If Not Me.m_ImageMove Then
+                Me.BackgroundImage = Me.m_Image
+            End If
         End Set
     End Property
 
@@ -125,11 +127,10 @@ Friend Class ImageButton
 
     Private Sub ctlXPHM_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, Label1.MouseDown, Panel2.MouseDown
         Me.BackgroundImage = Me.DisabledImage
-        ' e is relative to the control that raised the event, so this stores that control's
-        ' top-left corner in screen coordinates, e.g. cursor (500,300) minus e (20,10) gives
-        ' (480,290).
-        Me.m_PointStart.X = System.Windows.Forms.Cursor.Position.X - e.X
-        Me.m_PointStart.Y = System.Windows.Forms.Cursor.Position.Y - e.Y
+        ' e is relative to the control that raised the event, so this stores this whole
+        ' control's top-left corner in screen coordinates, whichever child was pressed.
+        Me.m_PointStart.X = Me.PointToScreen(Point.Empty).X
+        Me.m_PointStart.Y = Me.PointToScreen(Point.Empty).Y
     End Sub
 
     Private Sub ctlXPHM_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, Label1.MouseEnter, Panel2.MouseEnter
