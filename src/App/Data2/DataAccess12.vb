@@ -33,6 +33,7 @@ Friend Class DataAccess12
             Exit Function
         End If
 
+        Try
         Do While reader.Read()
             index = index + 1
 
@@ -40,8 +41,9 @@ Friend Class DataAccess12
             values(index) = CStr(reader.GetValue(0))
 
         Loop
-
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         ReadStringColumn = True
     End Function
@@ -205,6 +207,7 @@ Friend Class DataAccess12
         sql = Localization.ResourceStrings.agff(23250) & Replace(CStr(recordId), "'", "''") & Localization.ResourceStrings.agff(7972)
         command = New OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader
+        Try
         found = reader.Read()
         If found Then
             record.ElapsedTicks = CLng(reader.GetValue(0))
@@ -219,7 +222,9 @@ Friend Class DataAccess12
             record.Weight = CDbl(reader.GetValue(9))
             record.Tag = CStr(reader.GetValue(10))
         End If
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         ReadRecordDetailed = record
     End Function
 
@@ -236,6 +241,7 @@ Friend Class DataAccess12
         sql = Localization.ResourceStrings.agff(23394) & Replace(CStr(recordId), "'", "''") & Localization.ResourceStrings.agff(7972)
         command = New OleDb.OleDbCommand(sql, connection)
         reader = command.ExecuteReader
+        Try
         found = reader.Read()
         If found Then
             record.ElapsedTicks = CLng(reader.GetValue(0))
@@ -250,7 +256,9 @@ Friend Class DataAccess12
             record.Weight = CDbl(reader.GetValue(9))
             record.Tag = CStr(reader.GetValue(10))
         End If
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         ReadRecordSummary = record
     End Function
 
