@@ -54,7 +54,7 @@ Friend Class OleDbHelper
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim dr As System.Data.OleDb.OleDbDataReader
         cn = AppCore.Settings2.Slot12.GetOleDbConnection()
-        sql = Localization.ResourceStrings.agff(30010) & CStr(key) & Localization.ResourceStrings.agff(7972)
+        sql = Localization.ResourceStrings.agff(30010) & Replace(CStr(key), "'", "''") & Localization.ResourceStrings.agff(7972)
         cmd = New System.Data.OleDb.OleDbCommand(sql, cn)
         dr = cmd.ExecuteReader()
         If dr.Read() Then
@@ -72,7 +72,7 @@ Friend Class OleDbHelper
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim dr As System.Data.OleDb.OleDbDataReader
         cn = AppCore.Settings2.Slot12.GetOleDbConnection()
-        sql = Localization.ResourceStrings.agff(30070) & CStr(key) & Localization.ResourceStrings.agff(7972)
+        sql = Localization.ResourceStrings.agff(30070) & Replace(CStr(key), "'", "''") & Localization.ResourceStrings.agff(7972)
         cmd = New System.Data.OleDb.OleDbCommand(sql, cn)
         dr = cmd.ExecuteReader()
         If dr.Read() Then
@@ -108,7 +108,7 @@ Friend Class OleDbHelper
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rwo As Boolean
-        strSql = Localization.ResourceStrings.agff(30200) & CStr(key) & Localization.ResourceStrings.agff(7972)
+        strSql = Localization.ResourceStrings.agff(30200) & Replace(CStr(key), "'", "''") & Localization.ResourceStrings.agff(7972)
         lbv = New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter(Localization.ResourceStrings.agff(22124), System.Data.OleDb.OleDbType.VarChar)}
         cn = AppCore.Settings2.Slot12.GetOleDbConnection()
         cmd = New System.Data.OleDb.OleDbCommand(strSql, cn)
@@ -123,7 +123,7 @@ Friend Class OleDbHelper
         Dim sql As String
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
-        sql = Localization.ResourceStrings.agff(30272) & CStr(key) & Localization.ResourceStrings.agff(7972)
+        sql = Localization.ResourceStrings.agff(30272) & Replace(CStr(key), "'", "''") & Localization.ResourceStrings.agff(7972)
         cn = AppCore.Settings2.Slot12.GetOleDbConnection()
         cmd = New System.Data.OleDb.OleDbCommand(sql, cn)
         Return cmd.ExecuteNonQuery() > 0
