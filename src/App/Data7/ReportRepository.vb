@@ -302,11 +302,12 @@ Namespace App.Data7
             Dim i As Integer
             Dim available As Boolean
 
-            ' Year, month and day are each read from a separate call to Now.
+            ' Year, month and day are all read from a single reading of Now.
+            Dim today As Date = Now
             baseCode = ResourceStrings.GetString(70980) &
-                Now.Year.ToString() &
-                Format(Now.Month, ResourceStrings.GetString(43774)) &
-                Format(Now.Day, ResourceStrings.GetString(43774))
+                today.Year.ToString() &
+                Format(today.Month, ResourceStrings.GetString(43774)) &
+                Format(today.Day, ResourceStrings.GetString(43774))
 
             i = 1
             Do
