@@ -168,6 +168,10 @@ Partial Class DataBrowserForm
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' Focus moves to the grid with the first row selected, so a following Enter returns that
         ' row.
+        If e.Error IsNot Nothing Then
+            Me.DataGridView1.DataSource = Nothing
+            Exit Sub
+        End If
         Me.DataGridView1.Focus()
         If Me.DataGridView1.RowCount > 0 Then
             Me.DataGridView1.ClearSelection()
@@ -189,18 +193,18 @@ Partial Class DataBrowserForm
                 Dim i As Long = -1
                 i = Me.DataGridView1.CurrentCell.RowIndex
                 Dim record As New Startup.StartupState
-                ' The query must return at least nine columns in this order. A missing column, no
-                ' current cell, or a null value in any of these cells raises an exception that is
-                ' swallowed, and the window stays open.
-                record.Subtitle = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(0).Value)
-                record.Title = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(1).Value)
-                record.Summary = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(2).Value)
-                record.Prefix = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(3).Value)
-                record.Separator = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(4).Value)
-                record.Header = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(5).Value)
-                record.Caption = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(6).Value)
-                record.Tooltip = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(7).Value)
-                record.Hint = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(8).Value)
+                ' The query must return at least nine columns in this order. A missing column or
+                ' no current cell raises an exception that is swallowed, and the window stays
+                ' open. A null value in any of these cells reads as empty text.
+                record.Subtitle = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(0).Value)
+                record.Title = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(1).Value)
+                record.Summary = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(2).Value)
+                record.Prefix = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(3).Value)
+                record.Separator = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(4).Value)
+                record.Header = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(5).Value)
+                record.Caption = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(6).Value)
+                record.Tooltip = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(7).Value)
+                record.Hint = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(8).Value)
                 ' An empty first cell marks the filler row, so that row is never returned.
                 If record.Subtitle <> "" Then
                     ' The detail is stored before Close, so it is already set once the window is
@@ -223,15 +227,15 @@ Partial Class DataBrowserForm
             Dim i As Long = -1
             i = Me.DataGridView1.CurrentCell.RowIndex
             record = New Startup.StartupState
-            record.Subtitle = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(0).Value)
-            record.Title = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(1).Value)
-            record.Summary = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(2).Value)
-            record.Prefix = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(3).Value)
-            record.Separator = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(4).Value)
-            record.Header = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(5).Value)
-            record.Caption = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(6).Value)
-            record.Tooltip = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(7).Value)
-            record.Hint = CStr(Me.DataGridView1.Rows(CInt(i)).Cells(8).Value)
+            record.Subtitle = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(0).Value)
+            record.Title = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(1).Value)
+            record.Summary = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(2).Value)
+            record.Prefix = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(3).Value)
+            record.Separator = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(4).Value)
+            record.Header = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(5).Value)
+            record.Caption = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(6).Value)
+            record.Tooltip = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(7).Value)
+            record.Hint = Convert.ToString(Me.DataGridView1.Rows(CInt(i)).Cells(8).Value)
             If record.Subtitle <> "" Then
                 AppCore.Settings2.Slot23 = Global.Data.OleDbDataAccess.ReadRecordDetail(record)
                 Me.Close()
