@@ -113,10 +113,13 @@ Partial Friend Class OleDbGateway
         Dim command = New OleDbCommand(sqlstring, conoptions)
         reader = command.ExecuteReader()
         If reader.Read() Then
-            CusOption.Id = CLng(reader.GetValue(0))
-            CusOption.UserName = CStr(reader.GetValue(1))
-            CusOption.Email = CStr(reader.GetValue(2))
-            reader.Close()
+            Try
+                CusOption.Id = CLng(reader.GetValue(0))
+                CusOption.UserName = CStr(reader.GetValue(1))
+                CusOption.Email = CStr(reader.GetValue(2))
+            Finally
+                reader.Close()
+            End Try
             Return CusOption
         End If
         reader.Close()
