@@ -29,6 +29,7 @@ Namespace App.Dialogs
         Private Shared MessageWidth As Integer
         Private Shared MessageHeight As Integer
         Private Shared MsgFont As Font
+        Private Shared BtnFont As Font
         Private Shared LastPos As Point
         Private Shared MessageSize As Size
         Private Shared MsgResult As DialogResult
@@ -55,6 +56,7 @@ Namespace App.Dialogs
             MessageHeight = 0
             ' The font family name comes from a resource string, at 9 points.
             MsgFont = New Font(ResourceStrings.agff(7412), 9, FontStyle.Regular)
+            BtnFont = New Font(ResourceStrings.agff(7432), 9, FontStyle.Regular)
             MsgMessage = String.Empty
             MsgHeader = String.Empty
         End Sub
@@ -152,7 +154,7 @@ Namespace App.Dialogs
                 .Location = objLocation
                 .Anchor = AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 .TextAlign = ContentAlignment.MiddleCenter
-                .Font = New Font(ResourceStrings.agff(7432), 9, FontStyle.Regular)
+                .Font = BtnFont
                 .FlatStyle = FlatStyle.Flat
                 .Visible = True
                 .Refresh()
@@ -380,8 +382,13 @@ Namespace App.Dialogs
 
             WinMsg.Refresh()
             ' ShowDialog blocks until the click handler disposes the form. Btn_Return holds
-            ' whatever the last click stored.
+            ' what the click stored, or Cancel if the form was closed another way.
+            Btn_Return = DialogResult.Cancel
             WinMsg.ShowDialog()
+            If WinMsg IsNot Nothing Then
+                WinMsg.Dispose()
+                WinMsg = Nothing
+            End If
             Return Btn_Return
         End Function
 
@@ -512,6 +519,7 @@ Namespace App.Dialogs
             End With
             Ln.Dispose()
             Pn.Dispose()
+            oBrush.Dispose()
         End Sub
 
         ''' <summary>
