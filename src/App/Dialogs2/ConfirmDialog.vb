@@ -93,6 +93,7 @@ Friend Class ConfirmDialog
             ' The form has no system title bar, so its Text is drawn here as the caption.
             .DrawString(Me.Text, Me.Font, backBrush2, p)
         End With
+        backBrush2.Dispose()
         backBrush.Dispose()
         borderPen.Dispose()
     End Sub
