@@ -62,8 +62,9 @@ Partial Class InputDialog
     Private Sub button3_mouseclick()
         ' This reads the rounded text, so a shortfall under 0.005 shows as 0.00 and is accepted.
         If (Val(MyTextBox3.Text) < 0.0#) Then
-            Dim msgForm As New TitleDragForm("应收金额不能小于0", ResourceStrings.GetString(4188))
-            msgForm.ShowDialog()
+            Using msgForm As New TitleDragForm("应收金额不能小于0", ResourceStrings.GetString(4188))
+                msgForm.ShowDialog()
+            End Using
         Else
             ' Setting DialogResult closes the modal dialog.
             DialogResult = System.Windows.Forms.DialogResult.OK
