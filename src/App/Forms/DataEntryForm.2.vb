@@ -120,7 +120,13 @@ Partial Friend Class DataEntryForm
         End If
 
         settings = New SessionState()
-        settings = BuildSettings()
+        Try
+            settings = BuildSettings()
+        Catch ex As InvalidCastException
+            failedDialog = New TitleDragForm(ResourceStrings.GetString(25184), ResourceStrings.GetString(4188))
+            failedDialog.ShowDialog()
+            Return
+        End Try
         ' An empty title returns without any message, and nothing is processed.
         hasTitle = settings.Title <> ""
         If Not hasTitle Then Return
