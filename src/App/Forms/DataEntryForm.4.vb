@@ -14,6 +14,7 @@ Partial Friend Class DataEntryForm
         If Not 有权限 Then
             Dim 权限提示 As New TitleDragForm(ResourceStrings.GetString(4242), ResourceStrings.GetString(4188))
             权限提示.ShowDialog()
+            权限提示.Dispose()
             Return
         End If
 
@@ -53,12 +54,15 @@ Partial Friend Class DataEntryForm
                     ' without a code and failed saves are not counted.
                     Dim 完成提示 As New TitleDragForm(ResourceStrings.GetString(25446) & 导入数.ToString() & ResourceStrings.GetString(25460), ResourceStrings.GetString(4188))
                     完成提示.ShowDialog()
+                    完成提示.Dispose()
                 Else
                     Dim 格式提示 As New TitleDragForm(ResourceStrings.GetString(25474), ResourceStrings.GetString(4188))
                     格式提示.ShowDialog()
+                    格式提示.Dispose()
                 End If
             End If
         End If
+        打开对话框.Dispose()
     End Sub
 
     Private Function LoadOptionFlags() As Boolean
