@@ -104,17 +104,19 @@ Partial Friend Class MainForm
             Exit Sub
         End If
         Dim totalWeight As Long = 0
+        Dim weightSum As Double = 0
         Dim totalAmount As Double = 0
         ' Example with two lines, weights 3 and 2 and ratios 10 and 12.5. The weight total is 5
         ' and the amount is 3*10 + 2*12.5 = 55.
         For i As Integer = 0 To GetGridRowCount(GetDataGridView1(Me)) - 2
             Dim entry As New TimedRecord()
             entry = ReadEntry(i)
-            ' CLng rounds the running sum on every pass, half to even, so weights 1.5 then 2.5
-            ' give 2 then 4. The amount keeps its fractions.
-            totalWeight = CLng(totalWeight + entry.Weight)
+            ' The weights are summed with their fractions and CLng rounds the sum once, half to
+            ' even, after the loop. The amount keeps its fractions.
+            weightSum += entry.Weight
             totalAmount += entry.Weight * entry.Ratio
         Next
+        totalWeight = CLng(weightSum)
         Dim record As New db.FileRecord()
         Dim picker As New DateTimePicker()
         ' The date is taken from the date text box and the time from the current clock. CDate
@@ -216,7 +218,7 @@ Partial Friend Class MainForm
     ''' </summary>
     Private Sub ImportRows(ByVal table As DataTable, ByVal e As System.EventArgs)
         Dim i As Integer
-        ' A row that fails conversion ends the loop with no message. Rows added before it stay.
+        ' A row that fails conversion ends the loop and shows the error. Rows added before it stay.
         Try
             For i = 0 To GetDataRowCount(GetTableRows(table)) - 1
                 Dim row As New TimedRecord()
@@ -240,6 +242,8 @@ Partial Friend Class MainForm
                 Me.pxe(row)
             Next
         Catch ex As Exception
+            Dim errorMessage As New TitleDragForm(ex.Message, agff(4188))
+            ShowDialogForm(errorMessage)
         End Try
         ' This runs whether or not the import failed. It undoes the disabling done before the
         ' worker started.
