@@ -99,6 +99,8 @@ Namespace App.Grid
                 If record.UserName <> "" Then
                     isAdding = False
                     UnlockInputs()
+                    ' The account name is the update key, so it stays read-only while editing.
+                    MyTextBox1.ReadOnly = True
                     ' In edit mode only Cancel and Save are enabled. Every way out of edit mode
                     ' restores the opposite set.
                     ToolStripLabel1.Enabled = False
