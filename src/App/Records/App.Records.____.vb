@@ -110,12 +110,12 @@ Class RecordAccess
         If dr.Read Then
             ' Column positions 0 to 6 must follow the column order of the query text.
             c.Revision = CLng(dr.GetValue(0))
-            c.Name = CStr(dr.GetValue(1))
-            c.Description = CStr(dr.GetValue(2))
-            c.Path = CStr(dr.GetValue(3))
-            c.Label = CStr(dr.GetValue(4))
-            c.Comment = CStr(dr.GetValue(5))
-            c.Notes = CStr(dr.GetValue(6))
+            c.Name = If(IsDBNull(dr.GetValue(1)), String.Empty, CStr(dr.GetValue(1)))
+            c.Description = If(IsDBNull(dr.GetValue(2)), String.Empty, CStr(dr.GetValue(2)))
+            c.Path = If(IsDBNull(dr.GetValue(3)), String.Empty, CStr(dr.GetValue(3)))
+            c.Label = If(IsDBNull(dr.GetValue(4)), String.Empty, CStr(dr.GetValue(4)))
+            c.Comment = If(IsDBNull(dr.GetValue(5)), String.Empty, CStr(dr.GetValue(5)))
+            c.Notes = If(IsDBNull(dr.GetValue(6)), String.Empty, CStr(dr.GetValue(6)))
             dr.Close()
             Return c
         Else
