@@ -50,6 +50,8 @@ Namespace App.Records2
                     AddEntry(record)
                 Next
             Catch ex As Exception
+                Dim errorMessage As New TitleDragForm(ex.Message, ResourceStrings.GetString(4188))
+                ShowFormDialog(errorMessage)
             End Try
             ' This line sits outside the Try, so it runs even when a row fails. Rows added before
             ' the failing row stay added, and the later rows are skipped. It turns the form back
