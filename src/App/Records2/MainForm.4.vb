@@ -56,7 +56,8 @@ Partial Class MainForm
         ' A single timestamp is built from the date in the fourth line box plus the current hour,
         ' minute and second. Every record and session saved below reads it from this picker, so
         ' they all share the same time.
-        SetPickerValue(timePicker, ParseDate(ConcatStringArray(New String() {GetTextBoxText(GetMyLineTextBox4(Me)), Localization.ResourceStrings.GetString(7978), GetCurrentTime().Hour.ToString(), Localization.ResourceStrings.GetString(50676), GetCurrentTime().Minute.ToString(), Localization.ResourceStrings.GetString(50676), GetCurrentTime().Second.ToString()})))
+        Dim currentTime As Date = GetCurrentTime()
+        SetPickerValue(timePicker, ParseDate(ConcatStringArray(New String() {GetTextBoxText(GetMyLineTextBox4(Me)), Localization.ResourceStrings.GetString(7978), currentTime.Hour.ToString(), Localization.ResourceStrings.GetString(50676), currentTime.Minute.ToString(), Localization.ResourceStrings.GetString(50676), currentTime.Second.ToString()})))
         totals = New App.Timestamps.TimeStamps
         totals = SumRecords()
         session = New App.Timing2.SessionInfo
@@ -98,6 +99,10 @@ Partial Class MainForm
             ' merge again.
             _dataTable = New System.Data.DataTable
         Catch ex As Exception
+            dialog = New Global.Dialogs.TitleDragForm(ex.Message, Localization.ResourceStrings.GetString(4188))
+            ShowFormDialog(dialog)
+            SetControlEnabled2(Me, True)
+            Exit Sub
         End Try
         session.Timestamp = ParseDate(FormatValue(GetDatePickerValue(timePicker), Localization.ResourceStrings.GetString(4084)))
         session.Label = ConcatTwoStrings(GetTextBoxText(GetMyLineTextBox3(Me)), Localization.ResourceStrings.GetString(50798))
