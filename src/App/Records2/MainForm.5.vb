@@ -117,9 +117,11 @@ Partial Friend Class MainForm
                         ' the number of grid rows read.
                         Dim doneForm As New Global.Dialogs.TitleDragForm(CStr(ConcatThreeStrings(Localization.ResourceStrings.agff(25446), importedCount.ToString(), Localization.ResourceStrings.agff(25460))), Localization.ResourceStrings.agff(4188))
                         ShowFormDialog(doneForm)
+                        doneForm.Dispose()
                     Else
                         Dim failedForm As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(25474), Localization.ResourceStrings.agff(4188))
                         ShowFormDialog(failedForm)
+                        failedForm.Dispose()
                     End If
                 End If
             End If
@@ -128,6 +130,7 @@ Partial Friend Class MainForm
             ' nothing.
             Dim deniedForm As New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.agff(4242), Localization.ResourceStrings.agff(4188))
             ShowFormDialog(deniedForm)
+            deniedForm.Dispose()
         End If
     End Sub
 
