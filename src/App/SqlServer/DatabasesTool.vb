@@ -29,7 +29,7 @@ Namespace App.SqlServer
             Me.Timeout = connectTimeout
             ' Each value sits in single quotes; host "db1" and timeout "15" give "Server= 'db1';
             ' Database='...'; Connect Timeout='15'; ...".
-            Me.ConnectionString = "Server= '" & Me.ServerName & "'; Database='" & Me.Databases & "'; Connect Timeout='" & Me.Timeout & "'; uid='" & Me.UID & "'; pwd='" & Me.Password & "';"
+            Me.ConnectionString = "Server= '" & Me.ServerName.Replace("'", "''") & "'; Database='" & Me.Databases.Replace("'", "''") & "'; Connect Timeout='" & Me.Timeout.Replace("'", "''") & "'; uid='" & Me.UID.Replace("'", "''") & "'; pwd='" & Me.Password.Replace("'", "''") & "';"
         End Sub
 
         Public Function TryOpen() As Boolean
