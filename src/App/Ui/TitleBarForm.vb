@@ -80,6 +80,7 @@ Partial Class TitleBarForm
         End With
         objBrush.Dispose()
         stPen.Dispose()
+        sb.Dispose()
     End Sub
 
     ''' <summary>
