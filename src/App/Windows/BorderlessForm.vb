@@ -116,10 +116,12 @@ Partial Friend Class BorderlessForm
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
         g.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality
         App.Drawing.ImageLayout2.DrawNinePatch(g, AppResources.ImageResources.GetImage090(), Me.ClientRectangle, Rectangle.FromLTRB(Rect.X, Rect.Y, Rect.Width, Rect.Height), 1, 1)
+        g.Dispose()
 
         ' Figure out if the arguments are valid
         invalidFormat = Not System.Drawing.Image.IsCanonicalPixelFormat(bit.PixelFormat) Or Not System.Drawing.Image.IsAlphaPixelFormat(bit.PixelFormat)
         If invalidFormat Then
+            bit.Dispose()
             Throw New ApplicationException("图象格式必须包含Alpha通道")
         End If
         OldBits = IntPtr.Zero
@@ -153,6 +155,7 @@ Partial Friend Class BorderlessForm
             ' CreateCompatibleDC and must be deleted.
             NativeMethods.ReleaseDC(IntPtr.Zero, ScreenDC)
             NativeMethods.DeleteDC(NewBitsDC)
+            bit.Dispose()
         End Try
     End Sub
 
@@ -162,8 +165,8 @@ Partial Friend Class BorderlessForm
 
     Friend Class WindowStyleHelper
         Public Shared Sub MakeLayeredNoActivate(ByVal hWnd As Object)
-            Dim style As Integer = NativeMethods.GetWindowLong(CType(New HandleRef(hWnd, DirectCast(hWnd, Control).Handle), IntPtr), -16)
-            NativeMethods.SetWindowLong(CType(New HandleRef(hWnd, DirectCast(hWnd, Control).Handle), IntPtr), -16, style Or &H80000 Or &H20000)
+            Dim style As Integer = NativeMethods.GetWindowLong(CType(New HandleRef(hWnd, DirectCast(hWnd, Control).Handle), IntPtr), -20)
+            NativeMethods.SetWindowLong(CType(New HandleRef(hWnd, DirectCast(hWnd, Control).Handle), IntPtr), -20, style Or &H80000 Or &H20000)
         End Sub
     End Class
 
