@@ -233,10 +233,9 @@ Namespace AppCore
                 exists = File.Exists(path)
                 If exists = False Then Return ResourceStrings.agff(7834)
 
-                ' This FileStream overload asks for read and write access and lets others only
-                ' read. A read-only file, or one another process has open for writing, ends up in
-                ' the Catch and returns the fallback.
-                stream = New System.IO.FileStream(path, System.IO.FileMode.Open)
+                ' The stream asks only for read access and lets other processes read and write,
+                ' so a read-only file, or one another process has open, can still be read.
+                stream = New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                 reader = New System.IO.StreamReader(stream, System.Text.Encoding.Default)
 
                 text = reader.ReadToEnd.ToString
@@ -277,6 +276,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7848))
             End If
+            key.Close()
 
             Return value
         End Function
@@ -303,9 +303,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7848)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7848), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7848), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Same rules as ReadRegistryStringA with its own value name; pairs with
@@ -330,6 +332,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7874))
             End If
+            key.Close()
 
             Return value
         End Function
@@ -353,9 +356,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7874)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7874), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7874), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Same rules as ReadRegistryStringA with its own value name; pairs with
@@ -380,6 +385,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7912))
             End If
+            key.Close()
             Return value
         End Function
         ''' <summary>
@@ -401,9 +407,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7912)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7912), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7912), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Same rules as ReadRegistryStringA with its own value name; pairs with
@@ -428,6 +436,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7932))
             End If
+            key.Close()
             Return value
         End Function
         ''' <summary>
@@ -449,9 +458,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7932)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7932), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7932), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Same rules as ReadRegistryStringA with its own value name; pairs with
@@ -476,6 +487,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7952))
             End If
+            key.Close()
             Return value
         End Function
         ''' <summary>
@@ -497,9 +509,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7952)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7952), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7952), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Removes every occurrence of two fixed strings from text and returns what is left; no
@@ -635,6 +649,7 @@ Namespace AppCore
             Else
                 value = key.GetValue(ResourceStrings.agff(7990))
             End If
+            key.Close()
 
             Return value
         End Function
@@ -658,9 +673,11 @@ Namespace AppCore
             valueMissing = key.GetValue(ResourceStrings.agff(7990)) Is Nothing
             If valueMissing = True Then
                 key.SetValue(ResourceStrings.agff(7990), value)
+                key.Close()
                 Return
             End If
             key.SetValue(ResourceStrings.agff(7990), value)
+            key.Close()
         End Sub
         ''' <summary>
         ''' Builds a string from text by mapping each character through a table of ascending
