@@ -64,6 +64,7 @@ Partial Class BarcodePrintForm
         Catch ex As System.Exception
             Dim myms As New Dialogs.TitleDragForm(Localization.ResourceStrings.agff(37478), Localization.ResourceStrings.agff(4188))
             myms.ShowDialog()
+            myms.Dispose()
         End Try
         ' The window closes after every print attempt, whether it succeeded or failed.
         Me.Close()
@@ -151,6 +152,7 @@ Partial Class BarcodePrintForm
             If LeiXingD = Localization.ResourceStrings.agff(37546) Then
                 DrowH = New System.Drawing.Pen(System.Drawing.Color.Black)
                 mysMyGraphics.DrawLine(DrowH, MyPages.Controls(lv).MinLocation, MyPages.Controls(lv).MaxLocation)
+                DrowH.Dispose()
             ElseIf LeiXingD = Localization.ResourceStrings.agff(37554) Then
                 '写入文字
                 InputRect = New System.Drawing.Rectangle(MyPages.Controls(lv).Location, MyPages.Controls(lv).Size)
@@ -182,6 +184,9 @@ Partial Class BarcodePrintForm
                 End If
             End If
         Next
+        mysMyGraphics.Dispose()
+        mysMybrush.Dispose()
+        mysText.Dispose()
         Me.PictureBox1.Image = mysBitmap
     End Sub
     ''' <summary>
@@ -260,6 +265,7 @@ Partial Class BarcodePrintForm
             If LeiXingD = Localization.ResourceStrings.agff(37546) Then
                 DrowH = New System.Drawing.Pen(System.Drawing.Color.Black)
                 mysMyGraphics.DrawLine(DrowH, MyPages.Controls(lv).MinLocation, MyPages.Controls(lv).MaxLocation)
+                DrowH.Dispose()
             ElseIf LeiXingD = Localization.ResourceStrings.agff(37554) Then
                 '写入文字
                 InputRect = New System.Drawing.Rectangle(MyPages.Controls(lv).Location, MyPages.Controls(lv).Size)
@@ -286,6 +292,9 @@ Partial Class BarcodePrintForm
                 End If
             End If
         Next
+        mysMyGraphics.Dispose()
+        mysMybrush.Dispose()
+        mysText.Dispose()
         Me.PictureBox1.Image = mysBitmap
     End Sub
     ''' <summary>
