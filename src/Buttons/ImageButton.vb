@@ -31,10 +31,9 @@ Friend Class ImageButton
         ' Mouse down
         Me.BackgroundImage = Me.PressedImage
 
-        ' e is relative to whichever part raised the event, so OrigPos is that part's top-left in
-        ' screen coordinates, e.g. cursor (500,300) with e (20,10) gives (480,290).
-        OrigPos.X = Cursor.Position.X - e.X
-        OrigPos.Y = Cursor.Position.Y - e.Y
+        ' OrigPos is this control's top-left in screen coordinates, whichever part raised the
+        ' event.
+        OrigPos = Me.PointToScreen(Point.Empty)
     End Sub
 
     ''' <summary>
