@@ -94,28 +94,30 @@ Friend Class CalendarWidget
     Private Sub Panel2_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Panel2.Paint
         '月份
         Try
-            Dim monthSize As SizeF = e.Graphics.MeasureString(GetMonthName(), New Font(Localization.ResourceStrings.agff(3402), 18, FontStyle.Bold))
-            Dim monthX As Single = Me.Panel2.Width / 2.0F - monthSize.Width / 2.0F
-            Dim monthY As Single = 5
-            Dim monthFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim monthRect As RectangleF = New RectangleF(monthX, monthY, monthSize.Width, monthSize.Height)
-            Using monthBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(GetMonthName(), New Font(Localization.ResourceStrings.agff(3402), 18, FontStyle.Bold), monthBrush, monthRect, monthFormat)
+            Using monthFont As New Font(Localization.ResourceStrings.agff(3402), 18, FontStyle.Bold), monthFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                Dim monthSize As SizeF = e.Graphics.MeasureString(GetMonthName(), monthFont)
+                Dim monthX As Single = Me.Panel2.Width / 2.0F - monthSize.Width / 2.0F
+                Dim monthY As Single = 5
+                Dim monthRect As RectangleF = New RectangleF(monthX, monthY, monthSize.Width, monthSize.Height)
+                Using monthBrush As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(GetMonthName(), monthFont, monthBrush, monthRect, monthFormat)
+                End Using
             End Using
         Catch ex As Exception
         End Try
 
         '日期
         Try
-            Dim daySize As SizeF = e.Graphics.MeasureString(Now.Day.ToString(), New Font(Localization.ResourceStrings.agff(3402), 40, FontStyle.Bold))
-            ' Me.Width matches Panel2.Width because Panel2 is docked to fill.
-            Dim dayX As Single = Me.Width / 2.0F - daySize.Width / 2.0F
-            ' With Panel2 147 high, the day's box is centred on y = 73.5.
-            Dim dayY As Single = Me.Panel2.Height / 2.0F - daySize.Height / 2.0F
-            Dim dayFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim dayRect As RectangleF = New RectangleF(dayX, dayY, daySize.Width, daySize.Height)
-            Using dayBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(Now.Day.ToString(), New Font(Localization.ResourceStrings.agff(3402), 40, FontStyle.Bold), dayBrush, dayRect, dayFormat)
+            Using dayFont As New Font(Localization.ResourceStrings.agff(3402), 40, FontStyle.Bold), dayFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                Dim daySize As SizeF = e.Graphics.MeasureString(Now.Day.ToString(), dayFont)
+                ' Me.Width matches Panel2.Width because Panel2 is docked to fill.
+                Dim dayX As Single = Me.Width / 2.0F - daySize.Width / 2.0F
+                ' With Panel2 147 high, the day's box is centred on y = 73.5.
+                Dim dayY As Single = Me.Panel2.Height / 2.0F - daySize.Height / 2.0F
+                Dim dayRect As RectangleF = New RectangleF(dayX, dayY, daySize.Width, daySize.Height)
+                Using dayBrush As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(Now.Day.ToString(), dayFont, dayBrush, dayRect, dayFormat)
+                End Using
             End Using
         Catch ex As Exception
         End Try
@@ -123,14 +125,15 @@ Friend Class CalendarWidget
         '星期
         Try
             ' DayOfWeek.ToString gives the enum name, such as "Monday", whatever the culture.
-            Dim weekSize As SizeF = e.Graphics.MeasureString(Now.DayOfWeek.ToString(), New Font(Localization.ResourceStrings.agff(3402), 15, FontStyle.Bold))
-            Dim weekX As Single = Me.Width / 2.0F - weekSize.Width / 2.0F
-            ' Leaves a 10-pixel gap under the weekday.
-            Dim weekY As Single = Me.Panel2.Height - weekSize.Height - 10.0F
-            Dim weekFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            Dim weekRect As RectangleF = New RectangleF(weekX, weekY, weekSize.Width, weekSize.Height)
-            Using weekBrush As New SolidBrush(Color.Black)
-                e.Graphics.DrawString(Now.DayOfWeek.ToString(), New Font(Localization.ResourceStrings.agff(3402), 15, FontStyle.Bold), weekBrush, weekRect, weekFormat)
+            Using weekFont As New Font(Localization.ResourceStrings.agff(3402), 15, FontStyle.Bold), weekFormat As StringFormat = New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                Dim weekSize As SizeF = e.Graphics.MeasureString(Now.DayOfWeek.ToString(), weekFont)
+                Dim weekX As Single = Me.Width / 2.0F - weekSize.Width / 2.0F
+                ' Leaves a 10-pixel gap under the weekday.
+                Dim weekY As Single = Me.Panel2.Height - weekSize.Height - 10.0F
+                Dim weekRect As RectangleF = New RectangleF(weekX, weekY, weekSize.Width, weekSize.Height)
+                Using weekBrush As New SolidBrush(Color.Black)
+                    e.Graphics.DrawString(Now.DayOfWeek.ToString(), weekFont, weekBrush, weekRect, weekFormat)
+                End Using
             End Using
         Catch ex As Exception
         End Try
@@ -154,7 +157,7 @@ Friend Class CalendarWidget
                 Case 9 : res = “九月”
                 Case 10 : res = “十月”
                 Case 11 : res = “十一月”
-                Case 12 : res = “ 十二月”
+                Case 12 : res = “十二月”
                 Case Else : res = “一月”
             End Select
 
