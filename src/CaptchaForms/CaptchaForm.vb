@@ -80,9 +80,16 @@ Partial Class CaptchaForm
                 grap.DrawString(VCode(count).ToString, fonts, br, 3 + (count * 12), 3)
             End If
         Next
+        grap.Dispose()
+        fonts.Dispose()
+        br.Dispose()
+        brNumber.Dispose()
         Dim ms As New MemoryStream
         image.Save(ms, ImageFormat.Jpeg)
+        ms.Dispose()
+        Dim oldImage As Image = Me.pictureBox2.Image
         Me.pictureBox2.Image = image
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub pictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictureBox2.Click
