@@ -130,26 +130,30 @@ Friend Class CloseButton
         ' gives n = 6.
         Dim n As Integer = CInt((Me.Height - 11) / 2 + 1)
         Dim flag As Boolean = (Me._buttonStyle = ButtonStyle.DropDown)
+        Dim foreBrush As SolidBrush = New SolidBrush(Me.ForeColor)
         If flag Then
             ' Drop-down bar, 11 × 2 pixels, at the top of the glyph box.
-            e.Graphics.FillRectangle(New SolidBrush(Me.ForeColor), x, n, 11, 2)
+            e.Graphics.FillRectangle(foreBrush, x, n, 11, 2)
             polygon.AddPolygon(points1)
             ' Offset by 3 so one empty row separates the bar from the triangle. The triangle then
             ' spans rows n + 3 to n + 9.
             matrix.Translate(x, n + 3)
             polygon.Transform(matrix)
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), polygon.PathPoints)
+            e.Graphics.FillPolygon(foreBrush, polygon.PathPoints)
         Else
             polygon.AddPolygon(points)
             matrix.Translate(x, n)
             polygon.Transform(matrix)
             ' The outline is drawn before the fill so the edge pixels of the cross are painted
             ' too.
-            e.Graphics.DrawPolygon(New Pen(Me.ForeColor), polygon.PathPoints)
-            e.Graphics.FillPolygon(New SolidBrush(Me.ForeColor), polygon.PathPoints)
+            Using outlinePen As Pen = New Pen(Me.ForeColor)
+                e.Graphics.DrawPolygon(outlinePen, polygon.PathPoints)
+            End Using
+            e.Graphics.FillPolygon(foreBrush, polygon.PathPoints)
         End If
         polygon.Dispose()
         matrix.Dispose()
+        foreBrush.Dispose()
     End Sub
 
     Private Sub ButtonMouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
