@@ -15,9 +15,13 @@ Partial Friend Class StringCipher
 
         inputByteArray = Encoding.Unicode.GetBytes(pToEncrypt)
         memoryStream = New MemoryStream
-        cryptoStream = New CryptoStream(memoryStream, Me.des.CreateEncryptor, CryptoStreamMode.Write)
-        cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
-        cryptoStream.FlushFinalBlock()
+        Using transform As ICryptoTransform = Me.des.CreateEncryptor
+            cryptoStream = New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
+            Using cryptoStream
+                cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
+                cryptoStream.FlushFinalBlock()
+            End Using
+        End Using
         Return Convert.ToBase64String(memoryStream.ToArray)
     End Function
 
@@ -28,9 +32,13 @@ Partial Friend Class StringCipher
 
         inputByteArray = Convert.FromBase64String(cypherString)
         memoryStream = New MemoryStream
-        cryptoStream = New CryptoStream(memoryStream, Me.des.CreateDecryptor, CryptoStreamMode.Write)
-        cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
-        cryptoStream.FlushFinalBlock()
+        Using transform As ICryptoTransform = Me.des.CreateDecryptor
+            cryptoStream = New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
+            Using cryptoStream
+                cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
+                cryptoStream.FlushFinalBlock()
+            End Using
+        End Using
         Return Encoding.Unicode.GetString(memoryStream.ToArray)
     End Function
 
@@ -41,9 +49,14 @@ Partial Friend Class StringCipher
         desProvider.Key = Encoding.ASCII.GetBytes(Left(FormsAuthentication.HashPasswordForStoringInConfigFile(sKey, "MD5"), 8))
         desProvider.IV = Encoding.ASCII.GetBytes(Left(FormsAuthentication.HashPasswordForStoringInConfigFile(sKey, "MD5"), 8))
         Dim memoryStream As New MemoryStream
-        Dim cryptoStream As New CryptoStream(memoryStream, desProvider.CreateEncryptor, CryptoStreamMode.Write)
-        cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
-        cryptoStream.FlushFinalBlock()
+        Try
+            Using transform As ICryptoTransform = desProvider.CreateEncryptor, cryptoStream As New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
+                cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
+                cryptoStream.FlushFinalBlock()
+            End Using
+        Finally
+            desProvider.Clear()
+        End Try
         Dim sb As New StringBuilder
         Dim byteTempChar As Byte
         For Each byteTempChar In memoryStream.ToArray
@@ -65,9 +78,14 @@ Partial Friend Class StringCipher
         desProvider.Key = Encoding.ASCII.GetBytes(Left(FormsAuthentication.HashPasswordForStoringInConfigFile(sKey, "MD5"), 8))
         desProvider.IV = Encoding.ASCII.GetBytes(Left(FormsAuthentication.HashPasswordForStoringInConfigFile(sKey, "MD5"), 8))
         Dim memoryStream As New MemoryStream
-        Dim cryptoStream As New CryptoStream(memoryStream, desProvider.CreateDecryptor, CryptoStreamMode.Write)
-        cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
-        cryptoStream.FlushFinalBlock()
+        Try
+            Using transform As ICryptoTransform = desProvider.CreateDecryptor, cryptoStream As New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
+                cryptoStream.Write(inputByteArray, 0, inputByteArray.Length)
+                cryptoStream.FlushFinalBlock()
+            End Using
+        Finally
+            desProvider.Clear()
+        End Try
         Return Encoding.Default.GetString(memoryStream.ToArray)
     End Function
 
