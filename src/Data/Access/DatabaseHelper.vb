@@ -213,6 +213,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, dd.AppState).nzr & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -238,7 +239,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
