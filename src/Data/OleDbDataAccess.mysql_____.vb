@@ -38,7 +38,7 @@ Namespace Data
             Dim stb As OleDbConnection
 
             stb = AppCore.Settings2.Slot12.GetOleDbConnection()
-            txtSelect = ResourceStrings.GetString(20766) & CStr(sName) & ResourceStrings.GetString(7972)
+            txtSelect = ResourceStrings.GetString(20766) & SqlText(sName) & ResourceStrings.GetString(7972)
             tablename = ResourceStrings.GetString(14320)
             td_01 = FillTable(txtSelect, tablename, stb)
             Return td_01
@@ -51,7 +51,7 @@ Namespace Data
             Dim stb As OleDbConnection
 
             stb = AppCore.Settings2.Slot12.GetOleDbConnection()
-            txtSelect = ResourceStrings.GetString(20896) & CStr(sName) & ResourceStrings.GetString(21040)
+            txtSelect = ResourceStrings.GetString(20896) & SqlText(sName) & ResourceStrings.GetString(21040)
             tablename = ResourceStrings.GetString(14320)
             td_01 = FillTable(txtSelect, tablename, stb)
             Return td_01
@@ -88,15 +88,15 @@ Namespace Data
 
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21048)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, StartupState).Subtitle &
-                ResourceStrings.GetString(21122) & DirectCast(record, StartupState).Title &
-                ResourceStrings.GetString(21148) & DirectCast(record, StartupState).Summary &
-                ResourceStrings.GetString(21176) & DirectCast(record, StartupState).Prefix &
-                ResourceStrings.GetString(21200) & DirectCast(record, StartupState).Separator &
-                ResourceStrings.GetString(21224) & DirectCast(record, StartupState).Header &
-                ResourceStrings.GetString(21248) & DirectCast(record, StartupState).Caption &
-                ResourceStrings.GetString(21272) & DirectCast(record, StartupState).Tooltip &
-                ResourceStrings.GetString(21296) & DirectCast(record, StartupState).Hint &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, StartupState).Subtitle) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, StartupState).Title) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, StartupState).Summary) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, StartupState).Prefix) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, StartupState).Separator) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, StartupState).Header) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, StartupState).Caption) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, StartupState).Tooltip) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, StartupState).Hint) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
@@ -174,7 +174,7 @@ Namespace Data
             Dim mySqldrd As OleDbDataReader
 
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
-            txtSelect = ResourceStrings.GetString(21320) & CStr(sName) & ResourceStrings.GetString(7972)
+            txtSelect = ResourceStrings.GetString(21320) & SqlText(sName) & ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
             If mySqldrd.Read = False Then
@@ -208,6 +208,7 @@ Namespace Data
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
+            Try
             If mySqldrd.Read = False Then
                 mySqldrd.Close()
                 result = item
@@ -238,6 +239,9 @@ Namespace Data
                 mySqldrd.Close()
                 result = item
             End If
+            Finally
+                mySqldrd.Close()
+            End Try
             Return result
         End Function
 
@@ -252,18 +256,19 @@ Namespace Data
             item = New StartupState()
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21388)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, StartupState).Subtitle &
-                ResourceStrings.GetString(21122) & DirectCast(record, StartupState).Title &
-                ResourceStrings.GetString(21148) & DirectCast(record, StartupState).Summary &
-                ResourceStrings.GetString(21176) & DirectCast(record, StartupState).Prefix &
-                ResourceStrings.GetString(21200) & DirectCast(record, StartupState).Separator &
-                ResourceStrings.GetString(21224) & DirectCast(record, StartupState).Header &
-                ResourceStrings.GetString(21248) & DirectCast(record, StartupState).Caption &
-                ResourceStrings.GetString(21272) & DirectCast(record, StartupState).Tooltip &
-                ResourceStrings.GetString(21296) & DirectCast(record, StartupState).Hint &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, StartupState).Subtitle) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, StartupState).Title) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, StartupState).Summary) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, StartupState).Prefix) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, StartupState).Separator) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, StartupState).Header) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, StartupState).Caption) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, StartupState).Tooltip) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, StartupState).Hint) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
+            Try
             If mySqldrd.Read = False Then
                 mySqldrd.Close()
                 result = item
@@ -294,6 +299,9 @@ Namespace Data
                 mySqldrd.Close()
                 result = item
             End If
+            Finally
+                mySqldrd.Close()
+            End Try
             Return result
         End Function
 
@@ -480,15 +488,15 @@ Namespace Data
             Dim MYcommand As OleDbCommand
 
             sqlcom = ResourceStrings.GetString(22264)
-            sqlcom = sqlcom & ResourceStrings.GetString(21092) & DirectCast(oldRecord, StartupState).Subtitle &
-                ResourceStrings.GetString(21122) & DirectCast(oldRecord, StartupState).Title &
-                ResourceStrings.GetString(21148) & DirectCast(oldRecord, StartupState).Summary &
-                ResourceStrings.GetString(21176) & DirectCast(oldRecord, StartupState).Prefix &
-                ResourceStrings.GetString(21200) & DirectCast(oldRecord, StartupState).Separator &
-                ResourceStrings.GetString(21224) & DirectCast(oldRecord, StartupState).Header &
-                ResourceStrings.GetString(21248) & DirectCast(oldRecord, StartupState).Caption &
-                ResourceStrings.GetString(21272) & DirectCast(oldRecord, StartupState).Tooltip &
-                ResourceStrings.GetString(21296) & DirectCast(oldRecord, StartupState).Hint &
+            sqlcom = sqlcom & ResourceStrings.GetString(21092) & SqlText(DirectCast(oldRecord, StartupState).Subtitle) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(oldRecord, StartupState).Title) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(oldRecord, StartupState).Summary) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(oldRecord, StartupState).Prefix) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(oldRecord, StartupState).Separator) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(oldRecord, StartupState).Header) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(oldRecord, StartupState).Caption) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(oldRecord, StartupState).Tooltip) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(oldRecord, StartupState).Hint) &
                 ResourceStrings.GetString(7972)
             parms = New OleDbParameter() {
                 New OleDbParameter(ResourceStrings.GetString(22014), OleDbType.VarChar),
@@ -552,7 +560,7 @@ Namespace Data
             Dim ConSql As OleDbConnection
             Dim MYcommand As OleDbCommand
 
-            sqlcom = ResourceStrings.GetString(22674) & CStr(sName) & ResourceStrings.GetString(7972)
+            sqlcom = ResourceStrings.GetString(22674) & SqlText(sName) & ResourceStrings.GetString(7972)
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             MYcommand = New OleDbCommand(sqlcom, ConSql)
             If MYcommand.ExecuteNonQuery > 0 Then
@@ -568,15 +576,15 @@ Namespace Data
             Dim MYcommand As OleDbCommand
 
             sqlcom = ResourceStrings.GetString(22732)
-            sqlcom = sqlcom & ResourceStrings.GetString(21092) & DirectCast(record, StartupState).Subtitle &
-                ResourceStrings.GetString(21122) & DirectCast(record, StartupState).Title &
-                ResourceStrings.GetString(21148) & DirectCast(record, StartupState).Summary &
-                ResourceStrings.GetString(21176) & DirectCast(record, StartupState).Prefix &
-                ResourceStrings.GetString(21200) & DirectCast(record, StartupState).Separator &
-                ResourceStrings.GetString(21224) & DirectCast(record, StartupState).Header &
-                ResourceStrings.GetString(21248) & DirectCast(record, StartupState).Caption &
-                ResourceStrings.GetString(21272) & DirectCast(record, StartupState).Tooltip &
-                ResourceStrings.GetString(21296) & DirectCast(record, StartupState).Hint &
+            sqlcom = sqlcom & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, StartupState).Subtitle) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, StartupState).Title) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, StartupState).Summary) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, StartupState).Prefix) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, StartupState).Separator) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, StartupState).Header) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, StartupState).Caption) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, StartupState).Tooltip) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, StartupState).Hint) &
                 ResourceStrings.GetString(7972)
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             MYcommand = New OleDbCommand(sqlcom, ConSql)
@@ -585,6 +593,9 @@ Namespace Data
             Else
                 Return False
             End If
+        End Function
+        Private Shared Function SqlText(ByVal value As Object) As String
+            Return Replace(Convert.ToString(value), "'", "''")
         End Function
     End Class
 End Namespace
