@@ -24,13 +24,16 @@ Class DatabaseReader
             result = False
             Return result
         End If
-        Do While reader.Read()
-            index += 1
-            ReDim Preserve rows(CInt(index))
-            ' A null first column makes CStr throw.
-            rows(CInt(index)) = CStr(reader.GetValue(0))
-        Loop
-        reader.Close()
+        Try
+            Do While reader.Read()
+                index += 1
+                ReDim Preserve rows(CInt(index))
+                ' A null first column makes CStr throw.
+                rows(CInt(index)) = CStr(reader.GetValue(0))
+            Loop
+        Finally
+            reader.Close()
+        End Try
         result = True
         Return result
     End Function
