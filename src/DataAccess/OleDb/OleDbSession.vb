@@ -28,8 +28,9 @@ Namespace DataAccess.OleDb
 
         Public Function TryOpen() As Boolean
             ' Only Open is inside the Try. A malformed connection string makes the OleDbConnection
-            ' constructor throw, and that exception reaches the caller. Each call replaces
-            ' Connection without closing the previous object.
+            ' constructor throw, and that exception reaches the caller. Each call disposes
+            ' the previous Connection before replacing it.
+            If TypeOf Connection Is System.IDisposable Then DirectCast(Connection, System.IDisposable).Dispose()
             Connection = New System.Data.OleDb.OleDbConnection(DirectCast(_connectionString, String))
             Try
                 OpenConnection(Connection)
@@ -48,6 +49,7 @@ Namespace DataAccess.OleDb
             connstring = DirectCast(JoinParts(New String() {Localization.ResourceStrings.agff(63446), url, _
                 Localization.ResourceStrings.agff(63540), pass, Localization.ResourceStrings.agff(7972)}), String)
 
+            If TypeOf Connection Is System.IDisposable Then DirectCast(Connection, System.IDisposable).Dispose()
             Connection = New System.Data.OleDb.OleDbConnection(connstring)
 
             Try
