@@ -47,7 +47,7 @@ Namespace DataAccess10
         End Function
 
         ''' <summary>
-        ''' Only the first matching row is read, and only its first three columns. With no row, a
+        ''' Only the first matching row is read, and only its columns 4 to 6. With no row, a
         ''' default SessionRecord is returned.
         ''' </summary>
         Public Shared Function ReadRecord(ByVal 开始时间 As Object, ByVal 截至时间 As Object) As SessionRecord
@@ -68,15 +68,15 @@ Namespace DataAccess10
                 ' Each field is converted on its own, so a null or non-numeric column leaves that
                 ' field at its default without losing the others.
                 Try
-                    返回2.Total = CDbl(读取对象.GetValue(0))
+                    返回2.Total = CDbl(读取对象.GetValue(4))
                 Catch ex As Exception
                 End Try
                 Try
-                    返回2.Average = CDbl(读取对象.GetValue(1))
+                    返回2.Average = CDbl(读取对象.GetValue(5))
                 Catch ex As Exception
                 End Try
                 Try
-                    返回2.Rate = CDbl(读取对象.GetValue(2))
+                    返回2.Rate = CDbl(读取对象.GetValue(6))
                 Catch ex As Exception
                 End Try
                 读取对象.Close()
@@ -164,17 +164,20 @@ Namespace DataAccess10
             读取对象 = 执行命令.ExecuteReader()
             ReadState = 读取对象.Read
             If ReadState Then
-                返回.Id = CLng(读取对象.GetValue(0))
-                返回.CreatedAt = CDate(读取对象.GetValue(1))
-                返回.Label = CStr(读取对象.GetValue(2))
-                返回.Notes = CStr(读取对象.GetValue(3))
-                返回.Total = CDbl(读取对象.GetValue(4))
-                返回.Average = CDbl(读取对象.GetValue(5))
-                返回.Rate = CDbl(读取对象.GetValue(6))
-                返回.Title = CStr(读取对象.GetValue(7))
-                返回.Owner = CStr(读取对象.GetValue(8))
-                返回.Comment = CStr(读取对象.GetValue(9))
-                读取对象.Close()
+                Try
+                    返回.Id = CLng(读取对象.GetValue(0))
+                    返回.CreatedAt = CDate(读取对象.GetValue(1))
+                    返回.Label = CStr(读取对象.GetValue(2))
+                    返回.Notes = CStr(读取对象.GetValue(3))
+                    返回.Total = CDbl(读取对象.GetValue(4))
+                    返回.Average = CDbl(读取对象.GetValue(5))
+                    返回.Rate = CDbl(读取对象.GetValue(6))
+                    返回.Title = CStr(读取对象.GetValue(7))
+                    返回.Owner = CStr(读取对象.GetValue(8))
+                    返回.Comment = CStr(读取对象.GetValue(9))
+                Finally
+                    读取对象.Close()
+                End Try
                 返回函数 = 返回
             Else
                 读取对象.Close()
