@@ -102,6 +102,7 @@ Friend Class OleDbGateway
         ' Columns are read by ordinal 0 to 17, so the SELECT from resource 41706 must return them
         ' in this order. A DBNull in any column makes CStr, CDbl or CDate throw. Only the first
         ' row is used.
+        Try
         If reader.Read() Then
             record.ElapsedTicks = CLng(reader.GetValue(0))
             record.CreatedAt = CDate(reader.GetValue(1))
@@ -124,7 +125,9 @@ Friend Class OleDbGateway
         End If
         ' With no matching row the caller still gets a new TimedRecord with default field values,
         ' never Nothing.
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         Return record
     End Function
 
