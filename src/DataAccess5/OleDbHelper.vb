@@ -87,6 +87,7 @@ Namespace DataAccess5
             Dim sql As String = ResourceStrings.agff(47038) & Replace(CStr(keyValue), "'", "''") & ResourceStrings.agff(7972)
             Dim command As New OleDbCommand(sql, connection)
             Dim reader As OleDbDataReader = command.ExecuteReader()
+            Try
             If reader.Read() Then
                 ' Column 0 is read here but is never among the values that UpdateRecord or
                 ' InsertRecord write.
@@ -119,6 +120,9 @@ Namespace DataAccess5
                 reader.Close()
                 Return record
             End If
+            Finally
+                reader.Close()
+            End Try
         End Function
 
         Public Shared Function UpdateRecord(ByVal item As Object) As Boolean
