@@ -36,10 +36,12 @@ Partial Friend Class DatabaseHelper
         parameter = DirectCast(AddParameter(GetParameters(command2), Localization.ResourceStrings.agff(61546), SqlDbType.NVarChar, 260), SqlParameter)
         SetDirection(parameter, ParameterDirection.Input)
         SetParameterValue(parameter, filePath)
+        Dim restored As Boolean = True
         Try
             Dim affected As Integer = RunNonQuery(command2)
         Catch ex As Exception
             Dim message As String = DirectCast(GetErrorMessage(ex), String)
+            restored = False
         End Try
         Dim sql As String = DirectCast(ConcatThree(ToText(ConcatThree(ToText(Localization.ResourceStrings.agff(61576)), dbName, Localization.ResourceStrings.agff(61612))), dbName, Localization.ResourceStrings.agff(61624)), String)
         Dim command3 As New SqlCommand(sql, connection)
@@ -52,7 +54,7 @@ Partial Friend Class DatabaseHelper
             Return False
         End Try
         CloseConnection(connection)
-        Return True
+        Return restored
     End Function
 
     Public Shared Function ExecuteQuery(ByVal value As Object) As Boolean
