@@ -40,7 +40,7 @@ Friend Class DataSourceAdapter
     ''' the last match wins. If none match, both lists stay Nothing.
     ''' </summary>
     Private Sub LoadData()
-        If TypeOf Me.mainList Is ComponentModel.IListSource Then
+        If TypeOf Me.mainList Is DataSet OrElse TypeOf Me.mainList Is DataTable Then
             Me.LoadDataSet()
         End If
 
@@ -57,7 +57,12 @@ Friend Class DataSourceAdapter
         Me._columnNames = New ArrayList
         Me._rows = New ArrayList
 
-        Dim tb As DataTable = CType(CType(Me.mainList, DataSet).Tables(Me.propName), DataTable)
+        Dim tb As DataTable
+        If TypeOf Me.mainList Is DataTable Then
+            tb = CType(Me.mainList, DataTable)
+        Else
+            tb = CType(CType(Me.mainList, DataSet).Tables(Me.propName), DataTable)
+        End If
 
         For Each dc As DataColumn In tb.Columns
             Me._columnNames.Add(dc.ColumnName)
@@ -117,14 +122,18 @@ Friend Class DataSourceAdapter
         Dim props As System.Reflection.PropertyInfo() = rowlist(0).GetType.GetProperties()
 
         For Each pi As System.Reflection.PropertyInfo In props
-            Me._columnNames.Add(pi.Name)
+            If pi.GetIndexParameters().Length = 0 Then
+                Me._columnNames.Add(pi.Name)
+            End If
         Next
 
         For Each item As Object In rowlist
             Dim row As New Collections.ValueCollection(Me, item)
             For Each pi As System.Reflection.PropertyInfo In props
-                Dim value As Object = item.GetType.InvokeMember(pi.Name, bf, Nothing, item, Nothing)
-                row.IndexOfValue(value)
+                If pi.GetIndexParameters().Length = 0 Then
+                    Dim value As Object = item.GetType.InvokeMember(pi.Name, bf, Nothing, item, Nothing)
+                    row.IndexOfValue(value)
+                End If
             Next
             Me._rows.Add(row)
         Next
