@@ -49,6 +49,9 @@ Partial Friend Class ExportForm
                 Catch ex As Exception
                     Dim errorForm As New TitleDragForm(ResourceStrings.agff(51830), ResourceStrings.agff(4188))
                     errorForm.ShowDialog()
+                    CrystalButton1.Enabled = True
+                    CrystalButton1.Text = ResourceStrings.agff(52328)
+                    Settings2.Slot12.TryConnect(dbPath, dbKey)
                     Exit Sub
                 End Try
 
