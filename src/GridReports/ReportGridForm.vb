@@ -33,6 +33,7 @@ Partial Class ReportGridForm
     If Not allowed Then
       Dim frm As New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
       frm.ShowDialog()
+      frm.Dispose()
       Return
     End If
 
@@ -270,6 +271,7 @@ Partial Class ReportGridForm
     If Not allowed Then
       Dim frm As New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
       frm.ShowDialog()
+      frm.Dispose()
       Return
     End If
 
@@ -277,6 +279,7 @@ Partial Class ReportGridForm
     If exported Then
       Dim doneForm As New Dialogs.TitleDragForm(ResourceStrings.agff(25346), ResourceStrings.agff(4188))
       doneForm.ShowDialog()
+      doneForm.Dispose()
     End If
   End Sub
 
@@ -285,6 +288,7 @@ Partial Class ReportGridForm
     If Not allowed Then
       Dim frm As New Dialogs.TitleDragForm(ResourceStrings.agff(4242), ResourceStrings.agff(4188))
       frm.ShowDialog()
+      frm.Dispose()
       Return
     End If
 
@@ -292,6 +296,7 @@ Partial Class ReportGridForm
     If exported Then
       Dim doneForm As New Dialogs.TitleDragForm(ResourceStrings.agff(25346), ResourceStrings.agff(4188))
       doneForm.ShowDialog()
+      doneForm.Dispose()
     End If
   End Sub
 
