@@ -88,7 +88,7 @@ Namespace InputControls
         ''' typed since the last focus loss counts while the box has focus.
         ''' </summary>
         Public Function ReadText() As String
-            If Not _hasUserText And Not _isFocused Then
+            If _showHint And _hintReady And Not _hasUserText And Not _isFocused Then
                 Return ""
             Else
                 Return Me.Text
@@ -132,7 +132,7 @@ Namespace InputControls
         ''' </summary>
         Private Sub CustomTextBox_HandleCreated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.HandleCreated
             If _showHint Then
-                If Len(_hintText) > 0 Then
+                If Len(_hintText) > 0 And Not _hasUserText Then
                     Me.Text = _hintText
                     Me.ForeColor = Color.Silver
                     _hintReady = True
@@ -176,7 +176,7 @@ Namespace InputControls
             InitializeInstance(Me)
             _showHint = False
             _hintText = ""
-            _hintReady = True
+            _hintReady = False
             _hasUserText = False
             _dataType = TextDataType.Common
             _contextMenu = New ContextMenuStrip
@@ -278,9 +278,9 @@ Namespace InputControls
 
                 Case TextDataType.IPAddress
                     Dim strValue As String = Me.Text
-                    ' The candidate text puts the new key at the end, whatever the caret position
-                    ' or selection.
-                    strValue = strValue & e.KeyChar
+                    ' The candidate text puts the new key in place of the selection, at the caret
+                    ' position.
+                    strValue = strValue.Substring(0, Me.SelectionStart) & e.KeyChar & strValue.Substring(Me.SelectionStart + Me.SelectionLength)
                     ' If the candidate is invalid, every printable key is swallowed. Control keys
                     ' such as backspace fall outside these character tests and still get through.
                     If Not CheckAddress(strValue) Then
