@@ -122,7 +122,7 @@ Namespace LocalServer
 
           ' The leading slash is dropped because Path.Combine returns a rooted second argument on
           ' its own and would ignore rootPath.
-          Dim filePath As String = Path.Combine(Me.rootPath, request.Url.AbsolutePath.Substring(1))
+          Dim filePath As String = Path.Combine(Me.rootPath, Uri.UnescapeDataString(request.Url.AbsolutePath.Substring(1)))
           Debug.WriteLine(ResourceStrings.GetString(82654) & filePath)
           ' Paths that resolve outside the root get the same 404 as missing files.
           If Not IsInsideRoot(Me.rootPath, filePath) OrElse Not File.Exists(filePath) Then
