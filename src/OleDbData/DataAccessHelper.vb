@@ -104,6 +104,7 @@ Namespace OleDbData
             Sql = ResourceStrings.GetString(74822) & Replace(CStr(Index), "'", "''") & ResourceStrings.GetString(7972)
             SqlCmd = New System.Data.OleDb.OleDbCommand(Sql, Conn)
             Reader = SqlCmd.ExecuteReader
+            Try
             ff = Reader.Read
             If ff Then
                 ' Columns are read by position 0 to 23, so the select list in the statement text
@@ -136,7 +137,9 @@ Namespace OleDbData
                 Reader.Close()
                 Return O
             End If
+            Finally
             Reader.Close()
+            End Try
             Return O
         End Function
 
