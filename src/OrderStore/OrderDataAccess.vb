@@ -87,6 +87,7 @@ Friend Class OrderDataAccess
         mydatacommand = New MySql.Data.MySqlClient.MySqlCommand(sql, mycon)
         mydatacommand.Parameters.AddWithValue("?dahuanid", dahuanid)
         mydatareader = mydatacommand.ExecuteReader
+        Try
         ' Columns are read by position from SELECT *, so this depends on the table's column order.
         ' If no row matches, the new, unfilled record is returned.
         If mydatareader.Read Then
@@ -98,7 +99,9 @@ Friend Class OrderDataAccess
             cangdiinfo.DingDanZhuangTai = mydatareader.GetValue(5)
 
         End If
+        Finally
         mydatareader.Close()
+        End Try
 
         Return cangdiinfo
     End Function
@@ -267,6 +270,7 @@ Friend Class OrderDataAccess
 
         mydatacommand = New MySql.Data.MySqlClient.MySqlCommand(sql, mycon)
         mydatareader = mydatacommand.ExecuteReader
+        Try
         If mydatareader.Read Then
             For count As Integer = 0 To lastIndex
                 ' Reader column i is written to the property named SecondaryKeys(i). PrimaryKeys
@@ -275,7 +279,9 @@ Friend Class OrderDataAccess
                 recordType.GetProperty(Orders.OrderRecord.SecondaryKeys(count)).SetValue(recordinfo, mydatareader.GetValue(count), Nothing)
             Next
         End If
+        Finally
         mydatareader.Close()
+        End Try
 
         Return recordinfo
     End Function
