@@ -21,6 +21,7 @@ Friend Class OleDbHelpers
             mydr.Close()
             Return False
         End If
+        Try
         While True
             If Not mydr.Read() Then
                 Exit While
@@ -29,7 +30,9 @@ Friend Class OleDbHelpers
             ReDim Preserve supp(i)
             supp(i) = CStr(mydr.GetValue(0))
         End While
-        mydr.Close()
+        Finally
+            mydr.Close()
+        End Try
         Return True
     End Function
     Public Shared Function LoadDataTable() As DataTable
@@ -94,10 +97,13 @@ Friend Class OleDbHelpers
         Sqlds = SqlCmd.ExecuteReader
         If Sqlds.Read Then
             ' Column order must be version, title, amount. These conversions throw on DBNull.
-            temps.Version = CLng(Sqlds.GetValue(0))
-            temps.Title = CStr(Sqlds.GetValue(1))
-            temps.Amount = CDbl(Sqlds.GetValue(2))
-            Sqlds.Close()
+            Try
+                temps.Version = CLng(Sqlds.GetValue(0))
+                temps.Title = CStr(Sqlds.GetValue(1))
+                temps.Amount = CDbl(Sqlds.GetValue(2))
+            Finally
+                Sqlds.Close()
+            End Try
             Return temps
         Else
             Sqlds.Close()
