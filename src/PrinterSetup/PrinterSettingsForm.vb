@@ -56,8 +56,9 @@ Friend Class PrinterSettingsForm
         ' Reloads so the in-memory values match what was just written.
         AppCore.Settings2.LoadSettings()
 
-        Dim msgForm As New Dialogs.TitleDragForm(GetString(20634), GetString(4188))
-        msgForm.ShowDialog()
+        Using msgForm As New Dialogs.TitleDragForm(GetString(20634), GetString(4188))
+            msgForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub MyTextBox6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyTextBox6.TextChanged
