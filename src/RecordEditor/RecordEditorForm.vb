@@ -240,6 +240,18 @@ Partial Class RecordEditorForm
             Dim c As New SessionState
             c = 取值Lb()
 
+            If c.Name.Trim() = "" Then
+                Dim f As New Dialogs.TitleDragForm(ResourceStrings.agff(34340), ResourceStrings.agff(4188))
+                f.ShowDialog()
+                Exit Sub
+            End If
+
+            If c.Name <> CType(currentRecord, SessionState).Name AndAlso RecordAccess.TryLoadRecord(c.Name) Then
+                Dim f As New Dialogs.TitleDragForm(ResourceStrings.agff(34364), ResourceStrings.agff(4188))
+                f.ShowDialog()
+                Exit Sub
+            End If
+
             ' The old name from currentRecord is the key, so the Name field itself can be changed
             ' by an edit.
             If RecordAccess.UpdateRecord(c, CType(currentRecord, SessionState).Name) Then
@@ -388,12 +400,11 @@ Partial Class RecordEditorForm
 
             c = CType(RecordAccess.ReadRecord(T), SessionState)
 
-            ' currentRecord is replaced even when Name is empty, so a later revert shows blank
-            ' fields.
-            currentRecord = c
+            ' currentRecord is replaced only when Name is not empty, so it matches the fields.
 
             ' An empty Name leaves the fields and buttons as they were.
             If c.Name <> "" Then
+                currentRecord = c
                 Call 赋值Lb(c)
                 Call 不可用Lb()
 
