@@ -260,6 +260,9 @@ Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Return
+        End If
         设置单元格()
         设置合计()
         MyTextBox1.Text = 数据对象集.Balance.ToString()
