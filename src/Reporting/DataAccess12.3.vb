@@ -49,6 +49,7 @@ Partial Friend Class DataAccess12
         Dim sql As String = ResourceStrings.GetString(79346) + Replace(CStr(key), "'", "''") + "' "
         Dim cmd As OleDbCommand = New OleDbCommand(sql, conn)
         Dim dr As OleDbDataReader = cmd.ExecuteReader
+        Try
         Dim rows As Boolean = dr.Read
         If rows Then
             ' Columns are read by position 0 to 9, so the select in the resource string must
@@ -69,6 +70,9 @@ Partial Friend Class DataAccess12
             dr.Close()
             result = record
         End If
+        Finally
+            dr.Close()
+        End Try
         Return result
     End Function
 
