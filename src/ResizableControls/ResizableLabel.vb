@@ -103,8 +103,8 @@ Friend Class ResizableLabel
     End Sub
 
     Private Sub ChangeName(ByVal sender As Object, ByVal e As EventArgs)
-        Me.Text = ""
-        Me.Dispose()
+        Dim newName As String = InputBox("", Me.M_Item_Change_Name.Text, Me.Text)
+        If newName <> "" Then Me.Text = newName
     End Sub
 
     Public Property Edge As ResizeEdge
