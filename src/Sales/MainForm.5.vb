@@ -84,6 +84,8 @@ Partial Class MainForm
             Next
         Catch ex As Exception
             SetErrorState(ex)
+            Dim notice As New Dialogs.TitleDragForm(ex.Message, Localization.ResourceStrings.agff(4188))
+            ShowDialogResult(notice)
             ClearErrorState()
         End Try
         ' Runs after the Try block even when a row fails, so the form disabled before the worker
