@@ -21,6 +21,7 @@ Namespace Sales
             Try
                 Dim rowIndex As Long = -1
 
+                If GetCurrentCell(GetDataGridView1(Me)) Is Nothing Then Return
                 rowIndex = GetCellRowIndex(GetCurrentCell(GetDataGridView1(Me)))
                 record = New ReportHeader()
                 record = BuildRecord(CInt(rowIndex))
@@ -41,6 +42,8 @@ Namespace Sales
                     UpdateRecord(CType(Settings2.Slot27, ReportHeader), CInt(rowIndex))
                 End If
             Catch ex As Exception
+                Dim errorDialog As New TitleDragForm(ex.Message, Localization.ResourceStrings.GetString(4188))
+                ShowDialogResult(errorDialog)
             End Try
 
         End Sub
@@ -154,9 +157,11 @@ Namespace Sales
                             If _importBatch.Controls(CInt(k)).MinLocation.Y <= headerY + 40 Then
                                 Dim borderPen As New Pen(GetBlackColor())
                                 DrawLinePoints(g, borderPen, _importBatch.Controls(CInt(k)).MinLocation, _importBatch.Controls(CInt(k)).MaxLocation)
+                                borderPen.Dispose()
                             Else
                                 Dim borderPen As New Pen(GetBlackColor())
                                 DrawLinePoints(g, borderPen, New Point(_importBatch.Controls(CInt(k)).MinLocation.X, CInt(_importBatch.Controls(CInt(k)).MinLocation.Y + extraHeight)), New Point(_importBatch.Controls(CInt(k)).MaxLocation.X, CInt(_importBatch.Controls(CInt(k)).MaxLocation.Y + extraHeight)))
+                                borderPen.Dispose()
                             End If
                         Case Localization.ResourceStrings.GetString(37554)
                             Dim labelRect As New Rectangle(_importBatch.Controls(CInt(k)).Location, _importBatch.Controls(CInt(k)).Size)
@@ -192,9 +197,11 @@ Namespace Sales
                             If _importBatch.Controls(CInt(k)).MinLocation.Y <= headerY + 40 Then
                                 Dim borderPen As New Pen(GetBlackColor())
                                 DrawLinePoints(g, borderPen, _importBatch.Controls(CInt(k)).MinLocation, _importBatch.Controls(CInt(k)).MaxLocation)
+                                borderPen.Dispose()
                             Else
                                 Dim borderPen As New Pen(GetBlackColor())
                                 DrawLinePoints(g, borderPen, New Point(_importBatch.Controls(CInt(k)).MinLocation.X, CInt(_importBatch.Controls(CInt(k)).MinLocation.Y + extraHeight)), New Point(_importBatch.Controls(CInt(k)).MaxLocation.X, CInt(_importBatch.Controls(CInt(k)).MaxLocation.Y + extraHeight)))
+                                borderPen.Dispose()
                             End If
                         Case Localization.ResourceStrings.GetString(37554)
                             Dim labelRect As New Rectangle(New Point(_importBatch.Controls(CInt(k)).Location.X, CInt(_importBatch.Controls(CInt(k)).Location.Y + extraHeight)), _importBatch.Controls(CInt(k)).Size)
@@ -240,9 +247,16 @@ Namespace Sales
                 DrawTextString(g, DoubleToText(records(row).Zeta), zetaColumn.Font, brush, ToRectangleF(zetaRect), textFormat)
             Next
 
+            g.Dispose()
+            brush.Dispose()
+            blackPen.Dispose()
+            textFormat.Dispose()
+
             ' The image must be set before printing starts, because OnPrintPage reads it back from
             ' the picture box.
+            Dim oldImage As Image = CType(GetPictureImage(GetPictureBox1(Me)), Image)
             SetPictureImage(GetPictureBox1(Me), page)
+            If oldImage IsNot Nothing AndAlso oldImage IsNot page Then oldImage.Dispose()
             InitializeReport()
         End Sub
 
