@@ -38,6 +38,7 @@ Partial Friend Class MainForm
     Private Sub SubmitRecord(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditQuantityAmountMenuItem.Click
         Try
             Dim row As Long = -1
+            If DataGridView1.CurrentCell Is Nothing Then Exit Sub
             row = DataGridView1.CurrentCell.RowIndex
             Dim record As New ReportHeader()
             record = BuildRecord(CInt(row))
@@ -52,6 +53,8 @@ Partial Friend Class MainForm
                 End If
             End If
         Catch ex As Exception
+            Dim notice As New TitleDragForm(ex.Message, ResourceStrings.GetString(4188))
+            notice.ShowDialog()
         End Try
     End Sub
 #End Region
