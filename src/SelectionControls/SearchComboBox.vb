@@ -103,7 +103,7 @@ Partial Friend Class SearchComboBox
     ''' </summary>
     <Category("MyCustomize")> _
     <Description("提示文本.")> _
-    <DefaultValue(0)> _
+    <DefaultValue("")> _
     Public Property PlaceholderText() As String
         Get
             Return mPlaceholderText
@@ -158,10 +158,10 @@ Partial Friend Class SearchComboBox
 
         If blShowDefaultText Then
             If mPlaceholderEnabled Then
-                ' mHasText starts False, so the first focus clears whatever text HandleCreated put
+                ' mHasText starts False, so the first focus clears the hint if HandleCreated put it
                 ' in.
                 If Not mHasText Then
-                    MyBase.Text = ""
+                    If MyBase.Text = mPlaceholderText Then MyBase.Text = ""
                     MyBase.ForeColor = Color.Black
                 End If
             End If
@@ -190,20 +190,21 @@ Partial Friend Class SearchComboBox
     End Sub
 
     ''' <summary>
-    ''' When placeholders are on and a hint is set, the hint is shown as soon as the window exists,
-    ''' before any focus change.
+    ''' When placeholders are on, a hint is set and the box is empty, the hint is shown as soon as
+    ''' the window exists, before any focus change.
     ''' </summary>
     Private Sub SearchComboBox_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.HandleCreated
         Dim blShowDefaultText As Boolean = mShowPlaceholder
 
         If blShowDefaultText Then
             Dim blHasPlaceholder As Boolean = Len(mPlaceholderText) > 0
-            If blHasPlaceholder Then
+            If blHasPlaceholder AndAlso (Len(MyBase.Text) = 0 OrElse MyBase.Text = mPlaceholderText) Then
                 MyBase.Text = mPlaceholderText
                 MyBase.ForeColor = Color.Silver
                 mPlaceholderEnabled = True
             Else
-                ' With no hint text, any existing text is kept and shown in black.
+                ' With no hint text, or with text already present, the existing text is kept and
+                ' shown in black.
                 MyBase.Text = MyBase.Text
                 MyBase.ForeColor = Color.Black
             End If
@@ -328,8 +329,8 @@ Partial Friend Class SearchComboBox
 
             Case TextDataType.IPAddress
                 ' 从输入框内提取文本，加上即将输入的字符
-                txtE = MyBase.Text
-                txtE = txtE & e.KeyChar.ToString()
+                txtE = MyBase.Text.Remove(MyBase.SelectionStart, MyBase.SelectionLength)
+                txtE = txtE.Insert(MyBase.SelectionStart, e.KeyChar.ToString())
                 If Not PointText(txtE) Then
                     ' When the candidate text would break the address shape, every printable key
                     ' is swallowed, while Backspace still passes.
