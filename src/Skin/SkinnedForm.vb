@@ -76,6 +76,7 @@ Namespace Skin
             Dim tPath As Drawing2D.GraphicsPath
             Dim _Region As Region
             tPath = New Drawing2D.GraphicsPath
+            tPath.Dispose()
             ' Radius 6 over the whole window; rebuilt on every resize because a region keeps its
             ' pixel size.
             tPath = CType(Rendering.RoundedRectangleBuilder.CreateRoundedRectanglePath(New Rectangle(Point.Empty, Me.Size), 6, 0, True), Drawing2D.GraphicsPath)
@@ -84,13 +85,17 @@ Namespace Skin
             ' would clip.
             tPath.Widen(Pens.White)
             _Region.Union(tPath)
+            Dim oldRegion As Region = Me.Region
             Me.Region = _Region
+            If oldRegion IsNot Nothing Then oldRegion.Dispose()
+            tPath.Dispose()
         End Sub
         Protected Overrides Sub OnSizeChanged(e As EventArgs)
             MyBase.OnSizeChanged(e)
             BaseNewSubmethoed()
         End Sub
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
             If Movable Then
                 ' Capture taken by the press must be released before the system move loop starts.
                 Interop.NativeMethods.ReleaseCapture()
@@ -100,7 +105,6 @@ Namespace Skin
                 ' The move loop consumes the button release, so MouseUp is raised here.
                 MyBase.OnMouseUp(e)
             End If
-            MyBase.OnMouseDown(e)
         End Sub
 
         Private Sub BaseNeW_Load(sender As Object, e As EventArgs) Handles MyBase.Load
