@@ -74,6 +74,7 @@ Class 对象
         g._key = _key
         g.Visible = _visible
         g.Text = _value
+        g.Mode = _mode
         g.Height = _height
         Return g
 
@@ -100,7 +101,7 @@ Class 资源
     Overrides Property Text() As String
         Get
             ' Column must be set, because HeaderText is read without a null check.
-            Return String.Format("{0}{1}", Column.HeaderText(), Key.ToString(), If(Mode = 1, "↓", Mode.ToString() & "↑"))
+            Return String.Format("{0},{1}={2}", Column.HeaderText(), Key.ToString(), If(Mode = 1, "↓", Mode.ToString() & "↑"))
         End Get
         Set(ByVal value As String)
             _value = value
@@ -121,7 +122,7 @@ Class 资源
         新.Column = Column
         新._key = _key
         新.Visible = Visible
-        新.Text = Text
+        新.Text = _value
         新.Height = Height
         Return 新
     End Function

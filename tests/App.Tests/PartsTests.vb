@@ -264,7 +264,7 @@ Public Class PartsTests
         Assert.Equal(0, group.CompareTo("XL"))
         Dim letter As New LetterSorting.资源 With {.Key = "shirt", .Column = column}
         Assert.Equal("S", letter.Key)
-        Assert.Equal("尺码S", letter.Text)
+        Assert.Equal("尺码,S=0↑", letter.Text)
         Assert.Equal(0, letter.CompareTo("sock"))
         Assert.True(letter.CompareTo("pants") > 0)
         Dim copy As LetterSorting.资源 = CType(letter.Clone(), LetterSorting.资源)
