@@ -163,7 +163,9 @@ Partial Friend Class ThreeDSplitter
 
         ' The outline is drawn after the fill so it stays on top. With the default Transparent
         ' colour it draws nothing visible.
-        e.Graphics.DrawRectangle(New Pen(OutlineColor), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        Using Kalem As New Pen(OutlineColor)
+            e.Graphics.DrawRectangle(Kalem, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        End Using
 
         If (TypeOf Firca2 Is System.IDisposable) Then
             Firca2.Dispose()
