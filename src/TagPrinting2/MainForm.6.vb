@@ -61,7 +61,7 @@ Partial Class MainForm
         Dim i As Int32
         Dim record As Scheduling.TimingState
 
-        ' Any exception silently stops adding rows, and rows already added stay in the grid.
+        ' Any exception stops adding rows, clears the grid and shows the error message.
         ' Re-enabling sits outside the Try, so the form is enabled again in every case.
         Try
             ' Columns are read by fixed position 0 to 20, so the query behind this table must keep
@@ -93,6 +93,9 @@ Partial Class MainForm
                 AddRecordToGrid(record)
             Next
         Catch ex As Exception
+            ConfigureColumns()
+            RefreshGrid()
+            ShowFormDialog(New Dialogs.TitleDragForm(ex.Message, Localization.ResourceStrings.GetString(4188)))
         End Try
 
         SetControlEnabled(Me, True)
