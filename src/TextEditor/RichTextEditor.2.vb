@@ -229,6 +229,7 @@ Namespace TextEditor
                 ' non-empty.
                 SetToolStripItemEnabled(GetFindNextButton(Me), GetTextLength(GetEditorTextBox(Me)) > 0 AndAlso GetStringLength(_searchText) > 0)
             End If
+            dialog.Dispose()
             RaiseValueChanged(sender, e)
             UpdateSelectionState()
         End Sub
@@ -304,7 +305,10 @@ Namespace TextEditor
                 Beep()
                 ShowMessageWithTitle(Localization.ResourceStrings.GetString(58816), Localization.ResourceStrings.GetString(58834))
                 ' On an unknown name the combo is reset to the selection's current font name.
-                SetControlHostText(GetFontNameComboBox(Me), GetFontName(GetSelectionFont(GetEditorTextBox(Me))))
+                Dim shownFont As Font = PromptForFont()
+                If shownFont IsNot Nothing Then
+                    SetControlHostText(GetFontNameComboBox(Me), GetFontName(shownFont))
+                End If
             End If
             Return False
         End Function
@@ -336,7 +340,10 @@ Namespace TextEditor
                 Beep()
                 ShowMessageWithTitle(Localization.ResourceStrings.GetString(58856), Localization.ResourceStrings.GetString(58874))
                 ' On an invalid size the combo is reset to the selection's current size in points.
-                SetControlHostText(GetFontSizeComboBox(Me), ConvertFloatToString(GetFontSizeInPoints(GetSelectionFont(GetEditorTextBox(Me)))))
+                Dim shownFont As Font = PromptForFont()
+                If shownFont IsNot Nothing Then
+                    SetControlHostText(GetFontSizeComboBox(Me), ConvertFloatToString(GetFontSizeInPoints(shownFont)))
+                End If
             End If
             Return False
         End Function
