@@ -78,6 +78,7 @@ Partial Friend Class ThumbnailComboBox
     Private Sub MeasureThumbnailItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs)
         Dim g As Graphics = CreateGraphics
         Dim i As Integer = 0
+        g.Dispose()
     End Sub
 
     ''' <summary>
