@@ -22,7 +22,8 @@ Namespace ToolStripRendering
             ' constructor.
             Dim bmp As Bitmap = New Bitmap(1, rect.Height)
             Dim g As Graphics = Graphics.FromImage(bmp)
-            g.FillRectangle(lgb, New Rectangle(0, 0, 1, rect.Height))
+            g.TranslateTransform(0, -rect.Y)
+            g.FillRectangle(lgb, New Rectangle(0, rect.Y, 1, rect.Height))
             Dim blend As New ColorBlend(4)
             blend.Colors(0) = bmp.GetPixel(0, 0)
             ' CInt rounds Height / 3 to the nearest integer, with halves going to the even value.
