@@ -6,6 +6,10 @@ Partial Class TreeEditorPanel
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing AndAlso f IsNot Nothing Then
+            f.Dispose()
+            f = Nothing
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
