@@ -178,7 +178,7 @@ Friend Class TreeEditorPanel
             p = Me.RectangleToScreen(Me.ClientRectangle)
             screenBounds = Screen.PrimaryScreen.Bounds
             windowPos = New Point
-            If p.Y + f.Height > screenBounds.Bottom Then
+            If p.Y + Me.panel_transparent_background.Height + f.Height > screenBounds.Bottom Then
                 windowPos.Y = p.Y - f.Height
             Else
                 windowPos.Y = p.Y + Me.panel_transparent_background.Height
@@ -252,6 +252,7 @@ Friend Class TreeEditorPanel
         ' In locked mode any node whose Name differs from the first root's Name is accepted,
         ' branches included, while otherwise only leaves are accepted. A node that shares the
         ' first root's Name is rejected like the root itself.
+        If Me.treeview_search.SelectedNode Is Nothing Then Return
         If treeview_searchreadonly AndAlso Me.treeview_search.SelectedNode.Name <> Me.treeview_search.Nodes(0).Name Then
             ' The text is set before the popup closes, and NodeAction is raised last, so handlers
             ' read the new Text.
