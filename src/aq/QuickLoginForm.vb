@@ -165,7 +165,14 @@ Friend Class QuickLoginForm
         Next
         Dim ms As New System.IO.MemoryStream()
         bmp.Save(ms, ImageFormat.Jpeg)
+        ms.Dispose()
+        g.Dispose()
+        captchaFont.Dispose()
+        blackBrush.Dispose()
+        redBrush.Dispose()
+        Dim oldImage As Image = pictureBox2.Image
         pictureBox2.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub pictureBox2_Click(sender As Object, e As System.EventArgs) Handles pictureBox2.Click
@@ -460,6 +467,7 @@ Friend Class QuickLoginForm
                         CaptchaCode = CreateCaptcha(4)
                         DrawCaptcha(CaptchaCode)
                         CrystalButton1.Enabled = True
+                        conn.IsConnected()
                         Return
                     End If
                     ' Records this machine's id and the server time against the account. An
@@ -483,6 +491,11 @@ Friend Class QuickLoginForm
                     DrawCaptcha(CaptchaCode)
                     CrystalButton1.Enabled = True
                 End If
+            Else
+                ShowTip("")
+                CaptchaCode = CreateCaptcha(4)
+                DrawCaptcha(CaptchaCode)
+                CrystalButton1.Enabled = True
             End If
             conn.IsConnected()
         Else
@@ -508,6 +521,7 @@ Friend Class QuickLoginForm
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
         Dim newRow As DataRow
+        If shopTable Is Nothing Then Return
         For i As Integer = 0 To shopTable.Rows.Count - 1
             newRow = shopTable.NewRow()
             Dim shop As New bi.AppSettings()
