@@ -116,8 +116,15 @@ Partial Class ReportContext
         Next
         Dim ms As New System.IO.MemoryStream()
         image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+        ms.Dispose()
+        g.Dispose()
+        f.Dispose()
+        b.Dispose()
+        red.Dispose()
 
+        Dim oldImage As Image = pictureBox2.Image
         pictureBox2.Image = image
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
     End Sub
     ''' <summary>
@@ -135,6 +142,7 @@ Partial Class ReportContext
             If yanzhengm.ToLower = MyTextBox5.Text.Trim.ToLower Then
                 Dim conn As New DataAccess9.DatabaseConnector(DataAccess9.DatabaseConnector.ConnectionMode.Mysql)
                 conn._mySqlSession.ApplyInfo(AppCore.Settings2.Slot13)
+                Try
                 If conn.TryOpen() Then
                     Dim count As Long = 0
                     count = AccountData.AccountDataAccess.CountByIdentifier(AppCore.Settings2.Slot01, conn.GetMySqlConnection())
@@ -180,6 +188,10 @@ Partial Class ReportContext
                     yanzhengm = yzm(4)
                     creatingCodeImage(CStr(yanzhengm))
                 End If
+                Catch
+                    conn.IsConnected()
+                    Throw
+                End Try
                 conn.IsConnected()
             Else
                 Dim msg As New Dialogs.TitleDragForm("验证码错误!", "错误")
