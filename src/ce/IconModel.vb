@@ -243,6 +243,11 @@ Namespace ce
         End Sub
 
         Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+            If e.Error IsNot Nothing Then
+                Dim loadFailForm As New Dialogs.TitleDragForm(e.Error.Message, ho.ResourceStrings.agff(4188))
+                loadFailForm.ShowDialog()
+                Return
+            End If
             Dim headerHeight As Integer = Me.DataGridView1.ColumnHeadersHeight
             Dim rowHeight As Integer = Me.DataGridView1.RowTemplate.Height
             CallByName(CallByName(Me.DataGridView1.DataSource, ho.ResourceStrings.agff(25320), CallType.Get), ho.ResourceStrings.agff(8066), CallType.Method, "")
@@ -314,11 +319,10 @@ Namespace ce
                 Dim key As String = ""
                 key = CStr(Me.DataGridView1.Rows(CInt(rowIndex)).Cells(0).Value)
                 item = DirectCast(Persistence.OleDbHelpers.ReadRecord(key), App.Models4.StateHolder)
-                ' currentItem is replaced even when the record has no title, but the fields and
-                ' buttons change only when it has one.
-                currentItem = item
+                ' currentItem, the fields and the buttons change only when the record has a title.
                 ' Clicking a row discards any unsaved Add or Edit input and leaves edit mode.
                 If item.Title <> "" Then
+                    currentItem = item
                     ShowItem(item)
                     LockInputs()
                     Me.ToolStripLabel1.Enabled = True
