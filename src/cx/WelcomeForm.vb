@@ -1,8 +1,8 @@
 Namespace cx
 Friend Class WelcomeForm
     Private Sub WelcomeForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Overwrites Label8's designer version text with the greeting that Label4 also shows.
-        Me.Label8.Text = "欢迎使用 迅捷宝"
+        ' Sets the greeting on Label4; Label8 keeps its designer version text.
+        Me.Label4.Text = "欢迎使用 迅捷宝"
     End Sub
 
     Private Sub PngButton1_Click(sender As Object, e As EventArgs) Handles PngButton1.Click
