@@ -32,6 +32,10 @@ Partial Class EditSession
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' Runs after Invoke has returned, so the filler sizing sees the newly bound rows.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            Return
+        End If
         Me.changesize()
     End Sub
 
@@ -40,6 +44,10 @@ Partial Class EditSession
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            Return
+        End If
         Me.changesize()
     End Sub
 
