@@ -50,6 +50,9 @@ Class ImageList2
             Catch ex As Exception
                 Dim Boxexp As New Dialogs.TitleDragForm("การสำรองข้อมูลผิดพลาด !", "Error")
                 Boxexp.ShowDialog()
+                CrystalButton1.Enabled = True
+                CrystalButton1.Text = "เริ่มต้นการสำรองฐานข้อมูล"
+                AppCore.Settings2.Slot12.TryConnect(Shop, Pwd)
                 Exit Sub
             End Try
             CrystalButton1.Text = "สำรองข้อมูลสำเร็จแล้ว"
@@ -109,6 +112,7 @@ Class ImageList2
                 Else
                     Dim Boxfail As New Dialogs.TitleDragForm(ho.ResourceStrings.agff(51940), "Error")
                     Boxfail.ShowDialog()
+                    Exit Sub
                 End If
             End If
         Catch ex As Exception
