@@ -278,7 +278,7 @@ Partial Class GridDataForm
         If allowed Then
             Me.DataWorker.WorkerReportsProgress = True
             Me.DataWorker.WorkerSupportsCancellation = True
-            If Not Me.DataWorker.IsBusy Then
+            If Not Me.DataWorker.IsBusy AndAlso Not Me.ReportWorker.IsBusy Then
                 Me.DataWorker.RunWorkerAsync()
             End If
         Else
@@ -348,7 +348,7 @@ Partial Class GridDataForm
                 selectedKey = key
                 Me.ReportWorker.WorkerReportsProgress = True
                 Me.ReportWorker.WorkerSupportsCancellation = True
-                If Not Me.ReportWorker.IsBusy Then
+                If Not Me.ReportWorker.IsBusy AndAlso Not Me.DataWorker.IsBusy Then
                     Me.ReportWorker.RunWorkerAsync()
                 End If
             End If
