@@ -361,8 +361,8 @@ Partial Class SplitReportForm
                 dpmc = value
                 BackgroundWorker2.WorkerReportsProgress = True
                 BackgroundWorker2.WorkerSupportsCancellation = True
-                ' A double-click while a detail load is running is dropped, not queued.
-                If BackgroundWorker2.IsBusy = False Then
+                ' A double-click while any load is running is dropped, not queued.
+                If BackgroundWorker2.IsBusy = False AndAlso BackgroundWorker1.IsBusy = False Then
                     BackgroundWorker2.RunWorkerAsync()
                 End If
             End If
