@@ -38,6 +38,10 @@ Partial Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            If Not Me.IsDisposed Then MessageBox.Show(e.Error.Message)
+            Return
+        End If
         COLUMNWIDTH()
     End Sub
 
@@ -47,21 +51,21 @@ Partial Class ReportForm
             Me.BackgroundWorker1.WorkerReportsProgress = True
             Me.BackgroundWorker1.WorkerSupportsCancellation = True
             ' A click while a load is running is ignored, not queued.
-            If Not Me.BackgroundWorker1.IsBusy Then
+            If Not Me.BackgroundWorker1.IsBusy AndAlso Not Me.BackgroundWorker2.IsBusy Then
                 Me.BackgroundWorker1.RunWorkerAsync()
             End If
         ElseIf Me.RadioButton2.Checked Then
             Me.sens = agff(71492)
             Me.BackgroundWorker2.WorkerReportsProgress = True
             Me.BackgroundWorker2.WorkerSupportsCancellation = True
-            If Not Me.BackgroundWorker2.IsBusy Then
+            If Not Me.BackgroundWorker2.IsBusy AndAlso Not Me.BackgroundWorker1.IsBusy Then
                 Me.BackgroundWorker2.RunWorkerAsync()
             End If
         Else
             Me.sens = agff(71526)
             Me.BackgroundWorker2.WorkerReportsProgress = True
             Me.BackgroundWorker2.WorkerSupportsCancellation = True
-            If Not Me.BackgroundWorker2.IsBusy Then
+            If Not Me.BackgroundWorker2.IsBusy AndAlso Not Me.BackgroundWorker1.IsBusy Then
                 Me.BackgroundWorker2.RunWorkerAsync()
             End If
         End If
