@@ -9,6 +9,7 @@ Friend Class OleDbHelper
         Dim cmd As New System.Data.OleDb.OleDbCommand(strSql, cn)
         Dim dr As System.Data.OleDb.OleDbDataReader = cmd.ExecuteReader()
         Dim rowIndex As Long = -1
+        Try
         If dr.HasRows Then
             While dr.Read()
                 rowIndex = rowIndex + 1
@@ -19,7 +20,9 @@ Friend Class OleDbHelper
             dr.Close()
             Return False
         End If
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
         Return True
     End Function
 
