@@ -34,6 +34,7 @@ Friend Class OleDbQueries
         i = -1
 
         bCon = dataReader.HasRows
+        Try
         If bCon Then
             bHasStrTCRate = dataReader.Read
             Do While bHasStrTCRate
@@ -44,12 +45,13 @@ Friend Class OleDbQueries
 
                 bHasStrTCRate = dataReader.Read
             Loop
-            dataReader.Close()
             FillStringArray = True
         Else
-            dataReader.Close()
             FillStringArray = False
         End If
+        Finally
+            dataReader.Close()
+        End Try
     End Function
 
     ''' <summary>
