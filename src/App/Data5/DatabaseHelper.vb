@@ -30,6 +30,7 @@ Partial Friend Class DatabaseHelper
 
         i = -1  '计数器 初始值 位-1
 
+        Try
         If r.HasRows() = True Then
 
             Do While r.Read()
@@ -46,8 +47,9 @@ Partial Friend Class DatabaseHelper
 
             Return True
         End If
-
-        r.Close()
+        Finally
+            r.Close()
+        End Try
 
         Return False
 
@@ -120,7 +122,7 @@ Partial Friend Class DatabaseHelper
 
 
         Dim sqlstr As String
-        sqlstr = Localization.ResourceStrings.agff(31598) & DirectCast(key, String) & Localization.ResourceStrings.agff(7972)
+        sqlstr = Localization.ResourceStrings.agff(31598) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.agff(7972)
         '查询条件
 
         Dim cmd As OleDbCommand = New OleDbCommand(sqlstr, db)
@@ -150,7 +152,7 @@ Partial Friend Class DatabaseHelper
 
         Dim sqlstr As String
 
-        sqlstr = Localization.ResourceStrings.agff(31658) & DirectCast(key, String) & Localization.ResourceStrings.agff(7972)
+        sqlstr = Localization.ResourceStrings.agff(31658) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.agff(7972)
 
         Dim cmd As OleDbCommand = New OleDbCommand(sqlstr, db)
         Dim r As OleDb.OleDbDataReader
@@ -158,6 +160,7 @@ Partial Friend Class DatabaseHelper
         r = cmd.ExecuteReader()
 
 
+        Try
         Dim readresult As Boolean = r.Read
         If readresult Then   '有匹配记录
 
@@ -166,7 +169,9 @@ Partial Friend Class DatabaseHelper
             state.Label = CStr(r.GetValue(1))
 
         End If
-        r.Close()
+        Finally
+            r.Close()
+        End Try
 
         Return state
 
@@ -221,7 +226,7 @@ Partial Friend Class DatabaseHelper
         InsertEntity = False
 
 
-        sqlstr = Localization.ResourceStrings.agff(31788) & DirectCast(key, String) & Localization.ResourceStrings.agff(7972)
+        sqlstr = Localization.ResourceStrings.agff(31788) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.agff(7972)
 
 
         param = New OleDb.OleDbParameter() {
@@ -254,7 +259,7 @@ Partial Friend Class DatabaseHelper
 
         Dim db As OleDb.OleDbConnection, sqlstr As String
 
-        sqlstr = Localization.ResourceStrings.agff(31860) & DirectCast(key, String) & Localization.ResourceStrings.agff(7972)
+        sqlstr = Localization.ResourceStrings.agff(31860) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.agff(7972)
 
         db = AppCore.Settings2.Slot12.GetOleDbConnection()
 
