@@ -256,6 +256,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, ge.OrderRecord).Comment & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -281,7 +282,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
@@ -296,6 +299,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, TimedRecords.TimedRecord).Source & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -321,7 +325,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
@@ -336,6 +342,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, Scheduling.TimingState).Comment & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -361,7 +368,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
@@ -376,6 +385,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, App.Reporting.ReportHeader).acyk & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -401,7 +411,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
@@ -416,6 +428,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, App.Timestamps.TimeStamps).Description & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -441,7 +454,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
@@ -456,6 +471,7 @@ Friend Class DatabaseHelper
             "" & CType(码表, Startup.StartupState).Hint & ""
         Dim cmm As New OleDbCommand(qt, cnn)
         Dim red As OleDbDataReader = cmm.ExecuteReader
+        Try
         If red.Read Then
             na.nzg = CLng(red.GetValue(0))
             na.nzh = CStr(red.GetValue(1))
@@ -481,7 +497,9 @@ Friend Class DatabaseHelper
             na.oab = CDbl(red.GetValue(21))
             na.oac = CDbl(red.GetValue(22))
         End If
-        red.Close()
+        Finally
+            red.Close()
+        End Try
         Return na
     End Function
 
