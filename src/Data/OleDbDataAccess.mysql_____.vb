@@ -117,15 +117,15 @@ Namespace Data
 
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21048)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, ge.OrderRecord).Suffix &
-                ResourceStrings.GetString(21122) & DirectCast(record, ge.OrderRecord).Header &
-                ResourceStrings.GetString(21148) & DirectCast(record, ge.OrderRecord).Prefix &
-                ResourceStrings.GetString(21176) & DirectCast(record, ge.OrderRecord).Footer &
-                ResourceStrings.GetString(21200) & DirectCast(record, ge.OrderRecord).Tag &
-                ResourceStrings.GetString(21224) & DirectCast(record, ge.OrderRecord).[Alias] &
-                ResourceStrings.GetString(21248) & DirectCast(record, ge.OrderRecord).Description &
-                ResourceStrings.GetString(21272) & DirectCast(record, ge.OrderRecord).Message &
-                ResourceStrings.GetString(21296) & DirectCast(record, ge.OrderRecord).Comment &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, ge.OrderRecord).Suffix) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, ge.OrderRecord).Header) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, ge.OrderRecord).Prefix) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, ge.OrderRecord).Footer) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, ge.OrderRecord).Tag) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, ge.OrderRecord).[Alias]) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, ge.OrderRecord).Description) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, ge.OrderRecord).Message) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, ge.OrderRecord).Comment) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
@@ -146,15 +146,15 @@ Namespace Data
 
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21048)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, Scheduling.TimingState).Suffix &
-                ResourceStrings.GetString(21122) & DirectCast(record, Scheduling.TimingState).Header &
-                ResourceStrings.GetString(21148) & DirectCast(record, Scheduling.TimingState).Prefix &
-                ResourceStrings.GetString(21176) & DirectCast(record, Scheduling.TimingState).Footer &
-                ResourceStrings.GetString(21200) & DirectCast(record, Scheduling.TimingState).Tag &
-                ResourceStrings.GetString(21224) & DirectCast(record, Scheduling.TimingState).[Alias] &
-                ResourceStrings.GetString(21248) & DirectCast(record, Scheduling.TimingState).Description &
-                ResourceStrings.GetString(21272) & DirectCast(record, Scheduling.TimingState).Message &
-                ResourceStrings.GetString(21296) & DirectCast(record, Scheduling.TimingState).Comment &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, Scheduling.TimingState).Suffix) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, Scheduling.TimingState).Header) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, Scheduling.TimingState).Prefix) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, Scheduling.TimingState).Footer) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, Scheduling.TimingState).Tag) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, Scheduling.TimingState).[Alias]) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, Scheduling.TimingState).Description) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, Scheduling.TimingState).Message) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, Scheduling.TimingState).Comment) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
@@ -196,15 +196,15 @@ Namespace Data
             item = New StartupState()
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21388)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, TimedRecords.TimedRecord).Region &
-                ResourceStrings.GetString(21122) & DirectCast(record, TimedRecords.TimedRecord).Channel &
-                ResourceStrings.GetString(21148) & DirectCast(record, TimedRecords.TimedRecord).Owner &
-                ResourceStrings.GetString(21176) & DirectCast(record, TimedRecords.TimedRecord).Reference &
-                ResourceStrings.GetString(21200) & DirectCast(record, TimedRecords.TimedRecord).Remarks &
-                ResourceStrings.GetString(21224) & DirectCast(record, TimedRecords.TimedRecord).Summary &
-                ResourceStrings.GetString(21248) & DirectCast(record, TimedRecords.TimedRecord).Tag &
-                ResourceStrings.GetString(21272) & DirectCast(record, TimedRecords.TimedRecord).Details &
-                ResourceStrings.GetString(21296) & DirectCast(record, TimedRecords.TimedRecord).Source &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Region) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Channel) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Owner) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Reference) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Remarks) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Summary) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Tag) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Details) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, TimedRecords.TimedRecord).Source) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
@@ -316,18 +316,19 @@ Namespace Data
             item = New StartupState()
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21388)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, App.Reporting.ReportHeader).acye &
-                ResourceStrings.GetString(21122) & DirectCast(record, App.Reporting.ReportHeader).Status &
-                ResourceStrings.GetString(21148) & DirectCast(record, App.Reporting.ReportHeader).acyd &
-                ResourceStrings.GetString(21176) & DirectCast(record, App.Reporting.ReportHeader).acyg &
-                ResourceStrings.GetString(21200) & DirectCast(record, App.Reporting.ReportHeader).acyh &
-                ResourceStrings.GetString(21224) & DirectCast(record, App.Reporting.ReportHeader).Source &
-                ResourceStrings.GetString(21248) & DirectCast(record, App.Reporting.ReportHeader).acyp &
-                ResourceStrings.GetString(21272) & DirectCast(record, App.Reporting.ReportHeader).Tag &
-                ResourceStrings.GetString(21296) & DirectCast(record, App.Reporting.ReportHeader).acyk &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acye) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, App.Reporting.ReportHeader).Status) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acyd) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acyg) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acyh) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, App.Reporting.ReportHeader).Source) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acyp) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, App.Reporting.ReportHeader).Tag) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, App.Reporting.ReportHeader).acyk) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
+            Try
             If mySqldrd.Read = False Then
                 mySqldrd.Close()
                 result = item
@@ -358,6 +359,9 @@ Namespace Data
                 mySqldrd.Close()
                 result = item
             End If
+            Finally
+                mySqldrd.Close()
+            End Try
             Return result
         End Function
 
@@ -372,18 +376,19 @@ Namespace Data
             item = New StartupState()
             ConSql = AppCore.Settings2.Slot12.GetOleDbConnection()
             txtSelect = ResourceStrings.GetString(21388)
-            txtSelect = txtSelect & ResourceStrings.GetString(21092) & DirectCast(record, App.Timestamps.TimeStamps).Title &
-                ResourceStrings.GetString(21122) & DirectCast(record, App.Timestamps.TimeStamps).Header &
-                ResourceStrings.GetString(21148) & DirectCast(record, App.Timestamps.TimeStamps).Caption &
-                ResourceStrings.GetString(21176) & DirectCast(record, App.Timestamps.TimeStamps).Footer &
-                ResourceStrings.GetString(21200) & DirectCast(record, App.Timestamps.TimeStamps).Note &
-                ResourceStrings.GetString(21224) & DirectCast(record, App.Timestamps.TimeStamps).Tag &
-                ResourceStrings.GetString(21248) & DirectCast(record, App.Timestamps.TimeStamps).Source &
-                ResourceStrings.GetString(21272) & DirectCast(record, App.Timestamps.TimeStamps).Comment &
-                ResourceStrings.GetString(21296) & DirectCast(record, App.Timestamps.TimeStamps).Description &
+            txtSelect = txtSelect & ResourceStrings.GetString(21092) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Title) &
+                ResourceStrings.GetString(21122) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Header) &
+                ResourceStrings.GetString(21148) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Caption) &
+                ResourceStrings.GetString(21176) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Footer) &
+                ResourceStrings.GetString(21200) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Note) &
+                ResourceStrings.GetString(21224) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Tag) &
+                ResourceStrings.GetString(21248) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Source) &
+                ResourceStrings.GetString(21272) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Comment) &
+                ResourceStrings.GetString(21296) & SqlText(DirectCast(record, App.Timestamps.TimeStamps).Description) &
                 ResourceStrings.GetString(7972)
             MYcommand = New OleDbCommand(txtSelect, ConSql)
             mySqldrd = MYcommand.ExecuteReader
+            Try
             If mySqldrd.Read = False Then
                 mySqldrd.Close()
                 result = item
@@ -414,6 +419,9 @@ Namespace Data
                 mySqldrd.Close()
                 result = item
             End If
+            Finally
+                mySqldrd.Close()
+            End Try
             Return result
         End Function
 
