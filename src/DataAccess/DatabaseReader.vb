@@ -55,12 +55,15 @@ Class DatabaseReader
             result = False
             Return result
         End If
-        Do While reader.Read()
-            index += 1
-            ReDim Preserve rows(CInt(index))
-            rows(CInt(index)) = CStr(reader.GetValue(0))
-        Loop
-        reader.Close()
+        Try
+            Do While reader.Read()
+                index += 1
+                ReDim Preserve rows(CInt(index))
+                rows(CInt(index)) = CStr(reader.GetValue(0))
+            Loop
+        Finally
+            reader.Close()
+        End Try
         result = True
         Return result
     End Function
@@ -138,10 +141,13 @@ Class DatabaseReader
         If found Then
             ' Column order must match the query's select list: 0 is the count, 1 the address, 2
             ' the database name.
-            settings.RetryCount = CLng(reader.GetValue(0))
-            settings.ServerAddress = CStr(reader.GetValue(1))
-            settings.DatabaseName = CStr(reader.GetValue(2))
-            reader.Close()
+            Try
+                settings.RetryCount = CLng(reader.GetValue(0))
+                settings.ServerAddress = CStr(reader.GetValue(1))
+                settings.DatabaseName = CStr(reader.GetValue(2))
+            Finally
+                reader.Close()
+            End Try
             result = settings
         Else
             reader.Close()
