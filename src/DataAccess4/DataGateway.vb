@@ -62,6 +62,7 @@ Namespace DataAccess4
             Dim 命令 As String = ResourceStrings.agff(43162) & Replace(CStr(编号), "'", "''") & ResourceStrings.agff(7972)
             Dim 命令对象 As New OleDbCommand(命令, 连接)
             Dim 读取器 As OleDbDataReader = 命令对象.ExecuteReader()
+            Try
             If 读取器.Read() Then
                 记录.Id = CLng(读取器.GetValue(0))
                 记录.RecordDate = CDate(读取器.GetValue(1))
@@ -77,6 +78,9 @@ Namespace DataAccess4
                 读取器.Close()
                 Return 记录
             End If
+            Finally
+                读取器.Close()
+            End Try
         End Function
 
         Public Shared Function InsertRecord(数据 As Object) As Boolean
@@ -139,7 +143,8 @@ Namespace DataAccess4
         Public Shared Function GenerateUniqueCode() As String
             Dim 结果 As String
             Dim 前缀 As String = ""
-            前缀 = ResourceStrings.agff(43764) & Now.Year.ToString() & Format(Now.Month, ResourceStrings.agff(43774)) & Format(Now.Day, ResourceStrings.agff(43774))
+            Dim 今天 As Date = Now
+            前缀 = ResourceStrings.agff(43764) & 今天.Year.ToString() & Format(今天.Month, ResourceStrings.agff(43774)) & Format(今天.Day, ResourceStrings.agff(43774))
             For 序号 As Integer = 1 To 999
                 If Not RecordExists(前缀 & Format(序号, ResourceStrings.agff(43782))) Then
                     结果 = 前缀 & Format(序号, ResourceStrings.agff(43782))
