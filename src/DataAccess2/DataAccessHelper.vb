@@ -83,17 +83,19 @@ Friend Class DataAccessHelper
         mycmd = New OleDbCommand(str, db)
         mydr = mycmd.ExecuteReader
         re = mydr.Read
+        Try
         If re = True Then
             info.Code = CLng(mydr.GetValue(0))
             info.Title = CStr(mydr.GetValue(1))
             info.Description = CStr(mydr.GetValue(2))
             info.Notes = CStr(mydr.GetValue(3))
-            mydr.Close()
             ReadRecord = info
         Else
-            mydr.Close()
             ReadRecord = info
         End If
+        Finally
+            mydr.Close()
+        End Try
     End Function
     Public Shared Function InsertRecord(ByVal r1 As Object) As Boolean
         Dim str As String
