@@ -67,6 +67,7 @@ Class QueryHelper
         Dim command As New OleDb.OleDbCommand(sql, connection)
         command.Parameters.AddWithValue("khmc", If(DirectCast(name, String), ""))
         Dim reader As OleDb.OleDbDataReader = command.ExecuteReader()
+        Try
         If reader.Read() Then
             ' Columns are read by ordinal 0 to 8, so this depends on clkh's column order. A DBNull
             ' in any of them makes the conversion throw.
@@ -85,6 +86,9 @@ Class QueryHelper
             reader.Close()
             Return info
         End If
+        Finally
+            reader.Close()
+        End Try
     End Function
     Public Shared Function InsertRecord(ByVal record As Object) As Boolean
         Dim sql As String
@@ -180,7 +184,8 @@ Class QueryHelper
     ''' </summary>
     Public Shared Function GenerateUniqueCode() As String
         Dim prefix As String = ""
-        prefix = "" & Now.Year.ToString() & Format(Now.Month, "") & Format(Now.Day, "")
+        Dim today As Date = Now
+        prefix = "" & today.Year.ToString() & Format(today.Month, "") & Format(today.Day, "")
         For i As Integer = 1 To 999
             Dim available As Boolean = Not HasRecord(prefix & Format(i, ""))
             If available Then
