@@ -169,6 +169,7 @@ Namespace ReportData2
             Dim sql As String = ResourceStrings.GetString(78788)
             Dim cmd As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            Try
             Dim found As Boolean = reader.Read()
             If found Then
                 record.ElapsedTicks = CLng(reader.GetValue(0))
@@ -184,7 +185,9 @@ Namespace ReportData2
                 reader.Close()
                 Return record
             End If
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
             Return record
         End Function
 
@@ -195,7 +198,8 @@ Namespace ReportData2
         ''' </summary>
         Public Shared Function BuildDateKey() As String
             Dim prefix As String = ""
-            prefix = ResourceStrings.GetString(78970) & Now.Year.ToString() & Format(Now.Month, ResourceStrings.GetString(43774)) & Format(Now.Day, ResourceStrings.GetString(43774))
+            Dim today As Date = Now
+            prefix = ResourceStrings.GetString(78970) & today.Year.ToString() & Format(today.Month, ResourceStrings.GetString(43774)) & Format(today.Day, ResourceStrings.GetString(43774))
             Dim i As Integer
             Dim isFree As Boolean
             For i = 1 To 999
