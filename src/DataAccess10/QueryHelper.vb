@@ -281,7 +281,8 @@ Namespace DataAccess10
             Dim 序列号 As Int32
             Dim 未使用 As Boolean
             返回2 = ""
-            返回2 = "" & Now.Year.ToString() & Format(Now.Month, "00") & Format(Now.Day, "00")
+            Dim 今天 As Date = Now
+            返回2 = "" & 今天.Year.ToString() & Format(今天.Month, "00") & Format(今天.Day, "00")
             ' Takes the lowest free sequence, so a gap left by a deleted code is reused before
             ' higher numbers.
             For 序列号 = 1 To 999
