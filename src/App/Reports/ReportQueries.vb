@@ -243,7 +243,8 @@ Namespace App.Reports
         '取得当天下一个未使用的编号
         Public Shared Function NextAvailableFileName() As String
             Dim prefix As String = ""
-            prefix = Localization.ResourceStrings.GetString(77682) & Now.Year.ToString() & Format(Now.Month, Localization.ResourceStrings.GetString(43774)) & Format(Now.Day, Localization.ResourceStrings.GetString(43774))
+            Dim today As Date = Now
+            prefix = Localization.ResourceStrings.GetString(77682) & today.Year.ToString() & Format(today.Month, Localization.ResourceStrings.GetString(43774)) & Format(today.Day, Localization.ResourceStrings.GetString(43774))
 
             For i As Integer = 1 To 999
                 If Not RecordExists(prefix & Format(i, Localization.ResourceStrings.GetString(43782))) Then
