@@ -196,7 +196,8 @@ Partial Friend Class DataAccess12
     Public Shared Function NextSequenceNumber() As String
         Dim number As String
         Dim prefix As String = ""
-        prefix = ResourceStrings.GetString(78970) + Now.Year.ToString() + Format(Now.Month, ResourceStrings.GetString(43774)) + Format(Now.Day, ResourceStrings.GetString(43774))
+        Dim today As Date = Now
+        prefix = ResourceStrings.GetString(78970) + today.Year.ToString() + Format(today.Month, ResourceStrings.GetString(43774)) + Format(today.Day, ResourceStrings.GetString(43774))
         For i As Integer = 1 To 999
             If Not RecordExists(prefix + Format(i, ResourceStrings.GetString(43782))) Then
                 number = prefix + Format(i, ResourceStrings.GetString(43782))
