@@ -34,6 +34,7 @@ Namespace App.SqlServer
 
         Public Function TryOpen() As Boolean
             '创建一个连接对象
+            If Connection IsNot Nothing Then Connection.Dispose()
             Connection = New SqlConnection(ConnectionString)
             Dim result As Boolean = False
             Try
