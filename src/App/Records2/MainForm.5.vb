@@ -58,7 +58,8 @@ Partial Friend Class MainForm
                         ' The date comes from text box 4 and the time of day from the clock. The
                         ' parts are joined with separators from resources and parsed back into the
                         ' picker.
-                        SetPickerValue(picker, ParseDate(ConcatStringArray(New String() {CStr(GetTextBoxText(GetMyLineTextBox4(Me))), Localization.ResourceStrings.agff(7978), GetCurrentTime().Hour.ToString(), Localization.ResourceStrings.agff(50676), GetCurrentTime().Minute.ToString(), Localization.ResourceStrings.agff(50676), GetCurrentTime().Second.ToString()})))
+                        Dim currentTime As Date = GetCurrentTime()
+                        SetPickerValue(picker, ParseDate(ConcatStringArray(New String() {CStr(GetTextBoxText(GetMyLineTextBox4(Me))), Localization.ResourceStrings.agff(7978), currentTime.Hour.ToString(), Localization.ResourceStrings.agff(50676), currentTime.Minute.ToString(), Localization.ResourceStrings.agff(50676), currentTime.Second.ToString()})))
                         ' The value is formatted with agff(4084) and parsed again. The header
                         ' Timestamp and every record's CurrentTime come from the same picker, so
                         ' they match.
