@@ -130,14 +130,15 @@ Namespace App.Records2
             ' This builds the date text from TextBox4 followed by the current hour, minute and
             ' second, joined by resource separators. The numbers are not zero-padded, so 09:05:07
             ' gives "9", "5" and "7".
+            Dim currentTime As Date = GetCurrentTime()
             Dim parts(6) As String
             parts(0) = CStr(GetTextBoxText(GetMyLineTextBox4(Me)))
             parts(1) = ResourceStrings.GetString(7978)
-            parts(2) = GetCurrentTime().Hour.ToString()
+            parts(2) = currentTime.Hour.ToString()
             parts(3) = ResourceStrings.GetString(50676)
-            parts(4) = GetCurrentTime().Minute.ToString()
+            parts(4) = currentTime.Minute.ToString()
             parts(5) = ResourceStrings.GetString(50676)
-            parts(6) = GetCurrentTime().Second.ToString()
+            parts(6) = currentTime.Second.ToString()
             SetPickerValue(picker, ParseDate(ConcatStringArray(parts)))
 
             session.Timestamp = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
