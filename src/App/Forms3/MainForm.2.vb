@@ -121,7 +121,8 @@ Partial Friend Class MainForm
         Dim picker As New DateTimePicker()
         ' The date is taken from the date text box and the time from the current clock. CDate
         ' throws if the text box does not hold a parseable date.
-        SetPickerValue(picker, CDate(GetTextBoxText(ReadMyLineTextBox4(Me)) & agff(7978) & GetNow().Hour.ToString() & agff(50676) & GetNow().Minute.ToString() & agff(50676) & GetNow().Second.ToString()))
+        Dim currentTime As Date = GetNow()
+        SetPickerValue(picker, CDate(GetTextBoxText(ReadMyLineTextBox4(Me)) & agff(7978) & currentTime.Hour.ToString() & agff(50676) & currentTime.Minute.ToString() & agff(50676) & currentTime.Second.ToString()))
         ' The value passes through the agff(4084) format once. Each line below gets the same
         ' value, so header and lines share one timestamp.
         record.RecordDate = CDate(FormatValue(GetPickerValue(picker), agff(4084)))
