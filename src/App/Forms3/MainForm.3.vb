@@ -71,7 +71,8 @@ Namespace App.Forms3
             picker = New DateTimePicker()
             ' This combines the date typed in the date box with the current hour, minute and
             ' second. The picker only carries the parsed value; it is never shown.
-            SetPickerValue(picker, ParseDate(ConcatStrings(New String() {CStr(GetTextBoxText(ReadMyLineTextBox4(Me))), ho.ResourceStrings.GetString(7978), GetNow().Hour.ToString(), ho.ResourceStrings.GetString(50676), GetNow().Minute.ToString(), ho.ResourceStrings.GetString(50676), GetNow().Second.ToString()})))
+            Dim currentTime As Date = GetNow()
+            SetPickerValue(picker, ParseDate(ConcatStrings(New String() {CStr(GetTextBoxText(ReadMyLineTextBox4(Me))), ho.ResourceStrings.GetString(7978), currentTime.Hour.ToString(), ho.ResourceStrings.GetString(50676), currentTime.Minute.ToString(), ho.ResourceStrings.GetString(50676), currentTime.Second.ToString()})))
             order.RecordDate = ParseDate(FormatValue(GetPickerValue(picker), ho.ResourceStrings.GetString(4084)))
             order.Code = GetTextBoxText(ReadMyLineTextBox3(Me))
             order.Text2 = GetTextBoxText(ReadMyLineTextBox2(Me))
