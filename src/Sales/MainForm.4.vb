@@ -333,7 +333,8 @@ Namespace Sales
             picker = New DateTimePicker()
             ' The date text from LineTextBox4 is joined with the current hour, minute and second;
             ' the parsed result is shared by the header and every line.
-            SetPickerDate(picker, ParseDate(ConcatLines(New String() {CStr(GetTextBoxText(GetLineTextBox4(Me))), ResourceStrings.GetString(7978), GetCurrentTime().Hour.ToString(), ResourceStrings.GetString(50676), GetCurrentTime().Minute.ToString(), ResourceStrings.GetString(50676), GetCurrentTime().Second.ToString()})))
+            Dim currentTime As Date = GetCurrentTime()
+            SetPickerDate(picker, ParseDate(ConcatLines(New String() {CStr(GetTextBoxText(GetLineTextBox4(Me))), ResourceStrings.GetString(7978), currentTime.Hour.ToString(), ResourceStrings.GetString(50676), currentTime.Minute.ToString(), ResourceStrings.GetString(50676), currentTime.Second.ToString()})))
 
             record.开单日期 = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
             record.供应商 = GetTextBoxText(GetLineTextBox3(Me))
