@@ -55,14 +55,15 @@ Partial Friend Class MainForm
         Dim picker As New DateTimePicker()
         ' The bill date combines the date typed in LineTextBox4 with the current hour, minute and
         ' second. The numbers are not zero-padded, so 9:05:07 gives "9", "5" and "7".
+        Dim currentTime As Date = GetCurrentTime()
         Dim parts(6) As String
         parts(0) = DirectCast(GetTextBoxText(GetLineTextBox4(Me)), String)
         parts(1) = ResourceStrings.GetString(7978)
-        parts(2) = GetCurrentTime().Hour.ToString()
+        parts(2) = currentTime.Hour.ToString()
         parts(3) = ResourceStrings.GetString(50676)
-        parts(4) = GetCurrentTime().Minute.ToString()
+        parts(4) = currentTime.Minute.ToString()
         parts(5) = ResourceStrings.GetString(50676)
-        parts(6) = GetCurrentTime().Second.ToString()
+        parts(6) = currentTime.Second.ToString()
         SetPickerDate(picker, ParseDate(ConcatLines(parts)))
         state.开单日期 = ParseDate(FormatText(GetPickerDate(picker), ResourceStrings.GetString(4084)))
         state.供应商 = GetTextBoxText(GetLineTextBox3(Me))
