@@ -214,7 +214,8 @@ Namespace TagPrinting2
             Dim picker As New DateTimePicker
             ' The date comes from line text box 4 and the hour, minute and second from the current
             ' time, so the stored timestamp keeps the entered day.
-            SetPickerValue(picker, ParseDate(DirectCast(GetTextBoxText(GetMyLineTextBox4(Me)), String) & ResourceStrings.agff(7978) & GetNow().Hour.ToString() & ResourceStrings.agff(50676) & GetNow().Minute.ToString() & ResourceStrings.agff(50676) & GetNow().Second.ToString()))
+            Dim currentTime As Date = GetNow()
+            SetPickerValue(picker, ParseDate(DirectCast(GetTextBoxText(GetMyLineTextBox4(Me)), String) & ResourceStrings.agff(7978) & currentTime.Hour.ToString() & ResourceStrings.agff(50676) & currentTime.Minute.ToString() & ResourceStrings.agff(50676) & currentTime.Second.ToString()))
 
             ' The header and every detail row get this same timestamp, because both read it from
             ' this one picker.
