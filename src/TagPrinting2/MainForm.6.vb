@@ -236,7 +236,8 @@ Partial Class MainForm
         picker = New System.Windows.Forms.DateTimePicker()
         ' The picker is never shown. It only holds the typed date joined with the current time, so
         ' the header and every line get the same timestamp.
-        SetPickerValue(picker, ParseDate(ConcatArray(New String() {GetTextBoxText(GetMyLineTextBox4(Me)), Localization.ResourceStrings.GetString(7978), GetNow().Hour.ToString(), Localization.ResourceStrings.GetString(50676), GetNow().Minute.ToString(), Localization.ResourceStrings.GetString(50676), GetNow().Second.ToString()})))
+        Dim currentTime As Date = GetNow()
+        SetPickerValue(picker, ParseDate(ConcatArray(New String() {GetTextBoxText(GetMyLineTextBox4(Me)), Localization.ResourceStrings.GetString(7978), currentTime.Hour.ToString(), Localization.ResourceStrings.GetString(50676), currentTime.Minute.ToString(), Localization.ResourceStrings.GetString(50676), currentTime.Second.ToString()})))
 
         newSession.StartedAt = ParseDate(FormatValue(GetDateTimePickerValue(picker), Localization.ResourceStrings.GetString(4084)))
         newSession.Prefix = GetTextBoxText(GetMyLineTextBox3(Me))
