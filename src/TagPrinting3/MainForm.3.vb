@@ -228,7 +228,8 @@ Namespace TagPrinting3
             Dim picker As New DateTimePicker()
             ' The date comes from the text in LineTextBox4 and the time of day from the clock, so
             ' the session is dated by the chosen day at the current hour, minute and second.
-            SetPickerValue(picker, ParseDate(ConcatArray(New String() {CStr(GetTextBoxText(GetLineTextBox4(Me))), ResourceStrings.GetString(7978), GetNow().Hour.ToString(), ResourceStrings.GetString(50676), GetNow().Minute.ToString(), ResourceStrings.GetString(50676), GetNow().Second.ToString()})))
+            Dim currentTime As Date = GetNow()
+            SetPickerValue(picker, ParseDate(ConcatArray(New String() {CStr(GetTextBoxText(GetLineTextBox4(Me))), ResourceStrings.GetString(7978), currentTime.Hour.ToString(), ResourceStrings.GetString(50676), currentTime.Minute.ToString(), ResourceStrings.GetString(50676), currentTime.Second.ToString()})))
 
             record.CreatedAt = ParseDate(FormatValue(GetDatePickerValue(picker), ResourceStrings.GetString(4084)))
             record.Label = GetTextBoxText(GetLineTextBox3(Me))
