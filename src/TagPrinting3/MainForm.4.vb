@@ -100,6 +100,8 @@ Partial Class MainForm
                 AddRecordRow(record)
             Next
         Catch ex As Exception
+            Dim errorMessage As New TitleDragForm(ex.Message, ResourceStrings.GetString(4188))
+            ShowFormDialog(errorMessage)
         End Try
         SetControlEnabled2(Me, True)
     End Sub
@@ -248,13 +250,14 @@ Partial Class MainForm
         entryPicker = New DateTimePicker()
         ' Combines the batch date text with the current hour, minute and second. Integer ToString
         ' does not pad, so 9:05:07 contributes "9", "5" and "7".
+        Dim currentTime As Date = GetNow()
         parts(0) = CStr(GetTextBoxText(GetLineTextBox4(Me)))
         parts(1) = ResourceStrings.GetString(7978)
-        parts(2) = GetNow().Hour.ToString()
+        parts(2) = currentTime.Hour.ToString()
         parts(3) = ResourceStrings.GetString(50676)
-        parts(4) = GetNow().Minute.ToString()
+        parts(4) = currentTime.Minute.ToString()
         parts(5) = ResourceStrings.GetString(50676)
-        parts(6) = GetNow().Second.ToString()
+        parts(6) = currentTime.Second.ToString()
         SetPickerValue(entryPicker, ParseDate(ConcatArray(parts)))
 
         ' The session and every item take their date from the same picker, so they share one
