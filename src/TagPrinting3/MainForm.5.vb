@@ -123,6 +123,7 @@ Partial Friend Class MainForm
 
         Dim importedCount As Long = 0
         Dim totalQuantity As Long = 0
+        Dim quantitySum As Double = 0
         Dim totalSale As Double = 0
         Dim totalCost As Double = 0
         ' Both loops stop at RowCount - 2, so the last grid row is never read. They share this
@@ -134,12 +135,13 @@ Partial Friend Class MainForm
             row = ReadRow(I)
             ' Totals include every row read, including rows with an empty Code that the save loop
             ' below skips.
-            totalQuantity = CLng(totalQuantity + row.Offset)
+            quantitySum += row.Offset
             ' Each row adds quantity times unit price. For example, 3 at 49.5 adds 148.5 to
             ' totalSale.
             totalSale += row.Offset * row.Rate
             totalCost += row.Offset * row.Scale
         Next
+        totalQuantity = CLng(quantitySum)
 
         Dim session As New App.Sessions.SessionRecord
         Dim datePicker As New DateTimePicker
