@@ -24,14 +24,15 @@ Partial Friend Class ExportForm
         Dim dbPath As String = Application.StartupPath & ResourceStrings.agff(7618)
         Dim backupPath As String = ""
         Dim index As Long = 0
+        Dim today As Date = Now
 
-        backupPath = Application.StartupPath & ResourceStrings.agff(52524) & Format(Now.Year, ResourceStrings.agff(51794)) & Format(Now.Month, ResourceStrings.agff(43774)) & Format(Now.Day, ResourceStrings.agff(43774)) & ResourceStrings.agff(51806)
+        backupPath = Application.StartupPath & ResourceStrings.agff(52524) & Format(today.Year, ResourceStrings.agff(51794)) & Format(today.Month, ResourceStrings.agff(43774)) & Format(today.Day, ResourceStrings.agff(43774)) & ResourceStrings.agff(51806)
 
         ' Each pass appends a larger index after the day, so an existing non-empty backup from the
         ' same day is never overwritten. The first extra copy on a day gets index 1.
         Do While Settings2.IsFileNonEmpty(backupPath)
             index += 1
-            backupPath = Application.StartupPath & ResourceStrings.agff(52524) & Format(Now.Year, ResourceStrings.agff(51794)) & Format(Now.Month, ResourceStrings.agff(43774)) & Format(Now.Day, ResourceStrings.agff(43774)) & index.ToString() & ResourceStrings.agff(51806)
+            backupPath = Application.StartupPath & ResourceStrings.agff(52524) & Format(today.Year, ResourceStrings.agff(51794)) & Format(today.Month, ResourceStrings.agff(43774)) & Format(today.Day, ResourceStrings.agff(43774)) & index.ToString() & ResourceStrings.agff(51806)
         Loop
 
         ' CheckBox2 starts checked, so by default the current database is copied to backupPath
