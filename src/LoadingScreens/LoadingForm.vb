@@ -7,7 +7,8 @@ Class LoadingForm
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Disable first so this one-second tick runs the work only once.
         Timer1.Enabled = False
-        Dim biller As String = Application.StartupPath + "\打印存档\" + Now.Year.ToString + Now.Month.ToString + Now.Day.ToString + ".txt"
+        Dim datenow As Date = Now
+        Dim biller As String = Application.StartupPath + "\打印存档\" + datenow.Year.ToString + datenow.Month.ToString + datenow.Day.ToString + ".txt"
         Dim medelpath As String = Application.StartupPath + "\打印存档\模板\" + "ModelBill" + ".txt"
         Try
             Kill(biller)
