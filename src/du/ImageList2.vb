@@ -19,10 +19,11 @@ Class ImageList2
         ' The name is BACKUP followed by the year, month and day digits, then .bk. If that file
         ' already holds data, a counter is appended straight after the day digits with no
         ' separator: yyyyMMdd1.bk, then yyyyMMdd2.bk, and so on.
-        savefile = Application.StartupPath & "\BACKUP " & Format(Now().Year, "0000") & Format(Now().Month, "00") & Format(Now().Day, "00") & ".bk"
+        Dim NowDate As Date = Now()
+        savefile = Application.StartupPath & "\BACKUP " & Format(NowDate.Year, "0000") & Format(NowDate.Month, "00") & Format(NowDate.Day, "00") & ".bk"
         Do While AppCore.Settings2.IsFileNonEmpty(savefile)
             Num += 1
-            savefile = Application.StartupPath & "\BACKUP " & Format(Now().Year, "0000") & Format(Now().Month, "00") & Format(Now().Day, "00") & Num.ToString() & ".bk"
+            savefile = Application.StartupPath & "\BACKUP " & Format(NowDate.Year, "0000") & Format(NowDate.Month, "00") & Format(NowDate.Day, "00") & Num.ToString() & ".bk"
         Loop
 
         YYY = CheckBox2.Checked
