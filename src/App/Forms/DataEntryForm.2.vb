@@ -167,7 +167,11 @@ Partial Friend Class DataEntryForm
         allowed = HasPermission(ResourceStrings.GetString(4256), CType(Settings2.Slot09, bi.AppSettings).gwk, CType(Settings2.Slot09, bi.AppSettings).gwi)
         If allowed Then
             settings = New SessionState()
-            settings = BuildSettings()
+            Try
+                settings = BuildSettings()
+            Catch ex As InvalidCastException
+                Return
+            End Try
             hasTitle = settings.Title <> ""
             ' When the title is empty, the controls keep the state they are in.
             If hasTitle Then
