@@ -15,7 +15,13 @@ Namespace App.Forms
 
             If _hasChanges Then
                 Dim newSettings As App.Timing.SessionState = New App.Timing.SessionState()
-                newSettings = BuildSettings()
+                Try
+                    newSettings = BuildSettings()
+                Catch ex As InvalidCastException
+                    Dim addFailedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25278), Localization.ResourceStrings.GetText(4188))
+                    ShowDialogBox(addFailedDialog)
+                    Return
+                End Try
 
                 ' Only the code is trimmed before the empty check. The label is compared as
                 ' entered.
@@ -70,7 +76,13 @@ Namespace App.Forms
                 End If
             Else
                 Dim editedSettings As App.Timing.SessionState = New App.Timing.SessionState()
-                editedSettings = BuildSettings()
+                Try
+                    editedSettings = BuildSettings()
+                Catch ex As InvalidCastException
+                    Dim updateFailedDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25306), Localization.ResourceStrings.GetText(4188))
+                    ShowDialogBox(updateFailedDialog)
+                    Return
+                End Try
 
                 If TrimText(editedSettings.Title) = "" Then
                     Dim emptyTitleDialog As Global.Dialogs.TitleDragForm = New Global.Dialogs.TitleDragForm(Localization.ResourceStrings.GetText(25198), Localization.ResourceStrings.GetText(4188))
