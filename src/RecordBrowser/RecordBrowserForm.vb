@@ -283,12 +283,12 @@ Namespace RecordBrowser
                     ' This reads the six cells of the current row that the query returns.
                     rowIndex = Me.DataGridView1.CurrentCell.RowIndex
                     Dim record As New dd.AppState
-                    record.nzh = Me.DataGridView1.Rows(rowIndex).Cells(0).Value
-                    record.nzi = Me.DataGridView1.Rows(rowIndex).Cells(1).Value
-                    record.nzl = Me.DataGridView1.Rows(rowIndex).Cells(2).Value
-                    record.nzm = Me.DataGridView1.Rows(rowIndex).Cells(3).Value
-                    record.nzo = Me.DataGridView1.Rows(rowIndex).Cells(4).Value
-                    record.nzp = Me.DataGridView1.Rows(rowIndex).Cells(5).Value
+                    record.nzh = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(0).Value)
+                    record.nzi = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
+                    record.nzl = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
+                    record.nzm = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
+                    record.nzo = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
+                    record.nzp = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
                     '如果数据包有数据 
                     If record.nzh <> "" Then
                         AppCore.Settings2.Slot24 = Global.Data.Access.DatabaseHelper.FetchFullRecord(record)
@@ -306,12 +306,12 @@ Namespace RecordBrowser
                 rowIndex = Me.DataGridView1.CurrentCell.RowIndex
                 '实例化
                 Dim record As New dd.AppState
-                record.nzh = Me.DataGridView1.Rows(rowIndex).Cells(0).Value
-                record.nzi = Me.DataGridView1.Rows(rowIndex).Cells(1).Value
-                record.nzl = Me.DataGridView1.Rows(rowIndex).Cells(2).Value
-                record.nzm = Me.DataGridView1.Rows(rowIndex).Cells(3).Value
-                record.nzo = Me.DataGridView1.Rows(rowIndex).Cells(4).Value
-                record.nzp = Me.DataGridView1.Rows(rowIndex).Cells(5).Value
+                record.nzh = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(0).Value)
+                record.nzi = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(1).Value)
+                record.nzl = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(2).Value)
+                record.nzm = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(3).Value)
+                record.nzo = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(4).Value)
+                record.nzp = Convert.ToString(Me.DataGridView1.Rows(rowIndex).Cells(5).Value)
                 '如果数据包有数据 
                 If record.nzh <> "" Then
                     AppCore.Settings2.Slot24 = Global.Data.Access.DatabaseHelper.FetchFullRecord(record)
