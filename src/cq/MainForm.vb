@@ -313,10 +313,10 @@ Class MainForm
             key = ""
             key = CStr(DataGridView1.Rows(CInt(rowIndex)).Cells(0).Value)
             page = PageRepository.ReadPageRecord(key)
-            ' currentPage is replaced before the empty-code test, so a click that finds no record
-            ' still changes what cancel and update use.
-            currentPage = page
+            ' currentPage is replaced only when the code is not empty, so a click that finds no
+            ' record leaves what cancel and update use.
             If page.Code <> "" Then
+                currentPage = page
                 ShowPage(page)
                 LockInputs()
                 ToolStripLabel1.Enabled = True
