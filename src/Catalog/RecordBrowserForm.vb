@@ -312,10 +312,10 @@ Partial Class RecordBrowserForm
             key = ""
             key = CStr(DataGridView1.Rows(CInt(rowIndex)).Cells(0).Value)
             rowObj = App.Data5.DatabaseHelper.LoadEntity(key)
-            ' m_Current is replaced even when the lookup returns an empty label, but the form and
-            ' buttons change only for a non-empty one. A click on a real row leaves edit mode.
-            m_Current = rowObj
+            ' m_Current, the form and the buttons change only for a non-empty label. A click on a
+            ' real row leaves edit mode.
             If rowObj.Label <> "" Then
+                m_Current = rowObj
                 ShowRecord(rowObj)
                 LockInput()
                 ToolStripLabel1.Enabled = True
