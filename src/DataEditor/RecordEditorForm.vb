@@ -289,10 +289,10 @@ Partial Class RecordEditorForm
             Dim key As String = ""
             key = CStr(DataGridView1.Rows(CInt(rowIndex)).Cells(0).Value)
             settings = DatabaseReader.ReadRecord(key)
-            currentSettings = settings
-            ' A lookup that returns an empty server address leaves the inputs and buttons
-            ' unchanged.
+            ' A lookup that returns an empty server address leaves currentSettings, the inputs
+            ' and the buttons unchanged.
             If settings.ServerAddress <> "" Then
+                currentSettings = settings
                 ShowSettings(settings)
                 LockInputs()
                 SetBrowseButtons()
