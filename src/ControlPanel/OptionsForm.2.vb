@@ -89,8 +89,8 @@ Partial Class OptionsForm
     Private Sub DataGridView1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DataGridView1.MouseClick
         Try
             Dim record As bi.AppSettings = Database.OleDbRecordAccess.ReadRecord(CStr(DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(0).Value))
-            _pendingRecord = record
             If record.gwf <> "" Then
+                _pendingRecord = record
                 ApplyControlStates()
                 ToolStripLabel1.Enabled = True
                 ToolStripLabel2.Enabled = True
