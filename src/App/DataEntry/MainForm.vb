@@ -239,6 +239,18 @@ Friend Class MainForm
             End If
         Else
             edited = ReadRecord()
+            If edited.Name.Trim() = "" Then
+                hqyz = New Global.Dialogs.TitleDragForm("请完整输入需要保存的信息!", "提示")
+                hqyz.ShowDialog()
+                Exit Sub
+            End If
+
+            If edited.Name <> currentRecord.Name AndAlso App.Data4.OleDbQueries.ExecuteLookup(edited.Name) Then
+                exists = New Global.Dialogs.TitleDragForm("该名称已存在！", "提示")
+                exists.ShowDialog()
+                Exit Sub
+            End If
+
             ' The old name locates the row, so an edit can change the name itself.
             isValid = App.Data4.OleDbQueries.UpdateRecord(edited, currentRecord.Name)
             If isValid Then
@@ -393,13 +405,12 @@ Friend Class MainForm
             title = Me.DataGridView1.Rows(CInt(row)).Cells(0).Value
             s_code = App.Data4.OleDbQueries.ReadPageRecord(title)
 
-            ' Replaced before the Name check, so a click that finds no record still changes what
-            ' cancel and edit-save use.
-            currentRecord = s_code
-
             pc = s_code.Name <> ""
 
+            ' Replaced only after the Name check, so a click that finds no record leaves what
+            ' cancel and edit-save use.
             If pc Then
+                currentRecord = s_code
                 ShowRecord(s_code)
                 LockInputs()
                 ToolStripLabel1.Enabled = True
