@@ -123,6 +123,7 @@ Class 资源
         新._key = _key
         新.Visible = Visible
         新.Text = _value
+        新.Mode = Mode
         新.Height = Height
         Return 新
     End Function
