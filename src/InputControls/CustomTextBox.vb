@@ -53,7 +53,7 @@ Namespace InputControls
             End Set
         End Property
 
-        <Description("提示文本."), DefaultValue(0), Category("MyCustomize")>
+        <Description("提示文本."), DefaultValue(""), Category("MyCustomize")>
         Public Property HintText() As String
             Get
                 Return _hintText
@@ -102,7 +102,7 @@ Namespace InputControls
             If _showHint Then
                 If _hintReady Then
                     If Not _hasUserText Then
-                        Me.Text = ""
+                        If Me.Text = _hintText Then Me.Text = ""
                         Me.ForeColor = Color.Black
                     End If
                 End If
