@@ -102,6 +102,10 @@ Partial Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            If Not Me.IsDisposed Then MessageBox.Show(e.Error.Message)
+            Return
+        End If
         COLUMNWIDTH()
     End Sub
 
