@@ -149,6 +149,11 @@ Class ReportForm
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Dim msg As New Dialogs.TitleDragForm(e.Error.Message, "提示")
+            msg.ShowDialog()
+            Return
+        End If
         AdjustRows()
     End Sub
 
