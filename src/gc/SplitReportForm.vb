@@ -92,7 +92,7 @@ Partial Class SplitReportForm
             BackgroundWorker1.WorkerSupportsCancellation = True
             ' A click while a load is running is ignored. The permission check still runs on every
             ' click.
-            If BackgroundWorker1.IsBusy = False Then
+            If BackgroundWorker1.IsBusy = False AndAlso BackgroundWorker2.IsBusy = False Then
                 BackgroundWorker1.RunWorkerAsync()
             End If
         Else
