@@ -4,7 +4,8 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub PurchaseStatisticsListTheDaysPurchasesAndRunToTheHiddenDetail()
-        UseDatabase("INSERT INTO 采购单 VALUES ('CG001', '" & Today & "'), ('CG002', '" & Today & "'), ('CG000', '2001-01-01')")
+        UseDatabase("INSERT INTO 采购单 VALUES ('CG001', '" & Today & "'), ('CG002', '" & Today & "'), ('CG000', '2001-01-01')",
+                    "INSERT INTO 配置基本信息 (id, gipc, gidxj, girjj, 单据日期) VALUES (7, 5, 200, 495, '" & Today & "')")
         SignIn("")
         Dim screen As New gb.GridDataForm()
         Using Open(screen)
@@ -16,6 +17,9 @@ Public Class StatisticsTests
             ' Today's two purchases and the blank filler row, with no extra column.
             Assert.Equal({"CG001", "CG002", ""}, Column(screen.DataGridView1, "手提条码"))
             Assert.Equal(2, screen.DataGridView1.Columns.Count)
+            ' The footer's totals come from the days' summary row: its quantity, amount and sum.
+            Dim totals As App.Sessions.SessionRecord = CType(GetType(gb.GridDataForm).GetField("sessionRecord", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), App.Sessions.SessionRecord)
+            Assert.Equal({5.0, 200.0, 495.0}, {totals.Total, totals.Average, totals.Rate})
             ' The detail's order query is hidden: an empty detail, also for one purchase.
             Assert.Equal(0, CType(screen.DataGridView4.DataSource, DataTable).Rows.Count)
             DoubleClickRow(screen.DataGridView1, 0)
