@@ -70,6 +70,8 @@ Public Class MembersTests
     <Fact>
     Public Sub DeleteAsksThenRunsToTheHiddenDeleteAndWithoutACardDoesNothing()
         Using screen As App.Forms.DataEntryForm = OpenScreen()
+            ' On opening the number boxes are empty: the delete says it failed.
+            Assert.Equal({GetType(Dialogs.TitleDragForm)}, Run(Sub() screen.ToolStripButton3.PerformClick()))
             ' Cancel shows the (blank) remembered member, whose numbers the delete reads.
             screen.ToolStripButton4.PerformClick()
             Assert.Empty(Run(Sub() screen.ToolStripButton3.PerformClick()))
