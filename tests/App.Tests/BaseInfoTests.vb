@@ -164,6 +164,14 @@ Public Class BaseInfoTests
         Assert.False(Tool(editor, 4).Enabled)
     End Sub
 
+    <Fact>
+    Public Sub AccountEditKeepsTheNameItsUpdateIsKeyedOn()
+        Dim accounts As App.Grid.GridForm = DirectCast(Open(_window.PngButtonLableLong10), App.Grid.GridForm)
+        accounts.MyTextBox1.Text = "A1"
+        Tool(accounts, 1).PerformClick()
+        Assert.True(accounts.MyTextBox1.ReadOnly And Not accounts.MyTextBox2.ReadOnly)
+    End Sub
+
     ' The two-field modules refuse a blank entry themselves; a filled one runs into their hidden SQL.
     <Theory>
     <InlineData(3)> <InlineData(5)> <InlineData(7)> <InlineData(8)> <InlineData(9)> <InlineData(10)>
