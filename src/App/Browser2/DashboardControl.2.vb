@@ -192,9 +192,9 @@ Public Property QueryCondition() As String
 
     '后台作业
     Private Sub LoadInBackground(ByVal e As Object, ByVal n As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Me._errorCount = CInt(Me.PageCount)
+        Me._pageSize = CInt(Me.PageCount)
         '调用主体函数
-        Invoke(New EventHandler(AddressOf Me.BindGridData), New Object() {Me.GetPageTable(CStr(Me._cookie), CStr(Me.SourcePath), CStr(Me._filter), Me._displayOptions, Me._currentPage, Me._errorCount, Me._baseline, Me._itemCount, CStr(Me.TargetPath)), EventArgs.Empty})
+        Invoke(New EventHandler(AddressOf Me.BindGridData), New Object() {Me.GetPageTable(CStr(Me._cookie), CStr(Me.SourcePath), CStr(Me._filter), Me._displayOptions, Me._currentPage, Me._pageSize, Me._numberOfPages, Me._itemCount, CStr(Me.TargetPath)), EventArgs.Empty})
     End Sub
 
     '加载数据
@@ -203,12 +203,12 @@ Public Property QueryCondition() As String
             Dim s As String
             Dim total As String
             s = Me._currentPage.ToString()
-            total = Me._baseline.ToString
+            total = Me._numberOfPages.ToString
 
             Me.Label4.Text = ResourceStrings.GetString(59718) & s & ResourceStrings.GetString(59736) & total
             Me.Label7.Text = ResourceStrings.GetString(59748) & Me._itemCount.ToString()
 
-            If Me._itemCount = 0 OrElse Me._baseline = 1 Then
+            If Me._itemCount = 0 OrElse Me._numberOfPages = 1 Then
                 Me.Button1.Enabled = False
                 Me.Button2.Enabled = False
                 Me.Button3.Enabled = False
@@ -222,7 +222,7 @@ Public Property QueryCondition() As String
                 Me.Button4.Enabled = False
                 Me.Button5.Enabled = False
                 Me.Button6.Enabled = False
-            ElseIf Me._currentPage = Me._baseline Then
+            ElseIf Me._currentPage = Me._numberOfPages Then
                 Me.Button1.Enabled = False
                 Me.Button2.Enabled = False
                 Me.Button3.Enabled = False

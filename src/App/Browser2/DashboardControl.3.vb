@@ -35,7 +35,7 @@ Partial Class DashboardControl
                 Panel5.Visible = True
                 _itemCount = 0
                 _currentPage = 1
-                _baseline = 0
+                _numberOfPages = 0
                 BackgroundWorker1.RunWorkerAsync()
             End If
         Else
@@ -66,7 +66,7 @@ Partial Class DashboardControl
                 Panel5.Visible = True
                 _itemCount = 0
                 _currentPage = 1
-                _baseline = 0
+                _numberOfPages = 0
                 BackgroundWorker1.RunWorkerAsync()
             End If
         Else
@@ -127,7 +127,7 @@ Partial Class DashboardControl
     End Sub
 
     Private Sub ApplyChanges(sender As Object, e As EventArgs) Handles Button6.Click
-        ' Returns to page 1 but, unlike LoadRecords, keeps _itemCount and _baseline.
+        ' Returns to page 1 but, unlike LoadRecords, keeps _itemCount and _numberOfPages.
         _currentPage = 1
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
@@ -139,9 +139,9 @@ Partial Class DashboardControl
         End If
     End Sub
 
-    Private Sub MoveFirst(sender As Object, e As EventArgs) Handles Button3.Click
-        ' Jumps to _baseline, which LoadRecords and SaveRecords reset to 0.
-        _currentPage = _baseline
+    Private Sub MoveLast(sender As Object, e As EventArgs) Handles Button3.Click
+        ' Jumps to the last page, _numberOfPages, which LoadRecords and SaveRecords reset to 0.
+        _currentPage = _numberOfPages
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
         If Not BackgroundWorker1.IsBusy Then
@@ -166,9 +166,9 @@ Partial Class DashboardControl
     End Sub
 
     Private Sub AdvancePosition(sender As Object, e As EventArgs) Handles Button2.Click
-        ' Steps forward three pages, capped at _baseline: with _baseline 10, page 4 goes to 7 and
+        ' Steps forward three pages, capped at _numberOfPages: with _numberOfPages 10, page 4 goes to 7 and
         ' page 9 goes to 10.
-        _currentPage = CInt(IIf(_currentPage + 3 > _baseline, _baseline, _currentPage + 3))
+        _currentPage = CInt(IIf(_currentPage + 3 > _numberOfPages, _numberOfPages, _currentPage + 3))
         BackgroundWorker1.WorkerReportsProgress = True
         BackgroundWorker1.WorkerSupportsCancellation = True
         If Not BackgroundWorker1.IsBusy Then

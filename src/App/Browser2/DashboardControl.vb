@@ -42,8 +42,8 @@ Namespace App.Browser2
         Private _pendingItem As Object
         Private _itemCount As Integer
         Private _currentPage As Integer
-        Private _baseline As Integer
-        Private _errorCount As Integer
+        Private _numberOfPages As Integer
+        Private _pageSize As Integer
         Private _autoSumCount As Boolean
         Private _cookie As Object
         Private SourcePath As Object
