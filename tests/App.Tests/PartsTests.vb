@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Reflection
 
-' The parts of the program that no screen opens (issue 23), each through what it is for.
+' The parts of the program that no screen opens, each through what it is for.
 Public Class PartsTests
     Private Shared Sub Settle()
         For i As Integer = 1 To 10

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports AppCore
 Imports Mono.Data.Sqlite
 
-' The screens of issues 13-15, made as the main window makes them, behind the login: the operator in
+' The stock and member screens, made as the main window makes them, behind the login: the operator in
 ' Settings2.Slot09 and the local database in Slot12.
 Public MustInherit Class StockScreens
     Protected Shared Sub SignIn()
