@@ -69,6 +69,7 @@ Namespace ReportData2
             Dim sql As String = ResourceStrings.GetString(77928) & Replace(CStr(key), "'", "''") & ResourceStrings.GetString(7972)
             Dim cmd As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
+            Try
             Dim found As Boolean = reader.Read()
             If found Then
                 ' Columns are read by position 0 to 9, so the SELECT column order must match these
@@ -86,7 +87,9 @@ Namespace ReportData2
                 reader.Close()
                 Return record
             End If
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
             Return record
         End Function
 
