@@ -147,7 +147,8 @@ Partial Friend Class MainForm
         Dim datePicker As New DateTimePicker
         ' The date comes from the text box, and the hour, minute and second come from the current
         ' clock. If the text does not parse, CDate throws here, before any record is saved.
-        datePicker.Value = CDate(GetLineTextBox4(Me).Text & ResourceStrings.GetString(7978) & Now.Hour.ToString() & ResourceStrings.GetString(50676) & Now.Minute.ToString() & ResourceStrings.GetString(50676) & Now.Second.ToString())
+        Dim currentTime As Date = Now
+        datePicker.Value = CDate(GetLineTextBox4(Me).Text & ResourceStrings.GetString(7978) & currentTime.Hour.ToString() & ResourceStrings.GetString(50676) & currentTime.Minute.ToString() & ResourceStrings.GetString(50676) & currentTime.Second.ToString())
         ' The label must be filled before the session is built, because both session.Label and
         ' every item's BatchLabel read it from this text box.
         GetLineTextBox3(Me).Text = GetSessionState()
