@@ -160,7 +160,6 @@ Class MainForm
             If isNewPage Then
                 Dim page As New PageRecord
                 page = ReadPageFromInputs()
-                ' Only new records get the blank and duplicate checks; an update has neither.
                 If page.Code.Trim() = "" Then
                     Dim emptyForm As New TitleDragForm("", "")
                     emptyForm.ShowDialog()
@@ -190,7 +189,13 @@ Class MainForm
                 Dim page As New PageRecord
                 page = ReadPageFromInputs()
                 ' The old code is the key, so editing may change the code itself.
-                If PageRepository.UpdatePage(page, currentPage.Code) Then
+                If page.Code.Trim() = "" Then
+                    Dim emptyForm As New TitleDragForm("", "")
+                    emptyForm.ShowDialog()
+                ElseIf page.Code <> currentPage.Code AndAlso PageRepository.HasPageRow(page.Code) Then
+                    Dim existsForm As New TitleDragForm("", "")
+                    existsForm.ShowDialog()
+                ElseIf PageRepository.UpdatePage(page, currentPage.Code) Then
                     BackgroundWorker1.WorkerReportsProgress = True
                     BackgroundWorker1.WorkerSupportsCancellation = True
                     If Not BackgroundWorker1.IsBusy Then

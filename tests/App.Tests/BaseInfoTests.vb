@@ -115,9 +115,15 @@ Public Class BaseInfoTests
         pages.MyTextBox1.Text = "P02"
         Tool(pages, 4).PerformClick()
         Assert.Equal("首页", App.Database2.PageRepository.ReadPageRecord("P02").Title)
+        ' An edit that blanks the code is refused, as an add is, and the row keeps its code.
+        Tool(pages, 1).PerformClick()
+        pages.MyTextBox1.Text = ""
+        Tool(pages, 4).PerformClick()
+        Assert.True(App.Database2.PageRepository.HasPageRow("P02"))
+        Tool(pages, 3).PerformClick()
         Tool(pages, 2).PerformClick()
         Assert.False(App.Database2.PageRepository.HasPageRow("P02"))
-        Assert.Equal({"TitleDragForm", "TitleDragForm", "TitleDragForm", "ConfirmDialog", "TitleDragForm"}, _dialogs.Where(Function(d) d <> "MsgBox"))
+        Assert.Equal({"TitleDragForm", "TitleDragForm", "TitleDragForm", "TitleDragForm", "ConfirmDialog", "TitleDragForm"}, _dialogs.Where(Function(d) d <> "MsgBox"))
     End Sub
 
     <Fact>
