@@ -157,7 +157,7 @@ Friend Class OleDbRecordAccess
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
-        str = ResourceStrings.agff(25972) & CStr(firstValue) & ResourceStrings.agff(26040) & CStr(secondValue) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(25972) & Replace(CStr(firstValue), "'", "''") & ResourceStrings.agff(26040) & Replace(CStr(secondValue), "'", "''") & ResourceStrings.agff(7972)
 
         cmd = New System.Data.OleDb.OleDbCommand(str, cn)
 
@@ -182,7 +182,7 @@ Friend Class OleDbRecordAccess
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
-        str = ResourceStrings.agff(26068) & CStr(key) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(26068) & Replace(CStr(key), "'", "''") & ResourceStrings.agff(7972)
 
         cmd = New System.Data.OleDb.OleDbCommand(str, cn)
 
@@ -207,7 +207,7 @@ Friend Class OleDbRecordAccess
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
-        str = ResourceStrings.agff(25972) & CStr(key) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(25972) & Replace(CStr(key), "'", "''") & ResourceStrings.agff(7972)
 
         cmd = New System.Data.OleDb.OleDbCommand(str, cn)
 
@@ -235,7 +235,7 @@ Friend Class OleDbRecordAccess
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
-        str = ResourceStrings.agff(26136) & CStr(key) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(26136) & Replace(CStr(key), "'", "''") & ResourceStrings.agff(7972)
 
         cmd = New System.Data.OleDb.OleDbCommand(str, cn)
 
@@ -309,7 +309,7 @@ Friend Class OleDbRecordAccess
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
 
-        str = ResourceStrings.agff(26584) & CStr(CType(data, bi.AppSettings).gwf) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(26584) & Replace(CStr(CType(data, bi.AppSettings).gwf), "'", "''") & ResourceStrings.agff(7972)
 
         params = New System.Data.OleDb.OleDbParameter() { _
             New System.Data.OleDb.OleDbParameter(ResourceStrings.agff(26490), System.Data.OleDb.OleDbType.VarChar), _
@@ -351,7 +351,7 @@ Friend Class OleDbRecordAccess
         Dim cn As System.Data.OleDb.OleDbConnection
         Dim cmd As System.Data.OleDb.OleDbCommand
 
-        str = ResourceStrings.agff(26810) & CStr(key) & ResourceStrings.agff(7972)
+        str = ResourceStrings.agff(26810) & Replace(CStr(key), "'", "''") & ResourceStrings.agff(7972)
 
         cn = Settings2.Slot12.GetOleDbConnection()
 
