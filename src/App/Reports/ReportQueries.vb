@@ -29,7 +29,7 @@ Namespace App.Reports
 
         Public Shared Function FetchFilteredTable(ByVal startPicker As Object, ByVal endPicker As Object, ByVal filter As Object) As DataTable
             Dim conn As OleDbConnection = Settings2.Slot12.GetOleDbConnection()
-            Dim sql As String = Localization.ResourceStrings.GetString(76394) & DirectCast(filter, String) & Localization.ResourceStrings.GetString(72616) & Format(DirectCast(startPicker, DateTimePicker).Value, Localization.ResourceStrings.GetString(4084)) & Localization.ResourceStrings.GetString(22978) & Format(DirectCast(endPicker, DateTimePicker).Value, Localization.ResourceStrings.GetString(4084)) & Localization.ResourceStrings.GetString(20008)
+            Dim sql As String = Localization.ResourceStrings.GetString(76394) & Replace(DirectCast(filter, String), "'", "''") & Localization.ResourceStrings.GetString(72616) & Format(DirectCast(startPicker, DateTimePicker).Value, Localization.ResourceStrings.GetString(4084)) & Localization.ResourceStrings.GetString(22978) & Format(DirectCast(endPicker, DateTimePicker).Value, Localization.ResourceStrings.GetString(4084)) & Localization.ResourceStrings.GetString(20008)
             Dim tableName As String = Localization.ResourceStrings.GetString(14320)
             Dim table As DataTable = FillTableFromAdapter(sql, tableName, conn)
             Return table
@@ -90,7 +90,7 @@ Namespace App.Reports
         '判断记录是否存在
         Public Shared Function RecordExists(ByVal key As Object) As Boolean
             Dim conn As OleDbConnection = Settings2.Slot12.GetOleDbConnection()
-            Dim sql As String = Localization.ResourceStrings.GetString(76738) & DirectCast(key, String) & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(76738) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.GetString(7972)
             Dim cmd As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
 
@@ -107,7 +107,7 @@ Namespace App.Reports
         Public Shared Function ReadRecordDetails(ByVal key As Object) As TimingState
             Dim result As New TimingState
             Dim conn As OleDbConnection = Settings2.Slot12.GetOleDbConnection()
-            Dim sql As String = Localization.ResourceStrings.GetString(76812) & DirectCast(key, String) & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(76812) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.GetString(7972)
             Dim cmd As New OleDbCommand(sql, conn)
             Dim reader As OleDbDataReader = cmd.ExecuteReader()
 
@@ -171,7 +171,7 @@ Namespace App.Reports
 
         '修改记录
         Public Shared Function UpdateRecord(ByVal record As Object) As Boolean
-            Dim sql As String = Localization.ResourceStrings.GetString(77250) & DirectCast(record, TimingState).供应商 & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(77250) & Replace(DirectCast(record, TimingState).供应商, "'", "''") & Localization.ResourceStrings.GetString(7972)
             Dim parameters As OleDbParameter() = New OleDbParameter() {New OleDbParameter(Localization.ResourceStrings.GetString(73650), OleDbType.DBTimeStamp),
                                                                         New OleDbParameter(Localization.ResourceStrings.GetString(42282), OleDbType.VarChar),
                                                                         New OleDbParameter(Localization.ResourceStrings.GetString(73664), OleDbType.VarChar),
@@ -209,7 +209,7 @@ Namespace App.Reports
 
         '保存金额
         Public Shared Function SaveAmount(ByVal key As Object, ByVal amount As Double) As Boolean
-            Dim sql As String = Localization.ResourceStrings.GetString(77522) & DirectCast(key, String) & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(77522) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.GetString(7972)
             Dim parameters As OleDbParameter() = New OleDbParameter() {New OleDbParameter(Localization.ResourceStrings.GetString(77236), OleDbType.Decimal)}
             Dim conn As OleDbConnection = Settings2.Slot12.GetOleDbConnection()
             Dim cmd As New OleDbCommand(sql, conn)
@@ -229,7 +229,7 @@ Namespace App.Reports
 
         '删除记录
         Public Shared Function DeleteRecord(ByVal key As Object) As Boolean
-            Dim sql As String = Localization.ResourceStrings.GetString(77614) & DirectCast(key, String) & Localization.ResourceStrings.GetString(7972)
+            Dim sql As String = Localization.ResourceStrings.GetString(77614) & Replace(DirectCast(key, String), "'", "''") & Localization.ResourceStrings.GetString(7972)
             Dim conn As OleDbConnection = Settings2.Slot12.GetOleDbConnection()
             Dim cmd As New OleDbCommand(sql, conn)
 
