@@ -60,7 +60,7 @@ Partial Friend Class DatabaseHelper
     Public Shared Function ExecuteQuery(ByVal value As Object) As Boolean
         Dim dbName As String = DirectCast(ReplaceValue(ConcatText(GetStartupPath(), Localization.ResourceStrings.agff(61376)), Localization.ResourceStrings.agff(51726), Localization.ResourceStrings.agff(61402), ""), String)
         Dim connection As New SqlConnection(DirectCast(GetConnectionString(), String))
-        Dim sql As String = DirectCast(FormatText(Localization.ResourceStrings.agff(61648), dbName, dbName, value), String)
+        Dim sql As String = DirectCast(FormatText(Localization.ResourceStrings.agff(61648), dbName, dbName, Replace(CStr(value), "'", "''")), String)
         Dim command As New SqlCommand(sql, connection)
         SetCommandType(command, CommandType.Text)
         OpenConnection(connection)
